@@ -1,0 +1,356 @@
+Imports System.Data.OleDb
+Imports System.Management
+Imports System.Net.Sockets
+Imports System.Drawing.Drawing2D
+Imports System.Data.SqlClient
+Imports Microsoft.Office.Interop.Excel
+Imports Microsoft.Win32
+Partial Public Class AnaSayfa
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Returns the number of program-memory bytes the named ladder instruction occupies. With no As
+    ''' clause the result is an Object holding an Integer, so callers summing sizes get late-bound
+    ''' arithmetic. Example: a rung of NO, NO and Q followed by END takes 13 + 13 + 9 + 1 = 36
+    ''' bytes.
+    ''' </summary>
+    Public Function EprSize(ByVal Instruction As String)
+        ' Matching is on the exact label text, and the first matching Case wins, so a second Case
+        ' for an existing name would never be reached. Each name here appears only once.
+        Select Case Instruction
+            ' END is the only one-byte instruction and the smallest entry in the table.
+            Case "END"
+                Return 1
+            Case "NO"
+                Return 13
+            Case "NC"
+                Return 13
+            ' P and N take 17 bytes while P_TRIG and N_TRIG take 13, so these are separate
+            ' instructions and must not be merged as aliases.
+            Case "P"
+                Return 17
+            Case "P_TRIG"
+                Return 13
+            Case "N"
+                Return 17
+            Case "N_TRIG"
+                Return 13
+            Case "NOT"
+                Return 9
+            Case "Q"
+                Return 9
+            Case "S"
+                Return 9
+            Case "R"
+                Return 9
+            ' The byte, word and double-word forms of each bit operation share one size, so
+            ' operand width never changes the footprint here.
+            Case "INV_B"
+                Return 11
+            Case "INV_W"
+                Return 11
+            Case "INV_D"
+                Return 11
+            Case "AND_B"
+                Return 16
+            Case "AND_W"
+                Return 16
+            Case "AND_D"
+                Return 16
+            Case "OR_B"
+                Return 16
+            Case "OR_W"
+                Return 16
+            Case "OR_D"
+                Return 16
+            Case "XOR_B"
+                Return 16
+            Case "XOR_W"
+                Return 16
+            Case "XOR_D"
+                Return 16
+            Case "SHL_B"
+                Return 16
+            Case "SHL_W"
+                Return 16
+            Case "SHL_D"
+                Return 16
+            Case "SHR_B"
+                Return 16
+            Case "SHR_W"
+                Return 16
+            Case "SHR_D"
+                Return 16
+            Case "ROR_B"
+                Return 16
+            Case "ROR_W"
+                Return 16
+            Case "ROR_D"
+                Return 16
+            Case "ROL_B"
+                Return 16
+            Case "ROL_W"
+                Return 16
+            Case "ROL_D"
+                Return 16
+            Case "RCV"
+                Return 29
+            Case "SEND"
+                Return 26
+            ' Every comparison takes 17 bytes whatever the operator or the operand type (UI, SI or
+            ' F).
+            Case "==UI"
+                Return 17
+            Case "<>UI"
+                Return 17
+            Case ">=UI"
+                Return 17
+            Case "<=UI"
+                Return 17
+            Case ">UI"
+                Return 17
+            Case "<UI"
+                Return 17
+            Case "==SI"
+                Return 17
+            Case "<>SI"
+                Return 17
+            Case ">=SI"
+                Return 17
+            Case "<=SI"
+                Return 17
+            Case ">SI"
+                Return 17
+            Case "<SI"
+                Return 17
+            Case "==F"
+                Return 17
+            Case "<>F"
+                Return 17
+            Case ">=F"
+                Return 17
+            Case "<=F"
+                Return 17
+            Case ">F"
+                Return 17
+            Case "<F"
+                Return 17
+            Case "UI_F"
+                Return 11
+            Case "F_UI"
+                Return 11
+            Case "SI_F"
+                Return 11
+            Case "F_SI"
+                Return 11
+            Case "SCALE"
+                Return 31
+            ' Within ADD/SUB/MUL/DIV, SUB and DIV take 18 bytes and ADD and MUL take 16, and MOD
+            ' also takes 18. The same split holds for the SI and F forms, so changing one size
+            ' does not carry over to its pair.
+            Case "ADD_UI"
+                Return 16
+            Case "SUB_UI"
+                Return 18
+            Case "MUL_UI"
+                Return 16
+            Case "DIV_UI"
+                Return 18
+            Case "INC_UI"
+                Return 13
+            Case "DEC_UI"
+                Return 13
+            Case "MOD_UI"
+                Return 18
+            Case "ADD_SI"
+                Return 16
+            Case "SUB_SI"
+                Return 18
+            Case "MUL_SI"
+                Return 16
+            Case "DIV_SI"
+                Return 18
+            Case "INC_SI"
+                Return 13
+            Case "DEC_SI"
+                Return 13
+            Case "MOD_SI"
+                Return 18
+            Case "NEG_IB"
+                Return 11
+            Case "NEG_IW"
+                Return 11
+            Case "NEG_ID"
+                Return 11
+            Case "ABS_IB"
+                Return 11
+            Case "ABS_IW"
+                Return 11
+            Case "ABS_ID"
+                Return 11
+            Case "ADD_F"
+                Return 16
+            Case "SUB_F"
+                Return 18
+            Case "MUL_F"
+                Return 16
+            Case "DIV_F"
+                Return 18
+            Case "NEG_F"
+                Return 11
+            Case "ABS_F"
+                Return 11
+            Case "SQRT"
+                Return 11
+            Case "SIN"
+                Return 11
+            Case "ASIN"
+                Return 11
+            Case "TAN"
+                Return 11
+            Case "ATAN"
+                Return 11
+            Case "COS"
+                Return 11
+            Case "ACOS"
+                Return 11
+            Case "LN"
+                Return 11
+            Case "LOG_10"
+                Return 11
+            Case "EXP"
+                Return 11
+            Case "EXPT"
+                Return 18
+            Case "MOV_B"
+                Return 13
+            Case "MOV_W"
+                Return 13
+            Case "MOV_D"
+                Return 13
+            Case "PID"
+                Return 51
+            Case "PWM"
+                Return 20
+            Case "CTU"
+                Return 18
+            Case "CTD"
+                Return 18
+            Case "CTUD"
+                Return 22
+            Case "TON"
+                Return 14
+            Case "TOF"
+                Return 14
+            ' These labels contain a space and must be passed with it, as "Call PB", "Call FB",
+            ' "RET NT" and "RET BL".
+            Case "Call PB"
+                Return 6
+            Case "Call FB"
+                Return 7
+            Case "JUMP"
+                Return 5
+            Case "RET NT"
+                Return 5
+            Case "RET BL"
+                Return 2
+            Case "SR"
+                Return 17
+            Case "RS"
+                Return 17
+            Case "SET_BF"
+                Return 14
+            Case "RST_BF"
+                Return 14
+            Case "MASTER"
+                Return 49
+            Case "SLAVE"
+                Return 45
+            Case "TSEND"
+                Return 46
+            Case "TRCV"
+                Return 39
+            Case "TSERVER"
+                Return 59
+            Case "TCLIENT"
+                Return 65
+            Case "USEND"
+                Return 31
+            Case "URCV"
+                Return 39
+            Case "USERVER"
+                Return 55
+            Case "UCLIENT"
+                Return 57
+            Case "SPI"
+                Return 25
+            Case "BCD_UI"
+                Return 11
+            Case "UI_BCD"
+                Return 11
+            Case "VAL_STR"
+                Return 16
+            Case "STR_VAL"
+                Return 16
+            Case "PID_STEP"
+                Return 81
+            Case "LIM_UI"
+                Return 21
+            Case "LIM_SI"
+                Return 21
+            Case "LIM_F"
+                Return 21
+            Case "MOV_BLK"
+                Return 16
+            Case "FILL_BLK"
+                Return 18
+            Case "FIELD_R"
+                Return 16
+            Case "FIELD_W"
+                Return 18
+            Case "MC_INIT"
+                Return 80
+            Case "MC_HOME"
+                Return 42
+            Case "MC_HALT"
+                Return 18
+            Case "MC_MV_ABS"
+                Return 28
+            Case "MC_MV_REL"
+                Return 28
+            Case "MC_MV_VEL"
+                Return 28
+            Case "MC_JOG"
+                Return 31
+            Case "MC_WRITE"
+                Return 24
+            Case "MC_READ"
+                Return 22
+            Case "CREATE_F"
+                Return 28
+            Case "DELETE_F"
+                Return 18
+            Case "OPEN_F"
+                Return 23
+            Case "CLOSE_F"
+                Return 14
+            Case "APPEND_F"
+                Return 22
+            Case "READ_F"
+                Return 32
+            Case "REPLACE_F"
+                Return 32
+            Case "NumOfLine"
+                Return 17
+            Case "FILE_SIZE"
+                Return 17
+            Case "TP"
+                Return 14
+        End Select
+        ' Any name not listed above, including an empty string or a different spelling, gives 0.
+        ' No listed instruction has size 0, so a 0 result always means the name was not
+        ' recognised, and it adds nothing to a summed program size.
+        Return 0
+    End Function
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class PlcHardDialog
+    Inherits System.Windows.Forms.Form
+
+End Class
