@@ -193,25 +193,25 @@ Hata:
                     Case Is = "SQRT"
                         ' A negative input gives NaN here, and LN or LOG_10 of 0 gives -Infinity.
                         ' The byte patch below turns these into finite values.
-                        result = Sqrt(input)
+                        result = Math.Sqrt(input)
                     Case Is = "SIN"
-                        result = Sin(input)
+                        result = Math.Sin(input)
                     Case Is = "ASIN"
-                        result = Asin(input)
+                        result = Math.Asin(input)
                     Case Is = "TAN"
-                        result = Tan(input)
+                        result = Math.Tan(input)
                     Case Is = "ATAN"
-                        result = Atan(input)
+                        result = Math.Atan(input)
                     Case Is = "COS"
-                        result = Cos(input)
+                        result = Math.Cos(input)
                     Case Is = "ACOS"
-                        result = Acos(input)
+                        result = Math.Acos(input)
                     Case Is = "LN"
                         result = Log(input)
                     Case Is = "LOG_10"
                         result = Log10(input)
                     Case Is = "EXP"
-                        result = Exp(input)
+                        result = Math.Exp(input)
                 End Select
                 If output <> result Then
                     Dim resultBytes() As Byte = BitConverter.GetBytes(result)

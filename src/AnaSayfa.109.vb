@@ -2,7 +2,6 @@ Imports System.IO.Ports
 Imports Microsoft.Win32
 Imports System.Management
 Imports System.Runtime.InteropServices
-Imports dbAutoTrack.PdfWriter
 Imports dbAutoTrack
 
 Partial Public Class AnaSayfa

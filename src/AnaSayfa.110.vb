@@ -16,20 +16,6 @@ Imports OpenNETCF.IO.Ports
 Partial Public Class AnaSayfa
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents Label_en As System.Windows.Forms.Label
-    Friend WithEvents DataGridView4 As System.Windows.Forms.DataGridView
-
-    Friend tag_1, tag_2, tag_3, tag_4 As String
-    Dim Renk_yazı, renk_duvar As Object
-    Dim aktif_olumsuz1, aktif_olumsuz2, aktif_olumlu, aktif_pasif As Pen
-    ''' <summary>
-    ''' Being Byte, these limit the drawn cell to row and column indexes 0 to 255.
-    ''' </summary>
-    Dim col_, row_ As Byte
-    ''' <summary>
-    ''' The block at this row and column is left out when cells are refreshed.
-    ''' </summary>
-    Friend bl_blok_r, bl_blok_c As Integer
     ''' <summary>
     ''' Draws a TOF block into the cell at row_, col_, showing tag_1 as its number and tag_2 and
     ''' tag_3 as its values. It also keeps the timer bit in step with the value. Callers must set

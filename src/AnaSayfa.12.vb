@@ -1,7 +1,6 @@
 Partial Public Class AnaSayfa
     Inherits System.Windows.Forms.Form
 
-    Public Declare Ansi Function LockWindowUpdate Lib "user32" (ByVal hwndLock As Long) As Long
 
     Private Sub RenameToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles RenameToolStripMenuItem1.Click
         Dim search As String

@@ -19,8 +19,6 @@ Imports Renci.SshNet
 Partial Public Class AnaSayfa
     Inherits System.Windows.Forms.Form
 
-    Declare Function GetDesktopWindow Lib "user32" () As Long
-    Declare Function LockWindowUpdate Lib "user32" (ByVal hwndLock As Long) As Long
 
     'Ağ Sekmeleri Oluşturuluyor
     Sub CreateOtherNetwork()

@@ -2,7 +2,6 @@ Imports System.Web
 Imports System.Math
 Imports System.IO.Ports
 Imports System.Data.OleDb
-Imports dbAutoTrack.PDFWriter
 Imports System.Drawing.Drawing2D
 Imports System.Security.Cryptography
 

@@ -231,7 +231,7 @@ Partial Public Class AnaSayfa
             ToolStripDropDownButton1.Enabled = False
             ToolStripButton4.Enabled = False
             ToolStripButton3.Enabled = False
-            SaveAsLanbelioSoft.Enabled = False
+            SaveAsFulmaticSoft.Enabled = False
             ToolStripButton2.Enabled = False
             ToolStripButton1.Enabled = False
             data_bloklar.Columns(1).ReadOnly = True
@@ -283,7 +283,7 @@ Partial Public Class AnaSayfa
             ToolStripDropDownButton1.Enabled = True
             ToolStripButton4.Enabled = True
             ToolStripButton3.Enabled = True
-            SaveAsLanbelioSoft.Enabled = True
+            SaveAsFulmaticSoft.Enabled = True
             ToolStripButton2.Enabled = True
             ToolStripButton1.Enabled = True
 

@@ -269,7 +269,7 @@ Partial Public Class AnaSayfa
     Friend WithEvents actual_col As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column319 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column318 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents SaveAsLanbelioSoft As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveAsFulmaticSoft As System.Windows.Forms.ToolStripButton
 
     '' version 3.3.2 01.06.2020
     Public Declare Function GetDesktopWindow Lib "user32" () As Long

@@ -1,0 +1,24 @@
+#!/bin/bash
+# Builds everything (the PLC stand-in jar, the help files, the stand-in libraries, the program and its tests);
+# with "test", runs the tests under Mono in a virtual X display.
+set -euo pipefail
+cd "$(dirname "$0")"
+ROOT=$PWD
+
+bash stubs/plc/build.sh
+[ -f src/Help/build.sh ] && bash src/Help/build.sh
+dotnet build tests/ZenneLio.Tests.vbproj -nologo -v q -clp:ErrorsOnly
+
+[ "${1:-}" = test ] || exit 0
+source stubs/bin/environment.sh
+XVFB=""
+if [ -z "${DISPLAY:-}" ]; then
+    Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 & XVFB=$!
+    export DISPLAY=:97
+    sleep 1
+fi
+trap '[ -n "$XVFB" ] && kill $XVFB' EXIT
+cd tests/bin/Debug/net48
+# The runner sits beside the tests, so that Application.StartupPath is the folder that holds the program's data files.
+cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* .
+setarch "$(uname -m)" --uname-2.6 mono xunit.console.exe ZenneLio.Tests.dll -parallel none -noshadow -noappdomain

@@ -1,0 +1,201 @@
+Partial Public Class AnaSayfa
+    Inherits System.Windows.Forms.Form
+
+#Region "Kutu çizimi"
+
+    ''' <summary>
+    ''' Starts the offline image of a box instruction, laid out as the box siblings (SHL_B, TSERVER,
+    ''' MC_INIT) draw it: a 150-pixel-wide bitmap of the cell height filled with renk_duvar, the
+    ''' left rail in column 0, the selection frame, the rung at y 36/37 into and out of the box,
+    ''' the double frame from y 5 down to 6 + kutu_boyu (the height the *_status twin gives its
+    ''' frame) and the name in the title line. The bitmap becomes the cell value at once, so the
+    ''' caller draws its operands on the returned Graphics with GirişYaz, ÇıkışYaz and SabitYaz.
+    ''' </summary>
+    Private Function KutuBaşla(ByVal DtCell As DataGridViewCell, ByVal Ad As String, ByVal kutu_boyu As Integer, Optional ByVal ad_font As Single = 10, Optional ByVal ad_x As Integer = 43) As Graphics
+        Dim h As Integer = DtCell.Size.Height
+        If GridStil <> 0 Then h = h - 1
+
+        Dim resim As New Bitmap(150, h)
+        Dim g As Graphics = Graphics.FromImage(resim)
+
+        g.FillRectangle(New SolidBrush(renk_duvar), New Rectangle(0, 0, 150, h))
+        If col = 0 Then
+            g.DrawLine(reload_pen, 0, 0, 0, h - 1)
+            g.DrawLine(reload_pen, 1, 0, 1, h - 1)
+        End If
+        If DataGridView4.SelectedCells.Count = 1 Then
+            If CType(renk_duvar, Color) = Color.FromArgb(200, 255, 255) Then g.DrawRectangle(Pens.Black, 0, 0, 149, h - 1)
+        End If
+
+        g.DrawLine(reload_pen, 0, 36, 40, 36)
+        g.DrawLine(reload_pen, 0, 37, 40, 37)
+        g.DrawLine(reload_pen, 112, 36, 149, 36)
+        g.DrawLine(reload_pen, 112, 37, 149, 37)
+
+        g.DrawRectangle(reload_pen, 40, 5, 71, kutu_boyu + 1)
+        g.DrawRectangle(reload_pen, 41, 6, 69, kutu_boyu - 1)
+        g.DrawString(Ad, New Font("Arial", ad_font), New SolidBrush(reload_color), ad_x, 6)
+
+        ' The link to the row below runs down the right edge from just under the rung.
+        If updown = 2 Then
+            g.DrawLine(reload_pen, 148, 38, 148, h - 1)
+            g.DrawLine(reload_pen, 149, 38, 149, h - 1)
+        End If
+
+        DtCell.Value = resim
+        Return g
+    End Function
+
+    ''' <summary>
+    ''' An input operand: its symbol or address inside the box at x 41, its grey caption left of
+    ''' the box. An empty tag becomes "???" in the field itself, as in the siblings.
+    ''' </summary>
+    Private Sub GirişYaz(ByVal g As Graphics, ByVal etiket As String, ByRef tag As String, ByVal y As Integer)
+        If tag = "" Then tag = "???"
+        g.DrawString(SymbolOrAddress(tag), New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, y)
+        g.DrawString(etiket, New Font("Arial", 8), New SolidBrush(Color.Gray), 0, y)
+    End Sub
+
+    ''' <summary>
+    ''' An output operand: its symbol or address right-aligned to end at the box edge (x 112,
+    ''' measured through Label_en), its grey caption right of the box at x 111.
+    ''' </summary>
+    Private Sub ÇıkışYaz(ByVal g As Graphics, ByVal etiket As String, ByRef tag As String, ByVal y As Integer)
+        If tag = "" Then tag = "???"
+        Dim yazi As String = SymbolOrAddress(tag)
+        Label_en.Text = yazi
+        g.DrawString(yazi, New Font("Arial", 8), New SolidBrush(Renk_yazı), 112 - Label_en.Width, y)
+        g.DrawString(etiket, New Font("Arial", 8), New SolidBrush(Color.Gray), 111, y)
+    End Sub
+
+    ''' <summary>
+    ''' A constant operand that the compiler stores raw (axis number, file ID): drawn as typed in
+    ''' crimson at x 41, with its grey caption left of the box, as the *_status twins draw it.
+    ''' </summary>
+    Private Sub SabitYaz(ByVal g As Graphics, ByVal etiket As String, ByVal tag As String, ByVal y As Integer)
+        g.DrawString(tag, New Font("Arial", 8), New SolidBrush(Color.Crimson), 41, y)
+        g.DrawString(etiket, New Font("Arial", 8), New SolidBrush(Color.Gray), 0, y)
+    End Sub
+
+    ''' <summary>
+    ''' A numeric IP operand is shown dotted, most significant byte first (3232235777 becomes
+    ''' 192.168.1.1), written back into the field as TCLIENT and URCV do.
+    ''' </summary>
+    Private Sub IpNoktalı(ByRef tag As String)
+        If IsNumeric(tag) Then
+            Dim ip As Byte() = BitConverter.GetBytes(CUInt(tag))
+            tag = ip(3) & "." & ip(2) & "." & ip(1) & "." & ip(0)
+        End If
+    End Sub
+
+#End Region
+
+#Region "Kaydırma ve döndürme"
+
+    ''' <summary>
+    ''' Shift and rotate boxes, laid out as SHL_B: Input and Count in, Output above the rung.
+    ''' </summary>
+    Private Sub KaydırmaKutusu(ByVal DtCell As DataGridViewCell, ByVal Ad As String)
+        Dim g As Graphics = KutuBaşla(DtCell, Ad, 60)
+        GirişYaz(g, "Input", tag_1, 38)
+        GirişYaz(g, "Count", tag_2, 51)
+        ÇıkışYaz(g, "Output", tag_3, 22)
+    End Sub
+
+    Private Sub SHL_W(ByVal DtCell As DataGridViewCell)
+        KaydırmaKutusu(DtCell, "SHL_W")
+    End Sub
+
+    Private Sub SHL_D(ByVal DtCell As DataGridViewCell)
+        KaydırmaKutusu(DtCell, "SHL_D")
+    End Sub
+
+    Private Sub ROR_B(ByVal DtCell As DataGridViewCell)
+        KaydırmaKutusu(DtCell, "ROR_B")
+    End Sub
+
+    Private Sub ROR_W(ByVal DtCell As DataGridViewCell)
+        KaydırmaKutusu(DtCell, "ROR_W")
+    End Sub
+
+    Private Sub ROR_D(ByVal DtCell As DataGridViewCell)
+        KaydırmaKutusu(DtCell, "ROR_D")
+    End Sub
+
+    Private Sub ROL_B(ByVal DtCell As DataGridViewCell)
+        KaydırmaKutusu(DtCell, "ROL_B")
+    End Sub
+
+    Private Sub ROL_W(ByVal DtCell As DataGridViewCell)
+        KaydırmaKutusu(DtCell, "ROL_W")
+    End Sub
+
+    Private Sub ROL_D(ByVal DtCell As DataGridViewCell)
+        KaydırmaKutusu(DtCell, "ROL_D")
+    End Sub
+
+#End Region
+
+#Region "Dönüşüm"
+
+    ''' <summary>
+    ''' Conversion boxes, laid out as UI_BCD and Convert_1_status: Input below the rung, Output on
+    ''' it.
+    ''' </summary>
+    Private Sub DönüşümKutusu(ByVal DtCell As DataGridViewCell, ByVal Ad As String)
+        Dim g As Graphics = KutuBaşla(DtCell, Ad, 60)
+        GirişYaz(g, "Input", tag_1, 48)
+        ÇıkışYaz(g, "Output", tag_2, 37)
+    End Sub
+
+    Private Sub Uınt_float(ByVal DtCell As DataGridViewCell)
+        DönüşümKutusu(DtCell, "UI_F")
+    End Sub
+
+    Private Sub float_Uınt(ByVal DtCell As DataGridViewCell)
+        DönüşümKutusu(DtCell, "F_UI")
+    End Sub
+
+    Private Sub Sınt_float(ByVal DtCell As DataGridViewCell)
+        DönüşümKutusu(DtCell, "SI_F")
+    End Sub
+
+    Private Sub float_Sınt(ByVal DtCell As DataGridViewCell)
+        DönüşümKutusu(DtCell, "F_SI")
+    End Sub
+
+    Private Sub BCD_UI(ByVal DtCell As DataGridViewCell)
+        DönüşümKutusu(DtCell, "BCD_UI")
+    End Sub
+
+#End Region
+
+#Region "Zamanlayıcılar"
+
+    ''' <summary>
+    ''' Timer boxes as TON_status draws them: the timer number as typed in crimson beside the name
+    ''' (as ctu shows its counter number), T.Msec in, Value out.
+    ''' </summary>
+    Private Sub ZamanlayıcıKutusu(ByVal DtCell As DataGridViewCell, ByVal Ad As String)
+        Dim g As Graphics = KutuBaşla(DtCell, Ad, 60)
+        g.DrawString(tag_1, New Font("Arial", 10), New SolidBrush(Color.Crimson), 75, 6)
+        g.DrawString("Tmr.No", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 6)
+        GirişYaz(g, "T.Msec", tag_2, 48)
+        ÇıkışYaz(g, "Value", tag_3, 37)
+    End Sub
+
+    Private Sub ton(ByVal DtCell As DataGridViewCell)
+        ZamanlayıcıKutusu(DtCell, "TON")
+    End Sub
+
+    Private Sub tof(ByVal DtCell As DataGridViewCell)
+        ZamanlayıcıKutusu(DtCell, "TOF")
+    End Sub
+
+    Private Sub TP(ByVal DtCell As DataGridViewCell)
+        ZamanlayıcıKutusu(DtCell, "TP")
+    End Sub
+
+#End Region
+
+End Class
