@@ -6,7 +6,7 @@ cd "$(dirname "$0")"
 ROOT=$PWD
 
 bash stubs/plc/build.sh
-[ -f src/Help/build.sh ] && bash src/Help/build.sh
+bash src/Help/build.sh >/dev/null 2>&1
 dotnet build tests/ZenneLio.Tests.vbproj -nologo -v q -clp:ErrorsOnly
 
 [ "${1:-}" = test ] || exit 0
@@ -18,6 +18,7 @@ if [ -z "${DISPLAY:-}" ]; then
     sleep 1
 fi
 trap '[ -n "$XVFB" ] && kill $XVFB' EXIT
+stubs/bin/image-links.sh tests/bin/Debug/net48
 cd tests/bin/Debug/net48
 # The runner sits beside the tests, so that Application.StartupPath is the folder that holds the program's data files.
 cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* .

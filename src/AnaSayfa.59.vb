@@ -377,6 +377,8 @@ Partial Public Class AnaSayfa
         Dim CpuShifrine As String
         ' Cancelling the CPU dialog leaves the open project untouched.
         If CpuSelectDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+            ' Mono drops a closed dialog's handles, and the tree's selection with them, until a handle is made again.
+            Dim treeHandle = CpuSelectDialog.Hard_TreeView.Handle
             CpuShifrine = CpuSelectDialog.Hard_TreeView.SelectedNode.Text
         Else
             Exit Sub

@@ -42,7 +42,7 @@ Partial Public Class AnaSayfa
             End If
             If cevap(13) <> 0 Then
                 For i As Integer = 0 To 7
-                    If cevap(14 + i) > 0 AndAlso (pas.Length <= i OrElse cevap(14 + i) <> Asc(pas.Chars(i))) Then
+                    If cevap(14 + i) > 0 AndAlso (Len(pas) <= i OrElse cevap(14 + i) <> Asc(Mid(pas, i + 1, 1))) Then
                         MessageBox.Show(mesaj(37), mesaj(38))
                         Exit Sub
                     End If
@@ -80,11 +80,11 @@ Partial Public Class AnaSayfa
                     If ArmIstek(akis, writebuffer, 8) Is Nothing Then Exit Sub
                 Next
             Next
-            akis.Close()
-            tcpClient.Close()
             sonuclar(0) = True
         Catch hata As Exception
             MsgBox(hata.Message)
+        Finally
+            tcpClient.Close()
         End Try
     End Sub
 

@@ -5,44 +5,24 @@ Partial Public Class AnaSayfa
 
     ''' <summary>
     ''' Starts the offline image of a box instruction, laid out as the box siblings (SHL_B, TSERVER,
-    ''' MC_INIT) draw it: a 150-pixel-wide bitmap of the cell height filled with renk_duvar, the
-    ''' left rail in column 0, the selection frame, the rung at y 36/37 into and out of the box,
-    ''' the double frame from y 5 down to 6 + kutu_boyu (the height the *_status twin gives its
-    ''' frame) and the name in the title line. The bitmap becomes the cell value at once, so the
-    ''' caller draws its operands on the returned Graphics with GirişYaz, ÇıkışYaz and SabitYaz.
+    ''' MC_INIT) draw it: the cell from HücreBaşla, the rung into the box (x 0 to 40) and out of it
+    ''' (x 112 to 149), the double frame from y 5 down to 6 + kutu_boyu (the height the *_status
+    ''' twin gives its frame), the name in the title line and, for updown 2, the link down the
+    ''' right edge from just under the rung. The caller draws its operands on the returned Graphics
+    ''' with GirişYaz, ÇıkışYaz and SabitYaz.
     ''' </summary>
     Private Function KutuBaşla(ByVal DtCell As DataGridViewCell, ByVal Ad As String, ByVal kutu_boyu As Integer, Optional ByVal ad_font As Single = 10, Optional ByVal ad_x As Integer = 43) As Graphics
-        Dim h As Integer = DtCell.Size.Height
-        If GridStil <> 0 Then h = h - 1
-
-        Dim resim As New Bitmap(150, h)
-        Dim g As Graphics = Graphics.FromImage(resim)
-
-        g.FillRectangle(New SolidBrush(renk_duvar), New Rectangle(0, 0, 150, h))
-        If col = 0 Then
-            g.DrawLine(reload_pen, 0, 0, 0, h - 1)
-            g.DrawLine(reload_pen, 1, 0, 1, h - 1)
-        End If
-        If DataGridView4.SelectedCells.Count = 1 Then
-            If CType(renk_duvar, Color) = Color.FromArgb(200, 255, 255) Then g.DrawRectangle(Pens.Black, 0, 0, 149, h - 1)
-        End If
-
-        g.DrawLine(reload_pen, 0, 36, 40, 36)
-        g.DrawLine(reload_pen, 0, 37, 40, 37)
-        g.DrawLine(reload_pen, 112, 36, 149, 36)
-        g.DrawLine(reload_pen, 112, 37, 149, 37)
-
+        Dim g As Graphics = HücreBaşla(DtCell)
+        Dim h As Integer = g.VisibleClipBounds.Height
+        Hat(g, 0, 40)
+        Hat(g, 112, 149)
         g.DrawRectangle(reload_pen, 40, 5, 71, kutu_boyu + 1)
         g.DrawRectangle(reload_pen, 41, 6, 69, kutu_boyu - 1)
         g.DrawString(Ad, New Font("Arial", ad_font), New SolidBrush(reload_color), ad_x, 6)
-
-        ' The link to the row below runs down the right edge from just under the rung.
         If updown = 2 Then
             g.DrawLine(reload_pen, 148, 38, 148, h - 1)
             g.DrawLine(reload_pen, 149, 38, 149, h - 1)
         End If
-
-        DtCell.Value = resim
         Return g
     End Function
 

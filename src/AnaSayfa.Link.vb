@@ -169,8 +169,8 @@ Partial Public Class AnaSayfa
     ''' The online pump, every 25 ms. Serial: replies are collected until a quiet tick, then decoded
     ''' and the next frame is sent; a frame unanswered for TimeOut is followed by the next one, and
     ''' four TimeOuts without any reply end the session. TCP: each exchange runs in TcpRead; when it
-    ''' has finished, the reply is decoded and the next exchange is started. A failed identify
-    ''' (type, version, password, memory) also ends the session.
+    ''' has finished, the reply is decoded and the next exchange is started; five failed exchanges
+    ''' in a row end the session. A failed identify (type, version, password, memory) ends it too.
     ''' </summary>
     Private Sub Poke_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Poke.Tick
         Dim ilk As Boolean
@@ -179,7 +179,10 @@ Partial Public Class AnaSayfa
         Poke.Enabled = False
         Try
             If rtu_or_tcp = False Then
-                Dim ar As String = SerialPort1.ReadExisting
+                ' Mono's ReadExisting waits for data when none is there, so it is asked only for bytes
+                ' already received.
+                Dim ar As String = ""
+                If SerialPort1.BytesToRead > 0 Then ar = SerialPort1.ReadExisting
                 If ar <> "" Then
                     rcv_str &= ar
                 ElseIf rcv_str <> "" Then
@@ -196,6 +199,7 @@ Partial Public Class AnaSayfa
                     Dim adim As Integer = Math.Max(TimeOut \ Poke.Interval, 1)
                     If timeout_say >= adim * 4 Then
                         Status_Of.PerformClick()
+                        MsgBox(mesaj(229))
                     ElseIf timeout_say Mod adim = 0 Then
                         ConStatus_Green.Visible = False
                         ConStatus_Yellow.Visible = True
@@ -212,6 +216,7 @@ Partial Public Class AnaSayfa
                         TCP_Gonder(False)
                     Case 2
                         Status_Of.PerformClick()
+                        MsgBox(mesaj(229))
                         Exit Sub
                     Case 3
                         TCP_Gonder(False)

@@ -548,7 +548,7 @@ Partial Public Class PlcHardDialog
                     Exit Sub
                 End If
                 For i As Integer = 0 To dosyalar.Length - 1
-                    Dim gsplit As String() = Split(dosyalar(i), "\")
+                    Dim gsplit As String() = Split(dosyalar(i), IO.Path.DirectorySeparatorChar)
                     ' A name over 20 characters would overrun its 32-byte record. The character
                     ' check below lets through only ASCII, so the UTF-8 name written later has as
                     ' many bytes as characters.
@@ -587,7 +587,7 @@ Partial Public Class PlcHardDialog
                 Dim infoloc As Integer = 0
                 For i As Integer = 0 To dosyalar.Length - 1
                     'Atf olustur
-                    Dim gsplit As String() = Split(dosyalar(i), "\")
+                    Dim gsplit As String() = Split(dosyalar(i), IO.Path.DirectorySeparatorChar)
                     ' The register starts at all ones. The stored value is the register after the
                     ' last name byte, with no final inversion.
                     Dim crc As UInt32 = &HFFFFFFFFUI

@@ -27,7 +27,7 @@ Partial Public Class PlcHardDialog
             sonuc = 0
             tcpClient.ReceiveTimeout = timeout
             tcpClient.SendTimeout = timeout
-            Dim tID As Integer = 0, ara As String = Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(PlcAdres) & Chr(&H32)
+            Dim tID As Integer = 0, ara As String = Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(AnaSayfa.PlcAdres) & Chr(&H32)
             Dim dongu As Integer = 0
 cont_baglanti:
             Dim reqData As Byte() = System.Text.Encoding.Default.GetBytes(ara)
@@ -47,14 +47,14 @@ cont_baglanti:
 
             If dongu = 0 Then
                 If bayt < 26 Then GoTo cik2
-                If Buffer(11) <> plc_tip Then
-                    MsgBox(mesaj(35))
+                If Buffer(11) <> AnaSayfa.plc_tip Then
+                    Sor(AnaSayfa.mesaj(35))
                     GoTo cik
-                ElseIf Buffer(12) > plc_ver Then
-                    MsgBox(mesaj(36))
+                ElseIf Buffer(12) > AnaSayfa.plc_ver Then
+                    Sor(AnaSayfa.mesaj(36))
                     GoTo cik
-                ElseIf Buffer(12) < plc_ver Then
-                    MsgBox(mesaj(246))
+                ElseIf Buffer(12) < AnaSayfa.plc_ver Then
+                    Sor(AnaSayfa.mesaj(246))
                     GoTo cik
                 ElseIf Buffer(13) <> 0 Then
                     Try
@@ -68,18 +68,18 @@ cont_baglanti:
                         If Buffer(21) > 0 AndAlso Buffer(21) <> Asc(Mid(pas, 8, 1)) Then GoTo sifre_hatali
                         GoTo cik3
 sifre_hatali:
-                        MessageBox.Show(mesaj(37), mesaj(38))
+                        Sor(AnaSayfa.mesaj(37), MsgBoxStyle.OkOnly, AnaSayfa.mesaj(38))
                         GoTo cik
                     Catch ex As Exception
-                        MessageBox.Show(mesaj(37), mesaj(38))
+                        Sor(AnaSayfa.mesaj(37), MsgBoxStyle.OkOnly, AnaSayfa.mesaj(38))
                         GoTo cik
                     End Try
 cik3:
                 End If
 
                 If Buffer(22) <> 0 Then
-                    If MsgBox(mesaj(39), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                        ara = Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(PlcAdres)
+                    If Sor(AnaSayfa.mesaj(39), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                        ara = Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(AnaSayfa.PlcAdres)
                         ara &= Chr(&H35) & Chr(&H3)
                         dongu = 1
                         GoTo cont_baglanti
@@ -90,8 +90,8 @@ cik3:
             Else
                 If Buffer(8) <> 3 Then 'Eger plc kilidi kullanimda ise
                     If dongu >= 3 Then GoTo cik
-                    If MsgBox(mesaj(39), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                        ara = Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(PlcAdres)
+                    If Sor(AnaSayfa.mesaj(39), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                        ara = Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(AnaSayfa.PlcAdres)
                         ara &= Chr(&H35) & Chr(&H3)
                         dongu += 1
                         GoTo cont_baglanti
@@ -110,7 +110,7 @@ cik3:
             Dim offset As Integer = 134479872, sayac As Integer = 0, writebuffer As Byte()
             Dim offsetByte As Byte()
             writebuffer = New Byte(12) {}
-            writebuffer(6) = PlcAdres
+            writebuffer(6) = AnaSayfa.PlcAdres
             writebuffer(7) = &H51
 baslangic:
             If tID >= 255 Then
@@ -172,8 +172,8 @@ gonder:
                 GoTo baslangic
             End If
 
-            If MsgBox(mesaj(33), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                ara = Chr(tID) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(PlcAdres)
+            If Sor(AnaSayfa.mesaj(33), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                ara = Chr(tID) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(&H0) & Chr(AnaSayfa.PlcAdres)
                 ara &= Chr(&H35) & Chr(&H1)
                 dongu = 4
             Else
@@ -210,7 +210,7 @@ cik2:
                 End If
             End If
         Catch hata As Exception
-            MsgBox(hata.Message)
+            Sor(hata.Message)
         End Try
 cik:
         sonuclar.Add(False)
@@ -219,17 +219,17 @@ cik:
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         WebPageLoad.MeClose()
-        If e.Result(0) = False Then MsgBox(mesaj(229))
+        If e.Result(0) = False Then MsgBox(AnaSayfa.mesaj(229))
     End Sub
 
     Private Sub ClearWebPageButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearWebPageButton.Click
-        If rtu_or_tcp = False Then MsgBox(mesaj(228)) : Exit Sub
+        If AnaSayfa.rtu_or_tcp = False Then MsgBox(AnaSayfa.mesaj(228)) : Exit Sub
         Dim args As New ArrayList
-        args.Add(IpAdr)
-        args.Add(TcpPort)
-        args.Add(TimeOut)
-        args.Add(PlcPassword)
-        args.Add(PlcAdres)
+        args.Add(AnaSayfa.IpAdr)
+        args.Add(AnaSayfa.TcpPort)
+        args.Add(AnaSayfa.TimeOut)
+        args.Add(AnaSayfa.PlcPassword)
+        args.Add(AnaSayfa.PlcAdres)
         BackgroundWorker2.RunWorkerAsync(args)
         WebPageLoad.ShowDialog()
     End Sub

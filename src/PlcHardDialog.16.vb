@@ -61,15 +61,15 @@ login_relogin:
                     GoTo ip_try
                 End If
                 If receiveBytes(11) <> AnaSayfa.plc_tip Then
-                    MsgBox(AnaSayfa.mesaj(35))
+                    Sor(AnaSayfa.mesaj(35))
                     GoTo ip_exit
                 End If
 
                 If receiveBytes(12) > AnaSayfa.plc_ver Then
-                    MsgBox(AnaSayfa.mesaj(36))
+                    Sor(AnaSayfa.mesaj(36))
                     GoTo ip_exit
                 ElseIf receiveBytes(12) < AnaSayfa.plc_ver Then
-                    MsgBox(AnaSayfa.mesaj(246))
+                    Sor(AnaSayfa.mesaj(246))
                     GoTo ip_exit
                 End If
 
@@ -117,17 +117,17 @@ login_relogin:
                         End If
                         GoTo pass_correct
 pass_error:
-                        MessageBox.Show(AnaSayfa.mesaj(37), AnaSayfa.mesaj(38))
+                        Sor(AnaSayfa.mesaj(37), MsgBoxStyle.OkOnly, AnaSayfa.mesaj(38))
                         GoTo ip_exit
                     Catch ex As Exception
-                        MessageBox.Show(AnaSayfa.mesaj(37), AnaSayfa.mesaj(38))
+                        Sor(AnaSayfa.mesaj(37), MsgBoxStyle.OkOnly, AnaSayfa.mesaj(38))
                         GoTo ip_exit
                     End Try
 pass_correct:
                 End If
 
                 If receiveBytes(22) <> 0 Then
-                    If MsgBox(AnaSayfa.mesaj(39), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                    If Sor(AnaSayfa.mesaj(39), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
                         strmsg = Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(AnaSayfa.PlcAdres)
                         strmsg &= Chr(53) & Chr(3)
@@ -145,7 +145,7 @@ pass_correct:
                         GoTo ip_exit
                     End If
 
-                    If MsgBox(AnaSayfa.mesaj(39), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                    If Sor(AnaSayfa.mesaj(39), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
                         strmsg = Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(AnaSayfa.PlcAdres)
                         strmsg &= Chr(53) & Chr(3)

@@ -88,16 +88,16 @@ is_seq0:
             If (readByte = 0) Then
                 If (numberOfBytesRead < 26) Then GoTo tcpok_error
                 If (receiveByte(11) <> AnaSayfa.plc_tip) Then
-                    MsgBox(AnaSayfa.mesaj(35))
+                    Sor(AnaSayfa.mesaj(35))
                     Exit Try
                 End If
                 If (receiveByte(12) > AnaSayfa.plc_ver) Then
-                    MsgBox(AnaSayfa.mesaj(36))
+                    Sor(AnaSayfa.mesaj(36))
                     Exit Try
                 End If
                 'versiyonlar aynı değil ise hata
                 If (receiveByte(12) < AnaSayfa.plc_ver) Then
-                    MsgBox(AnaSayfa.mesaj(246))
+                    Sor(AnaSayfa.mesaj(246))
                     Exit Try
                 End If
 
@@ -113,10 +113,10 @@ is_seq0:
                         If (receiveByte(21) > 0 AndAlso (receiveByte(21) <> Asc(Mid(digitRevizyon, 8, 1)))) Then GoTo digitHataVar
                         GoTo digitCommOK
 digitHataVar:
-                        MessageBox.Show(AnaSayfa.mesaj(37), AnaSayfa.mesaj(38))
+                        Sor(AnaSayfa.mesaj(37), MsgBoxStyle.OkOnly, AnaSayfa.mesaj(38))
                         GoTo baglantiYok
                     Catch ex As Exception
-                        MessageBox.Show(AnaSayfa.mesaj(37), AnaSayfa.mesaj(38))
+                        Sor(AnaSayfa.mesaj(37), MsgBoxStyle.OkOnly, AnaSayfa.mesaj(38))
                         GoTo baglantiYok
                     End Try
                 End If

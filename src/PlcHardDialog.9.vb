@@ -689,8 +689,8 @@ Partial Public Class PlcHardDialog
                 FilterCombo7.SelectedIndex = tcombo2
                 FilterCombo8.SelectedIndex = tcombo1
             ' These use the same channel fields 7–12 as the four-channel input module, plus an
-            ' output area with the count in field 4 and the start in field 6. Rows 1–4 keep the
-            ' visibility they already have; only rows 5–8 are hidden here.
+            ' output area with the count in field 4 and the start in field 6. Rows 1–4 are
+            ' shown and rows 5–8 hidden.
             Case "4 AI 16 Bits 2 AQ 12 Bits (SM-60402-00)", _
                 "4 AI 16 Bits 2 AQ 16 Bits (SM-60402-20)"
                 Dim tcombo1 As Integer
@@ -700,6 +700,11 @@ Partial Public Class PlcHardDialog
 
                 NumericUpDown8.Visible = True
                 NumericUpDown7.Visible = True
+
+                For Each Satir As Control In {TypeCombo1, TypeCombo2, TypeCombo3, TypeCombo4, GainCombo1, GainCombo2, GainCombo3, GainCombo4, FilterCombo1, FilterCombo2, FilterCombo3, FilterCombo4,
+                                              TypeLabel1, TypeLabel2, TypeLabel3, TypeLabel4, GainLabel1, GainLabel2, GainLabel3, GainLabel4, FilterLabel1, FilterLabel2, FilterLabel3, FilterLabel4}
+                    Satir.Visible = True
+                Next
 
                 TypeCombo5.Visible = False
                 TypeCombo6.Visible = False

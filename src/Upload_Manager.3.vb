@@ -15,15 +15,15 @@ Partial Public Class Upload_Manager
             ReDim value_byte(3)
             If Tcpilk = False Then
                 client = New TcpClient
-                Dim iar As IAsyncResult = client.BeginConnect(IpAdr, TcpPort, Nothing, Nothing)
-                Dim success As Boolean = iar.AsyncWaitHandle.WaitOne(TimeOut, True)
+                Dim iar As IAsyncResult = client.BeginConnect(AnaSayfa.IpAdr, AnaSayfa.TcpPort, Nothing, Nothing)
+                Dim success As Boolean = iar.AsyncWaitHandle.WaitOne(AnaSayfa.TimeOut, True)
                 If Not success Then Exit Try
                 If Not client.Connected Then Exit Try
-                client.ReceiveTimeout = TimeOut
-                client.SendTimeout = TimeOut
+                client.ReceiveTimeout = AnaSayfa.TimeOut
+                client.SendTimeout = AnaSayfa.TimeOut
                 stream = client.GetStream
-                stream.ReadTimeout = TimeOut
-                stream.WriteTimeout = TimeOut
+                stream.ReadTimeout = AnaSayfa.TimeOut
+                stream.WriteTimeout = AnaSayfa.TimeOut
                 Tcpilk = True
             End If
 
@@ -45,7 +45,7 @@ Partial Public Class Upload_Manager
             stream.Write(SendByte, 0, SendByte.Length)
             ReDim recByte(client.ReceiveBufferSize - 1)
             recByteLen = 0
-            sayi = TimeOut / 100
+            sayi = AnaSayfa.TimeOut / 100
             If sayi < 5 Then sayi = 5
             If sayi > 50 Then sayi = 50
             Do
@@ -88,11 +88,11 @@ Partial Public Class Upload_Manager
                         End If
                         Exit Try
 sifre_hata:
-                        MessageBox.Show(mesaj(50), mesaj(51))
+                        MessageBox.Show(AnaSayfa.mesaj(50), AnaSayfa.mesaj(51))
                         HataSayac = 4
                         GoTo hata
                     Catch ex As Exception
-                        MessageBox.Show(mesaj(50), mesaj(51))
+                        MessageBox.Show(AnaSayfa.mesaj(50), AnaSayfa.mesaj(51))
                         HataSayac = 4
                         GoTo hata
                     End Try
@@ -118,13 +118,13 @@ sifre_hata:
                                 value_byte(0) = recByte(j)
                                 j += 1
                                 val_value = BitConverter.ToUInt32(value_byte, 0)
-                                Up_Blok_Epr_Adr(i, 0) = val_value
+                                AnaSayfa.Up_Blok_Epr_Adr(i, 0) = val_value
                                 value_byte(2) = 0
                                 value_byte(1) = recByte(j)
                                 j += 1
                                 value_byte(0) = recByte(j)
                                 val_value = BitConverter.ToUInt32(value_byte, 0)
-                                Up_Blok_Epr_Adr(i, 1) = val_value
+                                AnaSayfa.Up_Blok_Epr_Adr(i, 1) = val_value
                                 i += 1
                             Next
                             Connect_Step += 1
@@ -189,7 +189,7 @@ hata:
         CheckBox2.BackColor = Button2.BackColor
         If CheckBox2.Checked = False Then
             If DataGridView2.RowCount < 1 And CheckBox1.Checked = False Then
-                MsgBox(mesaj(52))
+                MsgBox(AnaSayfa.mesaj(52))
                 Exit Sub
             End If
         End If
@@ -228,7 +228,7 @@ hata:
         End If
         Connect_Step_Alt = 0
         Poke_Timer_2.Enabled = True
-        TextBox1.Text = mesaj(53)
+        TextBox1.Text = AnaSayfa.mesaj(53)
         progresval = 0
         HataSayac = 0
         Tcpilk = False
@@ -256,9 +256,9 @@ hata:
         Dim AdresByte() As Byte
         Dim Len As UShort
         If mod_rtu_or_tcp = False Then
-            SendString = Chr(PlcAdres)
+            SendString = Chr(AnaSayfa.PlcAdres)
         Else
-            SendString = Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(PlcAdres)
+            SendString = Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(0) & Chr(AnaSayfa.PlcAdres)
         End If
         ReDim AdresByte(3)
         Select Case Connect_Step
@@ -272,8 +272,8 @@ hata:
                 AdresByte = BitConverter.GetBytes(i)
                 SendString = SendString & Chr(52) & Chr(AdresByte(2)) & Chr(AdresByte(1)) & Chr(AdresByte(0)) & Chr(Len)
             Case Else
-                i = Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 0)
-                Len = Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 1)
+                i = AnaSayfa.Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 0)
+                Len = AnaSayfa.Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 1)
                 If Len > 245 Then
                     i = i + (Connect_Step_Alt * 245)
                     Len = Len - (Connect_Step_Alt * 245)
@@ -334,13 +334,13 @@ hata:
                         value_byte(1) = recByte(3)
                         value_byte(0) = recByte(4)
                         i = BitConverter.ToUInt32(value_byte, 0)
-                        i = i - Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 0)
+                        i = i - AnaSayfa.Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 0)
                         i = i - 8976 'seri (PC) de eepromda 1 den baslıyor
                         For j = 6 To recByte.Length - 3
-                            Up_Blok_Epr_Data(upload_blok_no(Connect_Step - 1), i) = recByte(j)
+                            AnaSayfa.Up_Blok_Epr_Data(upload_blok_no(Connect_Step - 1), i) = recByte(j)
                             i += 1
                         Next
-                        If i >= Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 1) Then
+                        If i >= AnaSayfa.Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 1) Then
                             Connect_Step += 1
                             Connect_Step_Alt = 0
                         Else
@@ -352,7 +352,7 @@ hata:
             If Connect_Step > upload_blok_no.Length Then
 fin:
                 Poke_Timer_2.Enabled = False
-                TextBox1.Text = mesaj(54)
+                TextBox1.Text = AnaSayfa.mesaj(54)
                 Button3.Enabled = True
                 SerialPort1.Close()
                 ProgressBar1.Value = ProgressBar1.Maximum
@@ -383,15 +383,15 @@ fin:
             ReDim value_byte(3)
             If Tcpilk = False Then
                 client = New TcpClient
-                Dim iar As IAsyncResult = client.BeginConnect(IpAdr, TcpPort, Nothing, Nothing)
-                Dim success As Boolean = iar.AsyncWaitHandle.WaitOne(TimeOut, True)
+                Dim iar As IAsyncResult = client.BeginConnect(AnaSayfa.IpAdr, AnaSayfa.TcpPort, Nothing, Nothing)
+                Dim success As Boolean = iar.AsyncWaitHandle.WaitOne(AnaSayfa.TimeOut, True)
                 If Not success Then Exit Try
                 If Not client.Connected Then Exit Try
-                client.ReceiveTimeout = TimeOut
-                client.SendTimeout = TimeOut
+                client.ReceiveTimeout = AnaSayfa.TimeOut
+                client.SendTimeout = AnaSayfa.TimeOut
                 stream = client.GetStream
-                stream.ReadTimeout = TimeOut
-                stream.WriteTimeout = TimeOut
+                stream.ReadTimeout = AnaSayfa.TimeOut
+                stream.WriteTimeout = AnaSayfa.TimeOut
                 Tcpilk = True
             End If
 
@@ -413,7 +413,7 @@ fin:
             stream.Write(SendByte, 0, SendByte.Length)
             ReDim recByte(client.ReceiveBufferSize - 1)
             recByteLen = 0
-            sayi = TimeOut / 100
+            sayi = AnaSayfa.TimeOut / 100
             If sayi < 5 Then sayi = 5
             Do
                 recByteLen = recByteLen + stream.Read(recByte, 0, recByte.Length)
@@ -460,13 +460,13 @@ fin:
                             value_byte(1) = recByte(9)
                             value_byte(0) = recByte(10)
                             val_value = BitConverter.ToUInt32(value_byte, 0)
-                            val_value = val_value - Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 0)
+                            val_value = val_value - AnaSayfa.Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 0)
                             val_value = val_value - 8976 'seri (PC) de eepromda 1 den baslıyor
                             For j = 12 To recByteLen - 1
-                                Up_Blok_Epr_Data(upload_blok_no(Connect_Step - 1), val_value) = recByte(j)
+                                AnaSayfa.Up_Blok_Epr_Data(upload_blok_no(Connect_Step - 1), val_value) = recByte(j)
                                 val_value += 1
                             Next
-                            If val_value >= Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 1) Then
+                            If val_value >= AnaSayfa.Up_Blok_Epr_Adr(upload_blok_no(Connect_Step - 1), 1) Then
                                 Connect_Step += 1
                                 Connect_Step_Alt = 0
                             Else

@@ -89,7 +89,7 @@ Partial Public Class Upload_Manager
                 If (blokpcfind >= AnaSayfa.HardwareDtGrid.RowCount) Then
                     AnaSayfa.AddToolStripMenuItem3.PerformClick()
                 End If
-                For col = 0 To AnaSayfa.HardwareDtGrid.Columns.Count - 1
+                For col As Integer = 0 To AnaSayfa.HardwareDtGrid.Columns.Count - 1
                     ' The module goes into the first empty cell of its row. hrd_r and hrd_c must
                     ' be set before make_picture is called.
                     If (AnaSayfa.DataGridView10.Rows(blokpcfind).Cells(col).Value = "") Then

@@ -38,7 +38,7 @@ Partial Public Class Upload_Manager
         ''''''''''''''''   Instruction List     ''''''''''''''''''`
 
 
-        For net = 0 To 515
+        For net As Integer = 0 To 515
             ' Blocks with fewer than 4 data bytes are skipped.
             If AnaSayfa.Up_Blok_Epr_Adr(net, 1) < 4 Then Continue For
             name = AnaSayfa.Blok_Name_Yap(net)

@@ -39,8 +39,6 @@ Namespace Dundas.Charting.WinControl
                 ax.MajorGrid.IsVisible = True
             Next
             Controls.Add(plot)
-            ' The program handles MouseUp on the chart itself (right click opens its chart menu).
-            AddHandler plot.MouseUp, Sub(sender, e) OnMouseUp(e)
         End Sub
 
         Public ReadOnly Property ChartAreas As New ChartAreaCollection
@@ -83,7 +81,8 @@ Namespace Dundas.Charting.WinControl
                 Dim line As LineItem = pane.AddCurve(Series(i).Name, Series(i).Points.List, SeriesColors(i Mod SeriesColors.Length), SymbolType.None)
                 line.Line.Width = Series(i).BorderWidth
             Next
-            pane.XAxis.Type = If(Series.Count > 0 AndAlso Series(0).XValueType >= ChartValueTypes.DateTime, AxisType.Date, AxisType.Linear)
+            ' The X axis shows dates unless the first series says its X values are plain numbers.
+            pane.XAxis.Type = If(Series.Count = 0 OrElse Series(0).XValueType >= ChartValueTypes.DateTime, AxisType.Date, AxisType.Linear)
             If ChartAreas.Count > 0 Then
                 pane.Chart.Fill = New Fill(ChartAreas(0).BackColor)
                 pane.Chart.Border.Color = ChartAreas(0).BorderColor
@@ -102,7 +101,9 @@ Namespace Dundas.Charting.WinControl
             target.MajorGrid.Color = source.MajorGrid.LineColor
         End Sub
 
-        ' The ZedGraph control that draws the chart; it takes the chart's state before each paint.
+        ' The ZedGraph control that draws the chart; it takes the chart's state before each paint and
+        ' passes mouse-ups on to the chart, where the program handles them (right click opens its
+        ' chart menu).
         Private Class PlotControl
             Inherits ZedGraphControl
 
@@ -111,6 +112,11 @@ Namespace Dundas.Charting.WinControl
             Protected Overrides Sub OnPaint(e As PaintEventArgs)
                 Chart.Sync()
                 MyBase.OnPaint(e)
+            End Sub
+
+            Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+                MyBase.OnMouseUp(e)
+                Chart.OnMouseUp(e)
             End Sub
         End Class
 

@@ -26,24 +26,24 @@ Namespace Dundas.Charting.WinControl
     End Enum
 
     Public Enum ChartImageFormat
-        Png = 1
+        Png
     End Enum
 
     Public Enum GradientType
-        DiagonalLeft = 5
+        DiagonalLeft
     End Enum
 
     Public Enum ChartDashStyle
-        Solid = 5
+        Solid
     End Enum
 
     Public Enum BorderSkinStyle
-        Emboss = 1
+        Emboss
     End Enum
 
     Public Enum ChartColorPalette
-        Pastel = 9
-        SemiTransparent = 11
+        Pastel
+        SemiTransparent
     End Enum
 
     ''' <summary>A collection that tells its chart when it changes.</summary>

@@ -1,6 +1,6 @@
 ' Stand-in for the Dundas Gauge for WinForms library (Dundas.Gauges.WinControl), which can't be had
 ' here: the GaugeContainer control. It keeps the gauges ZenneLio sets up and draws each circular
-' gauge as a dial with its range and needle, and the pointer and indicator values as text.
+' gauge as a dial with its needle, and the pointer and indicator values and labels as text.
 Imports System.ComponentModel
 Imports System.Drawing.Drawing2D
 
@@ -31,11 +31,11 @@ Namespace Dundas.Gauges.WinControl
         Public Property TopImageHueColor As Color
         Public Property TopImageTransColor As Color
 
+        ' Nothing is held back while the designer sets the gauges up.
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-            Invalidate()
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
@@ -45,7 +45,7 @@ Namespace Dundas.Gauges.WinControl
             Using centred As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center},
                   text As New SolidBrush(ForeColor)
                 For Each gauge As CircularGauge In CircularGauges
-                    If gauge.Scales.Count > 0 Then DrawDial(g, gauge, centred, text)
+                    DrawDial(g, gauge, centred, text)
                 Next
                 For Each label As GaugeLabel In Labels
                     g.DrawString(label.Text, Font, text, Place(label.Parent, label.Location, label.Size), centred)
@@ -73,7 +73,6 @@ Namespace Dundas.Gauges.WinControl
             Using arc As New Pen(Color.DimGray, 2)
                 g.DrawArc(arc, pivot.X - radius, pivot.Y - radius, 2 * radius, 2 * radius, scale.StartAngle + 90, scale.SweepAngle)
             End Using
-            If gauge.Pointers.Count = 0 Then Return
             Dim pointer As CircularPointer = gauge.Pointers(0)
             Dim part As Double = If(scale.Maximum > 0, Math.Max(0, Math.Min(1, pointer.Value / scale.Maximum)), 0)
             Dim angle As Double = (scale.StartAngle + 90 + scale.SweepAngle * part) * Math.PI / 180

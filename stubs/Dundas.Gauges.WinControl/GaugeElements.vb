@@ -6,35 +6,35 @@ Imports System.Collections.ObjectModel
 Namespace Dundas.Gauges.WinControl
 
     Public Enum GradientType
-        None = 0
-        HorizontalCenter = 5
+        None
+        HorizontalCenter
     End Enum
 
     Public Enum BackFrameShape
-        None = 0
-        Round = 1
+        None
+        Round
     End Enum
 
     Public Enum BackFrameStyle
-        None = 0
-        Bevel = 2
+        None
+        Bevel
     End Enum
 
     Public Enum NeedleStyle
-        NeedleStyle4 = 3
+        NeedleStyle4
     End Enum
 
     Public Enum Placement
-        Inside = 0
-        Cross = 1
+        Inside
+        Cross
     End Enum
 
     Public Enum ResizeMode
-        None = 1
+        None
     End Enum
 
     Public Enum ShowSign
-        Negative = 1
+        Negative
     End Enum
 
     ''' <summary>A named part of a gauge; a change to what it shows repaints the container.</summary>
@@ -149,29 +149,9 @@ Namespace Dundas.Gauges.WinControl
     Public Class CircularRange
         Inherits GaugeItem
 
-        Private startV, endV As Double
-
         Public Property StartValue As Double
-            Get
-                Return startV
-            End Get
-            Set(value As Double)
-                startV = value
-                Redraw()
-            End Set
-        End Property
-
         Public Property EndValue As Double
-            Get
-                Return endV
-            End Get
-            Set(value As Double)
-                endV = value
-                Redraw()
-            End Set
-        End Property
-
-        Public Property FillColor As Color = Color.Lime
+        Public Property FillColor As Color
         Public Property FillGradientEndColor As Color
         Public Property BorderWidth As Integer
         Public Property DistanceFromScale As Single

@@ -1,0 +1,97 @@
+Imports System.Threading
+
+''' <summary>
+''' Starts the program once for all tests, as its users start it: My.Application runs on a thread of its own,
+''' shows SplashScreen1 and then the main form AnaSayfa. The tests run their steps on that thread through Ui,
+''' and answer the program's dialogs and message boxes as a user would.
+''' </summary>
+Public Module ProgramHost
+    Private uiThread As Thread
+    Private mainForm As ZenneLio.AnaSayfa
+
+    ''' <summary>The running main form; the first call starts the program and takes the new-project dialog.</summary>
+    Public Function Program() As ZenneLio.AnaSayfa
+        If mainForm Is Nothing Then
+            uiThread = New Thread(Sub() ZenneLio.My.MyProject.Application.Run(New String() {}))
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.IsBackground = True
+            uiThread.Start()
+            ' At the first start the program asks for the CPU of a new project.
+            Dim cpu = WaitFor(Of ZenneLio.CpuSelectDialog)(60)
+            NewProjectAnswer(cpu, "CPU 201 (SC-21410-00)")
+            Dim limit = Now.AddSeconds(60)
+            ' Form1_Load sets LoadComplate as its last step.
+            Dim loaded = GetType(ZenneLio.AnaSayfa).GetField("LoadComplate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Do While mainForm Is Nothing OrElse Not CBool(loaded.GetValue(mainForm))
+                mainForm = Application.OpenForms.OfType(Of ZenneLio.AnaSayfa)().FirstOrDefault()
+                If Now > limit Then Throw New TimeoutException("The main form did not come up.")
+                Thread.Sleep(100)
+            Loop
+            ' The what's-new window opens beside the main form at the first start of a version.
+            Dim teaching = Application.OpenForms.OfType(Of ZenneLio.Teaching)().FirstOrDefault()
+            If teaching IsNot Nothing Then Ui(Sub() teaching.Close())
+        End If
+        Return mainForm
+    End Function
+
+    ''' <summary>Chooses a CPU in the new-project dialog (CpuSelectDialog) and presses OK.</summary>
+    Public Sub NewProjectAnswer(dialog As ZenneLio.CpuSelectDialog, cpu As String)
+        Ui(Sub()
+               dialog.Hard_TreeView.SelectedNode = FindNode(dialog.Hard_TreeView.Nodes, cpu)
+               dialog.OK_Button.PerformClick()
+           End Sub, dialog)
+    End Sub
+
+    Public Function FindNode(nodes As TreeNodeCollection, text As String) As TreeNode
+        For Each n As TreeNode In nodes
+            If n.Text = text Then Return n
+            Dim found = FindNode(n.Nodes, text)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Runs a step on the program's thread and waits for it.</summary>
+    Public Sub Ui(action As Action, Optional control As Control = Nothing)
+        Call If(control, mainForm).Invoke(action)
+    End Sub
+
+    Public Function Ui(Of T)(f As Func(Of T), Optional control As Control = Nothing) As T
+        Return CType(If(control, mainForm).Invoke(f), T)
+    End Function
+
+    ''' <summary>Starts a step that opens a modal dialog; the test answers the dialog, then waits with EndInvoke.</summary>
+    Public Function Begin(action As Action) As IAsyncResult
+        Return mainForm.BeginInvoke(action)
+    End Function
+
+    ''' <summary>Waits until a form of the type is open and shown.</summary>
+    Public Function WaitFor(Of T As Form)(Optional seconds As Integer = 20) As T
+        Dim limit = Now.AddSeconds(seconds)
+        Do
+            Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+            If f IsNot Nothing AndAlso f.IsHandleCreated AndAlso f.Visible Then Return f
+            If Now > limit Then Throw New TimeoutException(GetType(T).Name & " did not open.")
+            Thread.Sleep(50)
+        Loop
+    End Function
+
+    ''' <summary>Waits for a message box, answers it with the button and returns its text.</summary>
+    Public Function Answer(Optional button As DialogResult = DialogResult.OK, Optional seconds As Integer = 20) As String
+        Dim limit = Now.AddSeconds(seconds)
+        Do
+            For Each f As Form In Application.OpenForms
+                If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                    Dim text = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                    Ui(Sub()
+                           f.DialogResult = button
+                           f.Close()
+                       End Sub, f)
+                    Return text
+                End If
+            Next
+            If Now > limit Then Throw New TimeoutException("No message box opened.")
+            Thread.Sleep(50)
+        Loop
+    End Function
+End Module
