@@ -285,8 +285,9 @@ Partial Public Class AnaSayfa
     ''' line arrives at all, the state stays 1.
     ''' </summary>
     Public Sub DataEventForCmd(ByVal sender As Object, ByVal e As DataReceivedEventArgs)
-        If JavaTestStart = 1 Then
-            If Not e.Data.StartsWith("java") Then
+        ' e.Data is Nothing at the end of a stream; Oracle's Java says "java version", OpenJDK "openjdk version".
+        If JavaTestStart = 1 And e.Data IsNot Nothing Then
+            If Not (e.Data.StartsWith("java") Or e.Data.StartsWith("openjdk")) Then
                 JavaTestStart = 3 'Programda Java komutu yok
             Else
                 JavaTestStart = 2 'Programda Java komutu var

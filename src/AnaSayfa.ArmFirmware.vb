@@ -13,7 +13,9 @@ Partial Public Class AnaSayfa
     ''' {IP, port, timeout, password, address, firmware bytes, loader bytes}. Logs in with 0x32
     ''' (CPU type and password as in the other flash jobs; the version is what is being updated),
     ''' stops a running PLC with 0x35 03, then writes the loader and the firmware with 0x51 in
-    ''' 244-byte pieces. e.Result = {True} or {False}.
+    ''' 244-byte pieces. e.Result = {done, message, title}: RunWorkerCompleted shows the message once
+    ''' the wait box is closed (a box opened by this thread before WebPageLoad.ShowDialog is disabled
+    ''' by it under Mono); the STOP question is asked on the form's own thread for the same reason.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim ip As String = e.Argument(0)
@@ -21,8 +23,7 @@ Partial Public Class AnaSayfa
         Dim zaman As Integer = e.Argument(2)
         Dim pas As String = e.Argument(3)
         Dim adres As Byte = e.Argument(4)
-        Dim sonuclar As New ArrayList
-        sonuclar.Add(False)
+        Dim sonuclar As New ArrayList From {False, mesaj(229), Nothing}
         e.Result = sonuclar
         Dim tcpClient As New System.Net.Sockets.TcpClient
         Try
@@ -37,19 +38,23 @@ Partial Public Class AnaSayfa
             Dim cevap() As Byte = ArmIstek(akis, New Byte() {0, 0, 0, 0, 0, 0, adres, &H32}, 26)
             If cevap Is Nothing Then Exit Sub
             If cevap(11) <> plc_tip Then
-                MsgBox(mesaj(35))
+                sonuclar(1) = mesaj(35)
                 Exit Sub
             End If
             If cevap(13) <> 0 Then
                 For i As Integer = 0 To 7
                     If cevap(14 + i) > 0 AndAlso (Len(pas) <= i OrElse cevap(14 + i) <> Asc(Mid(pas, i + 1, 1))) Then
-                        MessageBox.Show(mesaj(37), mesaj(38))
+                        sonuclar(1) = mesaj(37)
+                        sonuclar(2) = mesaj(38)
                         Exit Sub
                     End If
                 Next
             End If
             If cevap(22) <> 0 Then
-                If MsgBox(mesaj(39), MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+                If Invoke(New Func(Of MsgBoxResult)(Function() MsgBox(mesaj(39), MsgBoxStyle.YesNo))) <> MsgBoxResult.Yes Then
+                    sonuclar(1) = Nothing
+                    Exit Sub
+                End If
                 cevap = ArmIstek(akis, New Byte() {0, 0, 0, 0, 0, 0, adres, &H35, 3}, 9)
                 If cevap Is Nothing OrElse cevap(8) <> 3 Then Exit Sub
             End If
@@ -82,7 +87,7 @@ Partial Public Class AnaSayfa
             Next
             sonuclar(0) = True
         Catch hata As Exception
-            MsgBox(hata.Message)
+            sonuclar(1) = hata.Message
         Finally
             tcpClient.Close()
         End Try
@@ -112,7 +117,11 @@ Partial Public Class AnaSayfa
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         WebPageLoad.MeClose()
-        If e.Result(0) = False Then MsgBox(mesaj(229)) Else MsgBox(mesaj(184))
+        If e.Result(0) Then
+            MsgBox(mesaj(184))
+        ElseIf e.Result(1) IsNot Nothing Then
+            MsgBox(e.Result(1), MsgBoxStyle.OkOnly, e.Result(2))
+        End If
     End Sub
 
 End Class
