@@ -22,4 +22,13 @@ stubs/bin/image-links.sh tests/bin/Debug/net48
 cd tests/bin/Debug/net48
 # The runner sits beside the tests, so that Application.StartupPath is the folder that holds the program's data files.
 cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* .
-setarch "$(uname -m)" --uname-2.6 mono xunit.console.exe ZenneLio.Tests.dll -parallel none -noshadow -noappdomain
+rm -f test-output.txt
+setarch "$(uname -m)" --uname-2.6 mono xunit.console.exe ZenneLio.Tests.dll -parallel none -noshadow -noappdomain \
+    > >(tee test-output.txt) 2>&1 &
+RUNNER=$!
+# Mono may stay on after the summary while the program's own threads wind down: the summary decides.
+until grep -q "TEST EXECUTION SUMMARY" test-output.txt 2>/dev/null || ! kill -0 $RUNNER 2>/dev/null; do sleep 1; done
+sleep 5; kill $RUNNER 2>/dev/null || true
+read -r TOTAL ERRORS FAILED < <(sed -nE 's/.*Total: ([0-9]+), Errors: ([0-9]+), Failed: ([0-9]+).*/\1 \2 \3/p' test-output.txt) || true
+echo "$((${TOTAL:-0} - ${ERRORS:-0} - ${FAILED:-0})) passed, $((${ERRORS:-0} + ${FAILED:-0})) failed"
+[ "${TOTAL:-0}" -gt 0 ] && [ "$ERRORS" = 0 ] && [ "$FAILED" = 0 ]

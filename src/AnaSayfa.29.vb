@@ -328,13 +328,13 @@ ok:
         DataGridView4.CurrentCell = DataGridView4.Rows(0).Cells(0)
         reload()
         undoredo_dan = False
-        ' These three blocks get no symbol suffix but still get tooltips and usage. Main Block
-        ' returns before any of that.
+        ' These four blocks get no symbol suffix but still get tooltips, usage and the other
+        ' networks.
         If TextBox2.Text = "StartUp Block" Then GoTo L1
         If TextBox2.Text = "ShutDown Block" Then GoTo L1
         If TextBox2.Text = "Interrupt" Then GoTo L1
 
-        If TextBox2.Text = "Main Block" Then Return
+        If TextBox2.Text = "Main Block" Then GoTo L1
         ' net_gotur splits this suffix off on " '" before saving.
         Dim sat As String = symbol_getir(TextBox2.Text & " (Block)")
         If sat <> "" Then

@@ -67,6 +67,15 @@ Partial Public Class AnaSayfa
                 ToolStripButton11.PerformClick()
             Case Keys.F11  'Update boyutlarını yükler
                 Compare.PerformClick()
+            Case Keys.Enter
+                ' Mono's DataGridView moves its current cell down after the KeyDown event even
+                ' when the handler set Handled, so the ladder grid's Enter goes to its KeyDown
+                ' handler here and stops when the handler took it.
+                If DataGridView4.Focused Then
+                    Dim tuş As New KeyEventArgs(keyData)
+                    DataGridView4_KeyDown(DataGridView4, tuş)
+                    If tuş.Handled Then Return True
+                End If
 
         End Select
         ' The base call still runs, so the key also reaches the focused control.

@@ -169,8 +169,8 @@ Partial Public Class AnaSayfa
                     BlokAdi &= Sp & _BlockSymbol(Index)
                 Else
                     _BlockAddress.Add(BlokAdi)
-                    _BlockSymbol.Add(Sembol & " (DB)" & Sp & "")
-                    BlokAdi = BlokAdi & Sp & Sembol & " (DB)" & Sp & ""
+                    _BlockSymbol.Add(BlokAdi & " (DB)" & Sp & "")
+                    BlokAdi = BlokAdi & Sp & BlokAdi & " (DB)" & Sp & ""
                     DbSay += 1
                 End If
 
@@ -231,7 +231,7 @@ Partial Public Class AnaSayfa
         ' Scans indexes 0 to SymbolEndIndex inclusive and rewrites only the first matching line.
         ' The symbol and the comment are kept and only the type is replaced.
         For i As Integer = 0 To SymbolEndIndex
-            If FileLine.Item(i).ToString.StartsWith(Address) Then
+            If Split(FileLine.Item(i), Sp)(0) = Address Then
                 Dim Data() As String = FileLine.Item(i).ToString.Split(Sp)
                 FileLine.Item(i) = Address & Sp & Data(1) & Sp & Type & Sp & Data(3)
                 Exit For

@@ -20,9 +20,10 @@ Partial Public Class AnaSayfa
                 RtuSlave1.Connect_ = False
             End If
 
-            If DownloadSimulator Then AddHandler Download_Manager.Shown, AddressOf SimulatorDownload
+            ' Posted before ShowDialog, the unattended start runs in the dialog's loop after its Load
+            ' (its Shown event comes only at the first showing).
+            If DownloadSimulator Then BeginInvoke(New MethodInvoker(AddressOf SimulatorDownload))
             Download_Manager.ShowDialog()
-            RemoveHandler Download_Manager.Shown, AddressOf SimulatorDownload
 
             If modbus3 = True Then
                 RtuSlave1.Connect_ = True
@@ -37,7 +38,7 @@ Partial Public Class AnaSayfa
     ''' <summary>
     ''' Ticks full download and configuration in the download dialog and starts it.
     ''' </summary>
-    Private Sub SimulatorDownload(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SimulatorDownload()
         Download_Manager.CheckBox1.Checked = True
         Download_Manager.CheckBox2.Checked = True
         Download_Manager.Button1.PerformClick()

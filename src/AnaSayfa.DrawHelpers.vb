@@ -40,11 +40,17 @@ Partial Public Class AnaSayfa
     End Function
 
     ''' <summary>
-    ''' Pin label of parameter prmNo: its symbol from "Temp0.X 'symbol'", else its name.
+    ''' Pin label of parameter prmNo: its symbol from "Temp0.X 'symbol'", else its name. The
+    ''' symbol is read from the parameter's node under the FB in TreeView1, where the Symbol menu
+    ''' and loading a file put it (a loaded Tag keeps the names alone), else from the Tag.
     ''' </summary>
     Function GetFbPrmSymbol(ByVal fbIndex As Integer, ByVal prmNo As Integer) As String
         If prmNo >= GetFbPrmCount(fbIndex) Then Return ""
-        Dim prm() As String = Split(Split(Bloklar.Rows(fbIndex).Cells(0).Tag, ";")(prmNo), "'")
+        Dim metin As String = Split(Bloklar.Rows(fbIndex).Cells(0).Tag, ";")(prmNo)
+        For Each fb As TreeNode In TreeView1.Nodes(0).Nodes(5).Nodes
+            If Split(fb.Text, " '")(0) = Bloklar.Rows(fbIndex).Cells(0).Value And prmNo < fb.Nodes.Count Then metin = fb.Nodes(prmNo).Text
+        Next
+        Dim prm() As String = Split(metin, "'")
         If prm.Length > 2 AndAlso prm(1) <> "" Then Return prm(1)
         Return Trim(prm(0))
     End Function

@@ -152,6 +152,7 @@ Public Class FirmwareUpdate
       End If
       If CheckBox2.Checked Then
         If Not BackgroundWorker1.IsBusy Then
+          RemoveHandler Me.BackgroundWorker1.DoWork, AddressOf BackgroundWorker1_DoWork
           AddHandler Me.BackgroundWorker1.DoWork, AddressOf BackgroundWorker1_DoWork
           BackgroundWorker1.RunWorkerAsync()
         End If

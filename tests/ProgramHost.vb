@@ -8,6 +8,8 @@ Imports System.Threading
 Public Module ProgramHost
     Private uiThread As Thread
     Private mainForm As ZenneLio.AnaSayfa
+    ''' <summary>What the main window showed right after the start: its title, rack slot 0 and language.</summary>
+    Public StartState As String()
 
     ''' <summary>The running main form; the first call starts the program and takes the new-project dialog.</summary>
     Public Function Program() As ZenneLio.AnaSayfa
@@ -27,6 +29,7 @@ Public Module ProgramHost
                 If Now > limit Then Throw New TimeoutException("The main form did not come up.")
                 Thread.Sleep(100)
             Loop
+            StartState = Ui(Function() New String() {mainForm.Text, CStr(mainForm.DataGridView10.Rows(0).Cells(0).Value), CStr(mainForm.LanguagesCombo.SelectedItem)})
             ' The what's-new window opens beside the main form at the first start of a version.
             Dim teaching = Application.OpenForms.OfType(Of ZenneLio.Teaching)().FirstOrDefault()
             If teaching IsNot Nothing Then Ui(Sub() teaching.Close())
@@ -68,9 +71,11 @@ Public Module ProgramHost
     ''' <summary>Waits until a form of the type is open and shown.</summary>
     Public Function WaitFor(Of T As Form)(Optional seconds As Integer = 20) As T
         Dim limit = Now.AddSeconds(seconds)
+        ' Mono raises a form's first Load from a message after it is shown: until then its Load has not run.
+        Dim loaded = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Do
             Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-            If f IsNot Nothing AndAlso f.IsHandleCreated AndAlso f.Visible Then Return f
+            If f IsNot Nothing AndAlso f.IsHandleCreated AndAlso f.Visible AndAlso CBool(loaded.GetValue(f)) Then Return f
             If Now > limit Then Throw New TimeoutException(GetType(T).Name & " did not open.")
             Thread.Sleep(50)
         Loop
@@ -94,4 +99,31 @@ Public Module ProgramHost
             Thread.Sleep(50)
         Loop
     End Function
+
+    ''' <summary>Starts a new project with the CPU, as the user does: ToolStripButton1 "New", then CpuSelectDialog.</summary>
+    Public Sub NewProject(cpu As String)
+        Dim main = Program()
+        Dim done = Begin(Sub() main.ToolStripButton1.PerformClick())
+        NewProjectAnswer(WaitFor(Of ZenneLio.CpuSelectDialog)(), cpu)
+        main.EndInvoke(done)
+    End Sub
+
+    ''' <summary>
+    ''' Answers an open or save dialog of the program: Mono runs it as a form of its own, so the file name is typed
+    ''' into its name box and its Open/Save button pressed, as a user does.
+    ''' </summary>
+    Public Sub AnswerFileDialog(dialog As FileDialog, fileName As String, Optional seconds As Integer = 20)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim part = Function(name As String) GetType(FileDialog).GetField(name, flags).GetValue(dialog)
+        Dim form = CType(part("form"), Form)
+        Dim limit = Now.AddSeconds(seconds)
+        Do Until form.Visible
+            If Now > limit Then Throw New TimeoutException("The file dialog did not open.")
+            Thread.Sleep(50)
+        Loop
+        Ui(Sub()
+               CType(part("fileNameComboBox"), ComboBox).Text = fileName
+               CType(part("openSaveButton"), Button).PerformClick()
+           End Sub, form)
+    End Sub
 End Module

@@ -2,12 +2,11 @@
 Public Class StartTests
     <Fact>
     Public Sub StartsToANewProjectWithTheChosenCpu()
-        Dim main = Program()
-        Assert.Equal("New Project", Ui(Function() main.Text))
+        Program()
+        Assert.Equal("New Project", StartState(0))
         ' The chosen CPU stands in the first rack slot, with its address fields after the name.
-        Dim slot As String = Ui(Function() CStr(main.DataGridView10.Rows(0).Cells(0).Value))
-        Assert.StartsWith("CPU 201 (SC-21410-00);", slot)
-        ' The language file gave the controls their English texts.
-        Assert.Equal("English", Ui(Function() CStr(main.LanguagesCombo.SelectedItem)))
+        Assert.StartsWith("CPU 201 (SC-21410-00);", StartState(1))
+        ' The language list found the language files and chose English.
+        Assert.Equal("English", StartState(2))
     End Sub
 End Class

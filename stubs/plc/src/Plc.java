@@ -8,6 +8,7 @@
 import java.io.IOException;
 import java.nio.file.Files;
 import java.nio.file.Path;
+import java.time.LocalDate;
 import java.time.LocalDateTime;
 import java.time.temporal.ChronoUnit;
 import java.util.Arrays;
@@ -30,12 +31,24 @@ final class Plc {
     Plc(int tip, int unit) {
         this.tip = tip;
         this.unit = unit;
-        Arrays.fill(eeprom, 0, DIR_LEN, (byte) 0xFF);
-        Arrays.fill(eeprom, BODY, eeprom.length, (byte) 0xFF);
+        erase();
         Arrays.fill(flash, (byte) 0xFF);
-        Arrays.fill(d0, 20, 340, (byte) 0xFF);  // 32 empty CPU message records
         byte[] mac = {0x1E, 0x30, 0x6C, 0, 0, 0};
         System.arraycopy(mac, 0, d0, 340, 6);
+    }
+
+    /**
+     * Empty memory, as new and after 0x39: no blocks, no configuration (no password), no CPU
+     * messages, STOP. The first 1024 body bytes are DB 0, the system block, which the program never
+     * downloads (Download_Manager leaves it out) but lists, uploads and compares as 1024 zero bytes.
+     */
+    private void erase() {
+        Arrays.fill(eeprom, 0, DIR_LEN, (byte) 0xFF);
+        Arrays.fill(eeprom, HARD, BODY, (byte) 0);
+        Arrays.fill(eeprom, BODY, eeprom.length, (byte) 0xFF);
+        Arrays.fill(eeprom, BODY, BODY + 1024, (byte) 0);
+        Arrays.fill(d0, 20, 340, (byte) 0xFF);  // 32 empty CPU message records
+        d0[1] = 0;
         setOwnBytes();
     }
 
@@ -78,8 +91,9 @@ final class Plc {
                     write(q);
                     return q.clone();
                 case 0x39:
-                    Arrays.fill(d0, 20, 340, (byte) 0xFF);
-                    Main.log("CPU messages cleared");
+                    erase();
+                    dirty = true;
+                    Main.log("memory erased, STOP");
                     return Arrays.copyOf(q, 3);
                 case 0x3B: {
                     LocalDateTime t = LocalDateTime.of(u16(q, 2), q[4], q[5], q[6], q[7], q[8], u16(q, 10) * 1000000);
@@ -229,11 +243,24 @@ final class Plc {
         put16(d0, 14, maxCycle);
     }
 
+    /** RUN or STOP; the CPU message list gets the system message of the block that runs then (StartUp or ShutDown). */
     private void setRun(boolean run) {
         d0[1] = (byte) (run ? 2 : 0);
         if (run) maxCycle = 0;
         dirty = true;
         Main.log(run ? "RUN" : "STOP");
+        message(0, 1, run ? 1 : 2, 0);
+    }
+
+    /** Puts a CPU message first in D0's list (20 + 10k): code [a][b][c][d], days since 1990, ms of the day. */
+    private void message(int a, int b, int c, int d) {
+        LocalDateTime t = LocalDateTime.now().plus(clockOffset, ChronoUnit.MILLIS);
+        System.arraycopy(d0, 20, d0, 30, 310);
+        byte[] m = {(byte) a, (byte) b, (byte) c, (byte) d};
+        System.arraycopy(m, 0, d0, 20, 4);
+        put16(d0, 24, (int) ChronoUnit.DAYS.between(LocalDate.of(1990, 1, 1), t.toLocalDate()));
+        put16(d0, 26, (int) (t.toLocalTime().toNanoOfDay() / 1000000 >> 16));
+        put16(d0, 28, (int) (t.toLocalTime().toNanoOfDay() / 1000000));
     }
 
     /** The bytes of the web-page file of that name, or null. Table at 0x08040000: 256 x 32 bytes. */
