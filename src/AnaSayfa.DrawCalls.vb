@@ -5,17 +5,11 @@ Partial Public Class AnaSayfa
 
     ' SR is reset dominant, RS set dominant; both keep the output in tag_3.
     Private Sub SR(ByVal DtCell As DataGridViewCell)
-        Dim g As Graphics = KutuBaşla(DtCell, "SR", 60)
-        GirişYaz(g, "Set", tag_1, 38)
-        GirişYaz(g, "Reset", tag_2, 51)
-        ÇıkışYaz(g, "Output", tag_3, 22)
+        Kutu(DtCell, "SR", 60, "Set,1,38|Reset,2,51|>Output,3,22")
     End Sub
 
     Private Sub RS(ByVal DtCell As DataGridViewCell)
-        Dim g As Graphics = KutuBaşla(DtCell, "RS", 60)
-        GirişYaz(g, "Reset", tag_1, 38)
-        GirişYaz(g, "Set", tag_2, 51)
-        ÇıkışYaz(g, "Output", tag_3, 22)
+        Kutu(DtCell, "RS", 60, "Reset,1,38|Set,2,51|>Output,3,22")
     End Sub
 
 #End Region

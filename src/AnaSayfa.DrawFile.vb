@@ -6,59 +6,30 @@ Partial Public Class AnaSayfa
     ' draw it; DELETE_F alone takes its ID from an address.
 
     Private Sub CREATE_F(ByVal DtCell As DataGridViewCell)
-        Dim g As Graphics = KutuBaşla(DtCell, "CREATE_F", 99, 9)
-        SabitYaz(g, "ID", tag_1, 22)
-        GirişYaz(g, "FL.No", tag_2, 38)
-        GirişYaz(g, "LN.Len.", tag_3, 51)
-        ÇıkışYaz(g, "Done", tag_4, 64)
-        ÇıkışYaz(g, "Busy", tag_5, 77)
-        ÇıkışYaz(g, "Error", tag_6, 90)
+        Kutu(DtCell, "CREATE_F", 99, "#ID,1,22|FL.No,2,38|LN.Len.,3,51|>Done,4,64|>Busy,5,77|>Error,6,90", 9)
     End Sub
 
     Private Sub DELETE_F(ByVal DtCell As DataGridViewCell)
-        Dim g As Graphics = KutuBaşla(DtCell, "DELETE_F", 60, 9)
-        GirişYaz(g, "ID", tag_1, 22)
-        ÇıkışYaz(g, "Done", tag_2, 38)
-        ÇıkışYaz(g, "Error", tag_3, 51)
+        Kutu(DtCell, "DELETE_F", 60, "ID,1,22|>Done,2,38|>Error,3,51", 9)
     End Sub
 
     Private Sub OPEN_F(ByVal DtCell As DataGridViewCell)
-        Dim g As Graphics = KutuBaşla(DtCell, "OPEN_F", 86, 9)
-        SabitYaz(g, "ID", tag_1, 22)
-        GirişYaz(g, "FL.No", tag_2, 38)
-        ÇıkışYaz(g, "Done", tag_3, 51)
-        ÇıkışYaz(g, "Busy", tag_4, 64)
-        ÇıkışYaz(g, "Error", tag_5, 77)
+        Kutu(DtCell, "OPEN_F", 86, "#ID,1,22|FL.No,2,38|>Done,3,51|>Busy,4,64|>Error,5,77", 9)
     End Sub
 
     Private Sub CLOSE_F(ByVal DtCell As DataGridViewCell)
-        Dim g As Graphics = KutuBaşla(DtCell, "CLOSE_F", 60, 9)
-        SabitYaz(g, "FL.No", tag_1, 22)
-        ÇıkışYaz(g, "Done", tag_2, 38)
-        ÇıkışYaz(g, "Error", tag_3, 51)
+        Kutu(DtCell, "CLOSE_F", 60, "#FL.No,1,22|>Done,2,38|>Error,3,51", 9)
     End Sub
 
     Private Sub APPEND_F(ByVal DtCell As DataGridViewCell)
-        Dim g As Graphics = KutuBaşla(DtCell, "APPEND_F", 86, 9)
-        SabitYaz(g, "ID", tag_1, 22)
-        GirişYaz(g, "Addr.", tag_2, 38)
-        GirişYaz(g, "Length", tag_3, 51)
-        ÇıkışYaz(g, "Done", tag_4, 64)
-        ÇıkışYaz(g, "Error", tag_5, 77)
+        Kutu(DtCell, "APPEND_F", 86, "#ID,1,22|Addr.,2,38|Length,3,51|>Done,4,64|>Error,5,77", 9)
     End Sub
 
     ''' <summary>
     ''' READ_F and REPLACE_F take the same operands; REPLACE_F's longer name is drawn smaller.
     ''' </summary>
     Private Sub SatırKutusu(ByVal DtCell As DataGridViewCell, ByVal Ad As String, ByVal ad_font As Single)
-        Dim g As Graphics = KutuBaşla(DtCell, Ad, 112, ad_font)
-        SabitYaz(g, "ID", tag_1, 22)
-        GirişYaz(g, "Addr.", tag_2, 38)
-        GirişYaz(g, "Line", tag_3, 51)
-        GirişYaz(g, "Index", tag_4, 64)
-        GirişYaz(g, "Length", tag_5, 77)
-        ÇıkışYaz(g, "Done", tag_6, 90)
-        ÇıkışYaz(g, "Error", tag_7, 103)
+        Kutu(DtCell, Ad, 112, "#ID,1,22|Addr.,2,38|Line,3,51|Index,4,64|Length,5,77|>Done,6,90|>Error,7,103", ad_font)
     End Sub
 
     Private Sub READ_F(ByVal DtCell As DataGridViewCell)
@@ -74,11 +45,7 @@ Partial Public Class AnaSayfa
     ''' Error.
     ''' </summary>
     Private Sub DosyaBilgiKutusu(ByVal DtCell As DataGridViewCell, ByVal Ad As String, ByVal cikis As String)
-        Dim g As Graphics = KutuBaşla(DtCell, Ad, 73, 9)
-        SabitYaz(g, "ID", tag_1, 22)
-        ÇıkışYaz(g, cikis, tag_2, 38)
-        ÇıkışYaz(g, "Done", tag_3, 51)
-        ÇıkışYaz(g, "Error", tag_4, 64)
+        Kutu(DtCell, Ad, 73, "#ID,1,22|>" & cikis & ",2,38|>Done,3,51|>Error,4,64", 9)
     End Sub
 
     Private Sub NumOfLine(ByVal DtCell As DataGridViewCell)

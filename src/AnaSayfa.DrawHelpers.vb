@@ -40,7 +40,7 @@ Partial Public Class AnaSayfa
     End Function
 
     ''' <summary>
-    ''' Pin label of parameter prmNo: its symbol from "Temp0.X 'symbol'", else its name. The
+    ''' Pin label of parameter prmNo: its symbol from "Temp0.X 'symbol'", else its name (Temp0). The
     ''' symbol is read from the parameter's node under the FB in TreeView1, where the Symbol menu
     ''' and loading a file put it (a loaded Tag keeps the names alone), else from the Tag.
     ''' </summary>
@@ -52,7 +52,7 @@ Partial Public Class AnaSayfa
         Next
         Dim prm() As String = Split(metin, "'")
         If prm.Length > 2 AndAlso prm(1) <> "" Then Return prm(1)
-        Return Trim(prm(0))
+        Return Split(Trim(prm(0)), ".")(0)
     End Function
 
     ''' <summary>

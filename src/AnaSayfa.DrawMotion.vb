@@ -6,24 +6,11 @@ Partial Public Class AnaSayfa
     ' siblings (AnaSayfa.107-109.vb) draw it; the other operands sit where those twins show them.
 
     Private Sub MC_HOME(ByVal DtCell As DataGridViewCell)
-        Dim g As Graphics = KutuBaşla(DtCell, "MC_HOME", 137, 9)
-        SabitYaz(g, "Ax.No", tag_1, 22)
-        GirişYaz(g, "Mode", tag_2, 38)
-        GirişYaz(g, "Pos.", tag_3, 51)
-        GirişYaz(g, "Vel.H.", tag_4, 64)
-        GirişYaz(g, "Vel.L.", tag_5, 77)
-        GirişYaz(g, "Hm.Sw.", tag_6, 90)
-        ÇıkışYaz(g, "Done", tag_7, 103)
-        ÇıkışYaz(g, "Busy.", tag_8, 116)
-        ÇıkışYaz(g, "Error", tag_9, 129)
+        Kutu(DtCell, "MC_HOME", 137, "#Ax.No,1,22|Mode,2,38|Pos.,3,51|Vel.H.,4,64|Vel.L.,5,77|Hm.Sw.,6,90|>Done,7,103|>Busy.,8,116|>Error,9,129", 9)
     End Sub
 
     Private Sub MC_HALT(ByVal DtCell As DataGridViewCell)
-        Dim g As Graphics = KutuBaşla(DtCell, "MC_HALT", 73, 9)
-        SabitYaz(g, "Ax.No", tag_1, 22)
-        ÇıkışYaz(g, "Done", tag_2, 38)
-        ÇıkışYaz(g, "Busy.", tag_3, 51)
-        ÇıkışYaz(g, "Error", tag_4, 64)
+        Kutu(DtCell, "MC_HALT", 73, "#Ax.No,1,22|>Done,2,38|>Busy.,3,51|>Error,4,64", 9)
     End Sub
 
     ''' <summary>
@@ -31,13 +18,7 @@ Partial Public Class AnaSayfa
     ''' output: axis, two inputs, then three outputs, with the long name in a smaller font.
     ''' </summary>
     Private Sub HareketKutusu(ByVal DtCell As DataGridViewCell, ByVal Ad As String, ByVal giris_1 As String, ByVal giris_2 As String, ByVal cikis_1 As String)
-        Dim g As Graphics = KutuBaşla(DtCell, Ad, 99, 8, 41)
-        SabitYaz(g, "Ax.No", tag_1, 22)
-        GirişYaz(g, giris_1, tag_2, 38)
-        GirişYaz(g, giris_2, tag_3, 51)
-        ÇıkışYaz(g, cikis_1, tag_4, 64)
-        ÇıkışYaz(g, "Busy.", tag_5, 77)
-        ÇıkışYaz(g, "Error", tag_6, 90)
+        Kutu(DtCell, Ad, 99, "#Ax.No,1,22|" & giris_1 & ",2,38|" & giris_2 & ",3,51|>" & cikis_1 & ",4,64|>Busy.,5,77|>Error,6,90", 8, 41)
     End Sub
 
     Private Sub MC_MV_ABS(ByVal DtCell As DataGridViewCell)
@@ -53,30 +34,14 @@ Partial Public Class AnaSayfa
     End Sub
 
     Private Sub MC_JOG(ByVal DtCell As DataGridViewCell)
-        Dim g As Graphics = KutuBaşla(DtCell, "MC_JOG", 112, 9)
-        SabitYaz(g, "Ax.No", tag_1, 22)
-        GirişYaz(g, "Vel.", tag_2, 38)
-        GirişYaz(g, "Frwd.", tag_3, 51)
-        GirişYaz(g, "Bcwd.", tag_4, 64)
-        ÇıkışYaz(g, "In Vel.", tag_5, 77)
-        ÇıkışYaz(g, "Busy.", tag_6, 90)
-        ÇıkışYaz(g, "Error", tag_7, 103)
+        Kutu(DtCell, "MC_JOG", 112, "#Ax.No,1,22|Vel.,2,38|Frwd.,3,51|Bcwd.,4,64|>In Vel.,5,77|>Busy.,6,90|>Error,7,103", 9)
     End Sub
 
     ''' <summary>
     ''' MC_WRITE takes the parameter value in; MC_READ gives it out. Otherwise they are alike.
     ''' </summary>
     Private Sub ParametreKutusu(ByVal DtCell As DataGridViewCell, ByVal Ad As String)
-        Dim g As Graphics = KutuBaşla(DtCell, Ad, 86, 9)
-        SabitYaz(g, "Ax.No", tag_1, 22)
-        GirişYaz(g, "Prm.No", tag_2, 38)
-        If Ad = "MC_WRITE" Then
-            GirişYaz(g, "Value", tag_3, 51)
-        Else
-            ÇıkışYaz(g, "Value", tag_3, 51)
-        End If
-        ÇıkışYaz(g, "Done", tag_4, 64)
-        ÇıkışYaz(g, "Error", tag_5, 77)
+        Kutu(DtCell, Ad, 86, "#Ax.No,1,22|Prm.No,2,38|" & If(Ad = "MC_WRITE", "", ">") & "Value,3,51|>Done,4,64|>Error,5,77", 9)
     End Sub
 
     Private Sub MC_WRITE(ByVal DtCell As DataGridViewCell)

@@ -179,10 +179,7 @@ Partial Public Class AnaSayfa
         Poke.Enabled = False
         Try
             If rtu_or_tcp = False Then
-                ' Mono's ReadExisting waits for data when none is there, so it is asked only for bytes
-                ' already received.
-                Dim ar As String = ""
-                If SerialPort1.BytesToRead > 0 Then ar = SerialPort1.ReadExisting
+                Dim ar As String = SerialPort1.ReadExisting
                 If ar <> "" Then
                     rcv_str &= ar
                 ElseIf rcv_str <> "" Then

@@ -41,7 +41,8 @@ Partial Public Class AnaSayfa
     ''' line a Bloklar row (cells 0-258, then the FB parameters), symbol, status (cells 0-4 and the
     ''' error texts of cells 1 and 3), hardware (the 16 rack cells and a closing separator), Chart2
     ''' and Chart3 (the series names and a closing separator). Proje_Getir splits the symbol lines
-    ''' again on the ampersand alone, so their fields follow "symbolŒ" with ampersands between.
+    ''' again on the ampersand alone, so their fields follow "symbolŒ" with ampersands between
+    ''' (and an ampersand in a symbol or its comment ends that field there).
     ''' </summary>
     Private Sub Proje_Kaydet()
         duzenleyici_gotur()
@@ -125,7 +126,7 @@ Partial Public Class AnaSayfa
     ''' Last the status tables: "Status", table, address, symbol, type (ConvertTypeForStatus).
     ''' </summary>
     Private Sub SaveAsFulmaticSoft_Click(sender As Object, e As EventArgs) Handles SaveAsFulmaticSoft.Click
-        Dim dosya As New SaveFileDialog With {.Filter = "All files (*.*)|*.*"}
+        Dim dosya As New SaveFileDialog
         If dosya.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         duzenleyici_gotur()
         Dim Sp As String = Chr(0)
@@ -170,7 +171,6 @@ Partial Public Class AnaSayfa
                         PrmType(k) = {"BOOL", "USINT", "UINT", "UDINT"}("XBWD".IndexOf(Split(prm(k), ".")(1)))
                         kayit &= "Temp " & k & Sp & PrmSymbol(k) & Sp & PrmType(k) & Sp
                     Next
-                    FileLineIndex = FileLine.Count
                     FileLine.Add(kayit)
                 End If
                 FileLine.Add("Network" & Sp & r.Cells(1).Value & Sp & r.Cells(2).Value & Sp)

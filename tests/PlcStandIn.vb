@@ -52,6 +52,22 @@ Public NotInheritable Class PlcStandIn
         End With
     End Sub
 
+    ''' <summary>One request [u][fc]... straight to the stand-in over TCP; returns the reply without its header.</summary>
+    Public Function Ask(ParamArray body() As Byte) As Byte()
+        Using c As New TcpClient()
+            c.Connect(IPAddress.Loopback, Port)
+            c.ReceiveTimeout = 5000
+            Dim frame(5 + body.Length) As Byte
+            frame(1) = CByte(frame.Length >> 8)
+            frame(2) = CByte(frame.Length And 255)
+            body.CopyTo(frame, 6)
+            c.GetStream().Write(frame, 0, frame.Length)
+            Dim reply(4095) As Byte
+            Dim n = c.GetStream().Read(reply, 0, reply.Length)
+            Return reply.Skip(6).Take(n - 6).ToArray()
+        End Using
+    End Function
+
     Private Shared Function FreePort() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()

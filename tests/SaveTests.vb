@@ -13,9 +13,8 @@ Public Class SaveTests
         Return Join(all, ";") & ";"
     End Function
 
-    Private Shared Function Unsaved(main As AnaSayfa) As Boolean
-        Return GetType(AnaSayfa).GetField("kaydedilmedi", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main)
-    End Function
+    ''' <summary>The program's flag for unsaved changes.</summary>
+    Private Shared ReadOnly Unsaved As Reflection.FieldInfo = GetType(AnaSayfa).GetField("kaydedilmedi", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 
     Private Shared Sub Click(item As ToolStripItem, file As String)
         Dim main = Program()
@@ -87,7 +86,7 @@ Public Class SaveTests
         Dim file = Path.Combine(Folder, "round trip.lad")
         Click(main.ToolStripButton4, file)
         Assert.Equal("ZenneLio   " & file, Ui(Function() main.Text))
-        Assert.False(Unsaved(main))
+        Assert.False(Unsaved.GetValue(main))
         Dim saved = Project(main)
         Assert.Contains(saved, Function(r) r.StartsWith("Main Block|0|Main & more|"))
 
@@ -107,7 +106,7 @@ Public Class SaveTests
         Dim main = Program()
         NewProject("CPU 201 (SC-21410-00)")
         Dim file = Path.Combine(Folder, "from prompt.lad")
-        GetType(AnaSayfa).GetField("kaydedilmedi", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(main, True)
+        Unsaved.SetValue(main, True)
         Dim done = Begin(Sub() main.ToolStripButton2.PerformClick())
         Answer(DialogResult.Yes)
         AnswerFileDialog(main.SaveFileDialog1, file)
