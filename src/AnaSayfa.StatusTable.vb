@@ -11,7 +11,9 @@ Partial Public Class AnaSayfa
         Dim satir As DataGridViewRow = DataGridView1.Rows(e.RowIndex)
         If Status_On.Visible Then
             kaydedilmedi = True
-            status_satir_kontrol(e.RowIndex)
+            ' Mono ends the edit of the new row before the typed text is in it, so the line is
+            ' checked once the edit is over.
+            BeginInvoke(New Action(Of Integer)(AddressOf status_satir_kontrol), e.RowIndex)
         ElseIf e.ColumnIndex = 4 Then
             ' A line marked by HataKontrol is not read online, and it is not written either.
             If satir.Cells(0).ErrorText <> "" Or satir.Cells(2).ErrorText <> "" Then
@@ -48,6 +50,8 @@ Partial Public Class AnaSayfa
     ''' </summary>
     Private Sub status_satir_kontrol(ByVal i As Integer)
         Dim satir As DataGridViewRow = DataGridView1.Rows(i)
+        ' The new-row placeholder holds no line yet.
+        If satir.IsNewRow Then Exit Sub
         Dim adres As String = AdressDuzelt(Convert.ToString(satir.Cells(0).Value))
         If adres <> "" Then
             satir.Cells(0).Value = adres

@@ -741,7 +741,9 @@ blok_gonder:
                 Dim success As Boolean = asyncResult.AsyncWaitHandle.WaitOne(AnaSayfa.TimeOut, True)
 
                 If Not success Then GoTo Tcp_hata
-                If Not client.Connected Then GoTo Tcp_hata
+                ' A refused connection returns at once here (on Windows only after about a second), so the
+                ' retries would end before the simulator's Java listens: a refusal waits out the time-out.
+                If Not client.Connected Then Thread.Sleep(AnaSayfa.TimeOut) : GoTo Tcp_hata
                 client.ReceiveTimeout = AnaSayfa.TimeOut
                 client.SendTimeout = AnaSayfa.TimeOut
 

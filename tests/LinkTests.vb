@@ -58,6 +58,7 @@ Public Class LinkTests
     Public Sub OnlineWritesBuildTheWriteFrame()
         Dim main = Program()
         Dim tcp = ZenneLio.AnaSayfa.rtu_or_tcp
+        ZenneLio.AnaSayfa.PlcAdres = 0
         Ui(Sub()
                Try
                    ZenneLio.AnaSayfa.rtu_or_tcp = True

@@ -12,14 +12,17 @@ Public NotInheritable Class PlcStandIn
     Implements IDisposable
 
     Public ReadOnly Port As Integer
+    ''' <summary>The port of its web server (0: none).</summary>
+    Public ReadOnly WebPort As Integer
     ''' <summary>The pseudo-terminal the program opens as its serial port ("" without --serial).</summary>
     Public ReadOnly SerialPath As String = ""
     Private ReadOnly java, socat As Process
 
-    Public Sub New(Optional tip As Integer = 15, Optional serial As Boolean = False)
+    Public Sub New(Optional tip As Integer = 15, Optional serial As Boolean = False, Optional web As Boolean = False)
         Port = FreePort()
+        WebPort = If(web, FreePort(), 0)
         Dim jar = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "plc", "build", "ZenneLio.jar"))
-        Dim args = "-jar """ & jar & """ --host 127.0.0.1 --port " & Port & " --tip " & tip & " --web-port 0"
+        Dim args = "-jar """ & jar & """ --host 127.0.0.1 --port " & Port & " --tip " & tip & " --web-port " & WebPort
         Dim serialPort = If(serial, FreePort(), 0)
         If serial Then args &= " --serial " & serialPort
         java = Start("java", args)
@@ -109,5 +112,7 @@ Public NotInheritable Class PlcStandIn
             End Try
             p.Dispose()
         Next
+        ' socat, ended by a kill, leaves its link behind.
+        If SerialPath <> "" Then File.Delete(SerialPath)
     End Sub
 End Class

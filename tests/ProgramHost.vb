@@ -126,4 +126,20 @@ Public Module ProgramHost
                CType(part("openSaveButton"), Button).PerformClick()
            End Sub, form)
     End Sub
+
+    ''' <summary>Types text into a grid cell as a user does: the edit begins, the text goes in, the cell is left (CellEndEdit).</summary>
+    Public Sub EditCell(grid As DataGridView, row As Integer, col As Integer, text As String)
+        Ui(Sub()
+               grid.CurrentCell = grid.Rows(row).Cells(col)
+               grid.BeginEdit(True)
+               grid.EditingControl.Text = text
+               grid.EndEdit()
+           End Sub)
+    End Sub
+
+    ''' <summary>Lets a control raise one of its events through its protected On... method, as Windows Forms does (OnMouseUp, OnKeyDown).</summary>
+    Public Sub Raise(control As Control, onEvent As String, e As EventArgs)
+        Dim method = GetType(Control).GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Ui(Sub() method.Invoke(control, New Object() {e}))
+    End Sub
 End Module
