@@ -29,6 +29,11 @@ Public Module ProgramHost
                 If Now > limit Then Throw New TimeoutException("The main form did not come up.")
                 Thread.Sleep(100)
             Loop
+            ' The main window shows once the splash screen has gone; until then it takes no drawing.
+            Do While Application.OpenForms.OfType(Of ZenneLio.SplashScreen1)().Any()
+                If Now > limit Then Throw New TimeoutException("The splash screen stayed.")
+                Thread.Sleep(50)
+            Loop
             StartState = Ui(Function() New String() {mainForm.Text, CStr(mainForm.DataGridView10.Rows(0).Cells(0).Value), CStr(mainForm.LanguagesCombo.SelectedItem)})
             ' The what's-new window opens beside the main form at the first start of a version.
             Dim teaching = Application.OpenForms.OfType(Of ZenneLio.Teaching)().FirstOrDefault()
@@ -127,13 +132,17 @@ Public Module ProgramHost
            End Sub, form)
     End Sub
 
-    ''' <summary>Types text into a grid cell as a user does: the edit begins, the text goes in, the cell is left (CellEndEdit).</summary>
+    ''' <summary>
+    ''' Types text into a grid cell as a user does: the edit begins, the text goes in, the cell is left (CellEndEdit).
+    ''' The messages the edit posted (BeginInvoke) are handled before the next step, as the message loop goes on.
+    ''' </summary>
     Public Sub EditCell(grid As DataGridView, row As Integer, col As Integer, text As String)
         Ui(Sub()
                grid.CurrentCell = grid.Rows(row).Cells(col)
                grid.BeginEdit(True)
                grid.EditingControl.Text = text
                grid.EndEdit()
+               Application.DoEvents()
            End Sub)
     End Sub
 
