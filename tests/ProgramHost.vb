@@ -134,16 +134,19 @@ Public Module ProgramHost
 
     ''' <summary>
     ''' Types text into a grid cell as a user does: the edit begins, the text goes in, the cell is left (CellEndEdit).
-    ''' The messages the edit posted (BeginInvoke) are handled before the next step, as the message loop goes on.
+    ''' The calls the edit posted (BeginInvoke) have run when it returns: a call posted after them marks the end.
     ''' </summary>
     Public Sub EditCell(grid As DataGridView, row As Integer, col As Integer, text As String)
-        Ui(Sub()
-               grid.CurrentCell = grid.Rows(row).Cells(col)
-               grid.BeginEdit(True)
-               grid.EditingControl.Text = text
-               grid.EndEdit()
-               Application.DoEvents()
-           End Sub)
+        Using done As New ManualResetEvent(False)
+            Ui(Sub()
+                   grid.CurrentCell = grid.Rows(row).Cells(col)
+                   grid.BeginEdit(True)
+                   grid.EditingControl.Text = text
+                   grid.EndEdit()
+                   grid.BeginInvoke(New Action(Sub() done.Set()))
+               End Sub)
+            If Not done.WaitOne(20000) Then Throw New TimeoutException("The edit did not end.")
+        End Using
     End Sub
 
     ''' <summary>Lets a control raise one of its events through its protected On... method, as Windows Forms does (OnMouseUp, OnKeyDown).</summary>
