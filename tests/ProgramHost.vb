@@ -61,11 +61,15 @@ Public Module ProgramHost
 
     ''' <summary>Runs a step on the program's thread and waits for it.</summary>
     Public Sub Ui(action As Action, Optional control As Control = Nothing)
-        Call If(control, mainForm).Invoke(action)
+        ' Mono takes the main form for a control of the calling thread (its handle is made inside Load), so Invoke
+        ' would run the step here: BeginInvoke always posts it to the program's thread.
+        Dim c = If(control, mainForm)
+        c.EndInvoke(c.BeginInvoke(action))
     End Sub
 
     Public Function Ui(Of T)(f As Func(Of T), Optional control As Control = Nothing) As T
-        Return CType(If(control, mainForm).Invoke(f), T)
+        Dim c = If(control, mainForm)
+        Return CType(c.EndInvoke(c.BeginInvoke(f)), T)
     End Function
 
     ''' <summary>Starts a step that opens a modal dialog; the test answers the dialog, then waits with EndInvoke.</summary>
@@ -133,12 +137,13 @@ Public Module ProgramHost
     End Sub
 
     ''' <summary>
-    ''' Types text into a grid cell as a user does: the edit begins, the text goes in, the cell is left (CellEndEdit).
+    ''' Types text into a grid cell as a user does: the grid gets the focus, the edit begins, the text goes in, the cell is left (CellEndEdit).
     ''' The calls the edit posted (BeginInvoke) have run when it returns: a call posted after them marks the end.
     ''' </summary>
     Public Sub EditCell(grid As DataGridView, row As Integer, col As Integer, text As String)
         Using done As New ManualResetEvent(False)
             Ui(Sub()
+                   grid.Focus()
                    grid.CurrentCell = grid.Rows(row).Cells(col)
                    grid.BeginEdit(True)
                    grid.EditingControl.Text = text
@@ -149,9 +154,28 @@ Public Module ProgramHost
         End Using
     End Sub
 
-    ''' <summary>Lets a control raise one of its events through its protected On... method, as Windows Forms does (OnMouseUp, OnKeyDown).</summary>
+    ''' <summary>An instruction picked for a ladder cell, then its operands typed one field after the other.</summary>
+    Public Sub Put(main As ZenneLio.AnaSayfa, row As Integer, col As Integer, komut As String, ParamArray operands() As String)
+        Ui(Sub()
+               main.DataGridView4.CurrentCell = main.DataGridView4(col, row)
+               main.Element_Dialog(False, Nothing)
+               main.InstructionCombo.SelectedItem = komut
+               main.InstructionCombo.DroppedDown = False
+               main.Element_Dialog(False, Nothing)
+               For Each operand In operands
+                   main.SetVariableTextBox.Text = operand
+                   main.SaveVariableData()
+                   main.GetNexIndex()
+                   main.GetSelectedVariable(Nothing, False)
+               Next
+               main.SetVariableTextBox.Visible = False
+               main.SetVariableCombo.Visible = False
+           End Sub)
+    End Sub
+
+    ''' <summary>Lets a control raise one of its events through its protected On... method, as Windows Forms does (OnMouseUp, OnKeyDown, OnNodeMouseDoubleClick).</summary>
     Public Sub Raise(control As Control, onEvent As String, e As EventArgs)
-        Dim method = GetType(Control).GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim method = control.GetType().GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Ui(Sub() method.Invoke(control, New Object() {e}))
     End Sub
 End Module
