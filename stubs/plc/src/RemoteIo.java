@@ -55,6 +55,7 @@ final class RemoteIo {
                 DatagramPacket p = new DatagramPacket(b, b.length);
                 try {
                     mc.receive(p);
+                    if (Plc.u16(cfg, 0) == 8000 && answer(mc, p, b)) continue;  // a read, when the module's port is 8000 too
                     if (p.getLength() != 50 || b[49] != 0) continue;  // not a configuration request
                     synchronized (this) {
                         System.arraycopy(b, 0, cfg, 0, 20);
@@ -63,7 +64,7 @@ final class RemoteIo {
                         cfg[49] = 1;
                         mc.send(new DatagramPacket(cfg.clone(), 50, GROUP, 8000));
                         Main.log("Remote-IO module configured, UDP port " + Plc.u16(cfg, 0) + ", id " + (cfg[2] & 0xFF));
-                        if (Plc.u16(cfg, 0) != unicast.getLocalPort()) bind();
+                        if (Plc.u16(cfg, 0) != (unicast == null ? 8000 : unicast.getLocalPort())) bind();
                     }
                 } catch (IOException e) {
                     Main.log("Remote-IO: " + e);
@@ -72,9 +73,11 @@ final class RemoteIo {
         });
     }
 
-    /** (Re)opens the unicast port of the configuration and answers F0 0F [id] there. */
+    /** (Re)opens the unicast port of the configuration and answers F0 0F [id] there; port 8000 is the multicast socket's. */
     private synchronized void bind() throws IOException {
         if (unicast != null) unicast.close();
+        unicast = null;
+        if (Plc.u16(cfg, 0) == 8000) return;
         DatagramSocket s = new DatagramSocket(Plc.u16(cfg, 0));
         unicast = s;
         Main.daemon(() -> {
@@ -83,19 +86,24 @@ final class RemoteIo {
                 DatagramPacket p = new DatagramPacket(b, b.length);
                 try {
                     s.receive(p);
-                    synchronized (this) {
-                        if (p.getLength() != 3 || b[0] != (byte) 0xF0 || b[1] != 0x0F || b[2] != cfg[2]) continue;
-                        byte[] r = new byte[52];
-                        r[0] = (byte) 0xF0;
-                        r[1] = 0x0F;
-                        System.arraycopy(cfg, 0, r, 2, 50);
-                        s.send(new DatagramPacket(r, 52, p.getSocketAddress()));
-                    }
+                    answer(s, p, b);
                 } catch (IOException e) {
                     // closed for a new port
                 }
             }
         });
+    }
+
+    /** Answers a read request F0 0F [id] with F0 0F and the configuration; false for any other packet. */
+    private synchronized boolean answer(DatagramSocket s, DatagramPacket p, byte[] b) throws IOException {
+        if (p.getLength() != 3 || b[0] != (byte) 0xF0 || b[1] != 0x0F) return false;
+        if (b[2] != cfg[2]) return true;
+        byte[] r = new byte[52];
+        r[0] = (byte) 0xF0;
+        r[1] = 0x0F;
+        System.arraycopy(cfg, 0, r, 2, 50);
+        s.send(new DatagramPacket(r, 52, p.getSocketAddress()));
+        return true;
     }
 
     private static InetAddress address(String a) {
