@@ -35,8 +35,10 @@ Public Class DataFileTests
         Assert.Equal("4 AQ 12 Bits (SM-50004-00)", group(5))
         Assert.Equal("4 AI 16 Bits 2 AQ 12 Bits (SM-60402-00)", group(6))
         Assert.Equal("2 Counter 32 Bits (SM-98000-00)", group(7))
-        ' GetModuleString gives the record a rack cell keeps: lengths, the first free addresses, parameter defaults.
-        Assert.Equal("4 AI 16 Bits 2 AQ 12 Bits (SM-60402-00);14;97;8;4;0;0;17;17;0;0;0;0",
+        ' GetModuleString gives the record a rack cell keeps: lengths, the first addresses the CPU leaves free for the
+        ' slot selected beside it, parameter defaults.
+        Ui(Sub() main.HardwareDtGrid.CurrentCell = main.HardwareDtGrid(1, 0))
+        Assert.Equal("4 AI 16 Bits 2 AQ 12 Bits (SM-60402-00);14;97;8;4;1;1;17;17;0;0;0;0",
                      Ui(Function() CStr(main.GetModuleString("4 AI 16 Bits 2 AQ 12 Bits (SM-60402-00)"))))
     End Sub
 End Class
