@@ -17,38 +17,7 @@ Partial Public Class AnaSayfa
                 Exit Sub
             End If
         Next
-        Select Case e.Node.Text
-            Case "Cpu" : Hard_TextBox.Text = mesaj(85)
-            Case "Raspberry Pi (SC-00808-00)" : Hard_TextBox.Text = mesaj(180)
-            Case "STM 407 (SC-03210-80)" : Hard_TextBox.Text = mesaj(195)
-            Case "CPU ZERO (SC-03210-00)" : Hard_TextBox.Text = mesaj(242)
-            Case "CPU ONE (SC-00604-00)" : Hard_TextBox.Text = mesaj(243)
-            Case "CPU 100 (SC-10808-00)" : Hard_TextBox.Text = mesaj(196)
-            Case "CPU 100F (SC-10808-20)" : Hard_TextBox.Text = mesaj(197)
-            Case "CPU 100R (SC-10808-40)" : Hard_TextBox.Text = mesaj(198)
-            Case "CPU 101 (SC-11410-00)" : Hard_TextBox.Text = mesaj(199)
-            Case "CPU 101F (SC-11410-20)" : Hard_TextBox.Text = mesaj(200)
-            Case "CPU 101R (SC-11410-40)" : Hard_TextBox.Text = mesaj(201)
-            Case "CPU 102 (SC-11210-00)" : Hard_TextBox.Text = mesaj(202)
-            Case "CPU 102F (SC-11210-20)" : Hard_TextBox.Text = mesaj(203)
-            Case "CPU 102R (SC-11210-40)" : Hard_TextBox.Text = mesaj(204)
-            Case "CPU 200 (SC-20808-00)" : Hard_TextBox.Text = mesaj(205)
-            Case "CPU 200F (SC-20808-20)" : Hard_TextBox.Text = mesaj(206)
-            Case "CPU 200R (SC-20808-40)" : Hard_TextBox.Text = mesaj(207)
-            Case "CPU 201 (SC-21410-00)" : Hard_TextBox.Text = mesaj(208)
-            Case "CPU 201F (SC-21410-20)" : Hard_TextBox.Text = mesaj(209)
-            Case "CPU 201R (SC-21410-40)" : Hard_TextBox.Text = mesaj(210)
-            Case "CPU 202 (SC-21210-00)" : Hard_TextBox.Text = mesaj(211)
-            Case "CPU 202F (SC-21210-20)" : Hard_TextBox.Text = mesaj(212)
-            Case "CPU 202R (SC-21210-40)" : Hard_TextBox.Text = mesaj(213)
-            Case "CPU 301 (SC-31410-00)" : Hard_TextBox.Text = mesaj(248)
-            Case "HMI Basic L0 (xB-xxxxxx-0x)" : Hard_TextBox.Text = mesaj(249)
-            Case "HMI Basic L1 (xB-xxxxxx-1x)" : Hard_TextBox.Text = mesaj(250)
-            Case "HMI Basic L2 (xB-xxxxxx-2x)" : Hard_TextBox.Text = mesaj(251)
-            Case "HMI Plus L0 (xP-xxxxxx-0x)" : Hard_TextBox.Text = mesaj(252)
-            Case "HMI Plus L1 (xP-xxxxxx-1x)" : Hard_TextBox.Text = mesaj(253)
-            Case "HMI Plus L2 (xP-xxxxxx-2x)" : Hard_TextBox.Text = mesaj(254)
-        End Select
+        CpuSelectDialog.CpuAçıklamaYaz(e.Node.Text, Hard_TextBox)
     End Sub
 
     ''' <summary>

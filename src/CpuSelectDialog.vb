@@ -59,9 +59,16 @@ Public Class CpuSelectDialog
         Close()
     End Sub
     Private Sub Hard_TreeView_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles Hard_TreeView.AfterSelect
+        CpuAçıklamaYaz(Hard_TreeView.SelectedNode.Text, Hard_TextBox)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the description of a CPU node into the box; the main form's hardware catalogue shows the same texts.
+    ''' </summary>
+    Friend Shared Sub CpuAçıklamaYaz(ByVal node As String, ByVal Hard_TextBox As TextBox)
         ' A new model needs a Case here for its description and one in OkClick to be accepted.
         ' "Silver Family" and any unlisted text leave the previous description showing.
-        Select Case Hard_TreeView.SelectedNode.Text
+        Select Case node
             Case "Cpu"
                 Hard_TextBox.Text = AnaSayfa.mesaj(85)
                 Exit Select

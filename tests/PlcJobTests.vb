@@ -21,24 +21,6 @@ Public Class PlcJobTests
         Return main
     End Function
 
-    ''' <summary>An instruction picked for a ladder cell, then its operands typed one field after the other.</summary>
-    Private Shared Sub Put(main As ZenneLio.AnaSayfa, row As Integer, col As Integer, komut As String, ParamArray operands() As String)
-        Ui(Sub()
-               main.DataGridView4.CurrentCell = main.DataGridView4(col, row)
-               main.Element_Dialog(False, Nothing)
-               main.InstructionCombo.SelectedItem = komut
-               main.InstructionCombo.DroppedDown = False
-               main.Element_Dialog(False, Nothing)
-               For Each operand In operands
-                   main.SetVariableTextBox.Text = operand
-                   main.SaveVariableData()
-                   main.GetNexIndex()
-                   main.GetSelectedVariable(Nothing, False)
-               Next
-               main.SetVariableTextBox.Visible = False
-               main.SetVariableCombo.Visible = False
-           End Sub)
-    End Sub
 
     ''' <summary>
     ''' Load (F9): ticks all blocks and the configuration, or lists one block, presses Load and answers the
