@@ -322,8 +322,12 @@ Partial Public Class AnaSayfa
 
     Private Sub data_bloklar_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles data_bloklar.CellEndEdit
         If Status_On.Visible Then
-            data_adres_yap()
-            initial_kontrol()
+            ' Mono ends the edit of the new row before the typed value is in it, so the block is
+            ' addressed and checked once the edit is over.
+            BeginInvoke(New MethodInvoker(Sub()
+                                              data_adres_yap()
+                                              initial_kontrol()
+                                          End Sub))
         Else
             If e.ColumnIndex = 5 Then
                 Try

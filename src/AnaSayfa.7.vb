@@ -297,7 +297,8 @@ Partial Public Class AnaSayfa
         TreeView1.Nodes(1).Nodes(13).Nodes.Add("TP")
 
         '.....................................
-        TreeView3.Nodes.Add("Default", "Default")
+        ' The status table shows the Default group of a new project even while its tab is open.
+        TreeView3.SelectedNode = TreeView3.Nodes.Add("Default", "Default")
         ' Opening from a project leaves the connection fields, the Data Block node and the
         ' standard blocks untouched here. Only a new project sets them and calls blok_getir.
         If projeden Then 'proje den açılıyorsa

@@ -109,12 +109,14 @@ Public Module ProgramHost
         Loop
     End Function
 
-    ''' <summary>Starts a new project with the CPU, as the user does: ToolStripButton1 "New", then CpuSelectDialog.</summary>
-    Public Sub NewProject(cpu As String)
+    ''' <summary>Starts a new project with the CPU, as the user does: ToolStripButton1 "New", then CpuSelectDialog; then opens the tab.</summary>
+    Public Sub NewProject(cpu As String, Optional tab As Integer = 0)
         Dim main = Program()
         Dim done = Begin(Sub() main.ToolStripButton1.PerformClick())
         NewProjectAnswer(WaitFor(Of ZenneLio.CpuSelectDialog)(), cpu)
         main.EndInvoke(done)
+        ' Each test begins on the tab it works on (the Program tab, where the program opens); the tests run in any order.
+        Ui(Sub() main.TabControl1.SelectedIndex = tab)
     End Sub
 
     ''' <summary>

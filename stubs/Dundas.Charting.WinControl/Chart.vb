@@ -97,7 +97,12 @@ Namespace Dundas.Charting.WinControl
             If Not target.Scale.MinAuto Then target.Scale.Min = source.Minimum
             target.Scale.MaxAuto = Double.IsNaN(source.Maximum)
             If Not target.Scale.MaxAuto Then target.Scale.Max = source.Maximum
-            If source.LabelStyle.Format <> "" Then target.Scale.Format = source.LabelStyle.Format
+            ' A time format (the areas' "T") fits a date axis only; a number axis shows plain numbers.
+            If target.Type <> AxisType.Date Then
+                target.Scale.Format = "g"
+            ElseIf source.LabelStyle.Format <> "" Then
+                target.Scale.Format = source.LabelStyle.Format
+            End If
             target.MajorGrid.Color = source.MajorGrid.LineColor
         End Sub
 
