@@ -228,6 +228,9 @@ sec:
         On Error Resume Next
         Dim i As Integer
         With DataGridView3
+            ' Mono ends the edit of the new row before the typed value is in it: the row is checked
+            ' once the edit is over (sent again with the form as sender).
+            If sender IsNot Me AndAlso .Rows(e.RowIndex).IsNewRow Then BeginInvoke(New DataGridViewCellEventHandler(AddressOf DataGridView3_CellEndEdit), Me, e) : Exit Sub
             If e.ColumnIndex = 0 Then
                 Dim kont As String = AdressDuzelt(.Rows(e.RowIndex).Cells(0).Value)
                 ' A blank address removes the row and moves focus to the new row.
@@ -246,12 +249,19 @@ sec:
             End If
             ' Column 0 is locked everywhere but the new row, so an address can only be typed into
             ' a fresh row. This is what lets the duplicate check below skip the last two rows.
-            .Columns(0).ReadOnly = True
-            .Rows(.RowCount - 1).Cells(0).ReadOnly = False
+            ' Mono edits no cell of a read-only column, so the cells are locked one by one.
+            .Rows(e.RowIndex).Cells(0).ReadOnly = Not .Rows(e.RowIndex).IsNewRow
             ' This is set after any kept edit, in any column.
             SymbolChanged = True
 
         End With
+    End Sub
+
+    ' A row put into the symbol table gets its address locked; the new row stays open for one.
+    Private Sub DataGridView3_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView3.RowsAdded
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            DataGridView3.Rows(i).Cells(0).ReadOnly = Not DataGridView3.Rows(i).IsNewRow
+        Next
     End Sub
 
 End Class

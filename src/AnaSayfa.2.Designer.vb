@@ -315,7 +315,6 @@ Partial Class AnaSayfa
         Me.Adress_3.HeaderText = "Address"
         Me.Adress_3.MaxInputLength = 13
         Me.Adress_3.Name = "Adress_3"
-        Me.Adress_3.ReadOnly = True
         Me.Adress_3.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.Adress_3.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Adress_3.Width = 150

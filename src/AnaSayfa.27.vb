@@ -317,6 +317,11 @@ Partial Public Class AnaSayfa
         SetVariableCombo.Visible = False
         SetVariableTimer.Enabled = False
     End Sub
+    ' Windows moves the focus on from the box when it is hidden, so its entry is validated (and saved)
+    ' before the program goes on, for instance to another project; Mono leaves the focus in it.
+    Private Sub SetVariableTextBox_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetVariableTextBox.VisibleChanged
+        If Not SetVariableTextBox.Visible And SetVariableTextBox.Focused Then DataGridView4.Select()
+    End Sub
     Private Sub SetVariableTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetVariableTimer.Tick
         ' Each tick moves one item in the direction named by the Tag and copies that item into the
         ' text box. Any other Tag turns the timer off.

@@ -243,9 +243,7 @@ Partial Public Class AnaSayfa
                     DataGridView3.Rows(col).Cells(1).Value = virgulsu(2)
                     DataGridView3.Rows(col).Cells(2).Value = virgulsu(3)
                 Next
-                DataGridView3.Columns(0).ReadOnly = True
-                ' Column 0 is read-only except in the last row.
-                DataGridView3.Rows(DataGridView3.RowCount - 1).Cells(0).ReadOnly = False
+                ' Column 0 is read-only except in the last row: DataGridView3_RowsAdded locks each row.
             End If
 
         End If

@@ -144,7 +144,7 @@ ChkError:
 
             End If
 
-            If Mid$(str_ilk, k, 1) = "İ" Or Mid$(str_ilk, k, 1) = "i" Then Mid(alisveris, k, 1) = "I"
+            If Mid$(str_ilk, k, 1) = "İ" Or Mid$(str_ilk, k, 1) = "i" Then Mid(alisveris, alisveris.Length, 1) = "I"
 
         Next
         If alisveris.StartsWith("F") Or alisveris.StartsWith("I") Or alisveris.StartsWith("Q") Then

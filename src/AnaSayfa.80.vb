@@ -339,7 +339,7 @@ Partial Public Class AnaSayfa
 
         For i = DataGridView3.CurrentCell.RowIndex + 1 To DataGridView3.RowCount - 2
 
-            deger = DataGridView3.Rows(i).Cells(1).Value.ToString.ToUpper
+            deger = Convert.ToString(DataGridView3.Rows(i).Cells(1).Value).ToUpper
 
             ' InStr returns the start position for an empty search text, so an empty box matches
             ' the next row.
@@ -350,7 +350,7 @@ Partial Public Class AnaSayfa
                 Exit Sub
             End If
 
-            deger = DataGridView3.Rows(i).Cells(2).Value.ToString.ToUpper
+            deger = Convert.ToString(DataGridView3.Rows(i).Cells(2).Value).ToUpper
 
             If InStr(1, deger, TextBox7.Text.ToUpper) > 0 Then
 
@@ -369,7 +369,7 @@ Partial Public Class AnaSayfa
 
             For i = 0 To DataGridView3.RowCount - 2
 
-                deger = DataGridView3.Rows(i).Cells(1).Value.ToString.ToUpper
+                deger = Convert.ToString(DataGridView3.Rows(i).Cells(1).Value).ToUpper
 
                 If InStr(1, deger, TextBox7.Text.ToUpper) > 0 Then
 
@@ -378,7 +378,7 @@ Partial Public Class AnaSayfa
                     Exit Sub
                 End If
 
-                deger = DataGridView3.Rows(i).Cells(2).Value.ToString.ToUpper
+                deger = Convert.ToString(DataGridView3.Rows(i).Cells(2).Value).ToUpper
 
                 If InStr(1, deger, TextBox7.Text.ToUpper) > 0 Then
 

@@ -148,7 +148,7 @@ Partial Public Class AnaSayfa
             If tip = "Floating" Then
                 bayt = BitConverter.GetBytes(CSng(deger))
             ElseIf tip = "Date" And Not IsNumeric(deger) Then
-                bayt = BitConverter.GetBytes(CLng((Date.ParseExact(deger, "dd.MM.yyyy", Nothing) - New Date(1990, 1, 1)).Days))
+                bayt = BitConverter.GetBytes(CLng((Date.Parse(deger) - New Date(1990, 1, 1)).Days))
             ElseIf tip = "Time Of Day" And Not IsNumeric(deger) Then
                 bayt = BitConverter.GetBytes(CLng(TimeSpan.Parse(deger).TotalMilliseconds))
             Else

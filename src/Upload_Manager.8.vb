@@ -1188,7 +1188,7 @@ Partial Public Class Upload_Manager
                 islem_turu = "LIM_UI"
                 a_adr = Adr_Yap_Analog(Bl_Adr, Byt_Adr + 1)
                 ' LIM_UI keeps both limit fields as returned, while LIM_SI reads them as signed
-                ' and LIM_FI reads them as floats. All three use the same offsets and end with the
+                ' and LIM_F reads them as floats. All three use the same offsets and end with the
                 ' address at +17.
                 s_adr = Adr_Yap_Analog_Sayılı(Bl_Adr, Byt_Adr + 4)
                 z_adr = Adr_Yap_Analog_Sayılı(Bl_Adr, Byt_Adr + 9)
@@ -1216,7 +1216,7 @@ Partial Public Class Upload_Manager
                 a_s_adr = Adr_Yap_Analog(Bl_Adr, Byt_Adr + 14)
                 Instruction_olumlu_adr_tmp(Ins_Cnt) = CInt(epr_adr_bul(Bl_Adr, Byt_Adr + 17))
             Case 116
-                islem_turu = "LIM_FI"
+                islem_turu = "LIM_F"
                 a_adr = Adr_Yap_Analog(Bl_Adr, Byt_Adr + 1)
                 deger = Adr_Yap_Analog_Sayılı(Bl_Adr, Byt_Adr + 4)
                 If IsNumeric(deger) = True Then

@@ -15,7 +15,8 @@ Public Class CompileTests
         Dim main = Program()
         Dim network = {({"NO", "D2.X10.3"}), ({">UI", "IW 6", "ID 8"}), ({"Q", "Q 1.7"}),
                        ({"NC", "C 3"}), ({"<SI", "QB 2", "-5"}), ({"S", "F 2.0"}),
-                       ({"NO", "T 5"}), ({">F", "FD 4", "1.5"}), ({"R", "D0.X1.0"})}
+                       ({"NO", "T 5"}), ({">F", "FD 4", "1.5"}), ({"R", "D0.X1.0"}),
+                       ({"LIM_F", "ID 8", "-1.5", "2.5", "QD 4"})}
         For k = 0 To network.Length - 1
             Put(main, k \ 3, k Mod 3, network(k)(0), network(k).Skip(1).ToArray())
         Next
@@ -50,7 +51,7 @@ Public Class CompileTests
         For i = 0 To ZenneLio.AnaSayfa.Blok_Epr_Adr(3, 1) - 1
             ZenneLio.AnaSayfa.Up_Blok_Epr_Data(3, i) = ZenneLio.AnaSayfa.Blok_Epr_Data(3, i)
         Next
-        Dim start = {0, 13, 30, 39, 52, 69, 78, 91, 108}
+        Dim start = {0, 13, 30, 39, 52, 69, 78, 91, 108, 117}
         Dim upload = Ui(Function() New ZenneLio.Upload_Manager())
         Dim cells = Ui(Function() Enumerable.Range(0, network.Length).Select(Function(k) CStr(main.DataGridView5(k Mod 3, k \ 3).Value)).ToArray())
         Dim decoded = Ui(Function() Enumerable.Range(0, network.Length).Select(Function(k) upload.Instruction_Tag_bul(3, start(k), k) & "0;").ToArray())

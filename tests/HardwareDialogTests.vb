@@ -172,7 +172,7 @@ Public Class HardwareDialogTests
         Dim limit = Now.AddSeconds(30)
         Do
             ' Mono shows the dialog as a form whose owner field is the dialog.
-            Dim form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
+            Dim form = Forms().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
             If form IsNot Nothing Then
                 Dim dialog = form.GetType().GetField("owner", flags).GetValue(form)
                 If TypeOf dialog Is FileDialog Then
@@ -197,7 +197,7 @@ Public Class HardwareDialogTests
     Private Shared Function JobEnd(job As IAsyncResult) As String
         Dim limit = Now.AddSeconds(60)
         Do Until job.IsCompleted
-            If Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible) Then
+            If Forms().Any(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible) Then
                 Dim text = Answer()
                 Do Until job.IsCompleted
                     If Now > limit Then Throw New TimeoutException("The job did not end.")

@@ -147,7 +147,7 @@ Public Class LadderTests
         Dim sor As Form = Nothing
         Do While sor Is Nothing
             Threading.Thread.Sleep(50)
-            sor = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.GetType() Is GetType(Form) AndAlso f.Visible)
+            sor = Forms().FirstOrDefault(Function(f) f.GetType() Is GetType(Form) AndAlso f.Visible)
         Loop
         Ui(Sub()
                sor.Controls.OfType(Of TextBox)().Single().Text = "Start"
@@ -258,5 +258,16 @@ Public Class LadderTests
         Assert.StartsWith("NO;I 0.1;", Hücre(main, 0, 0))
         ağ = diğer()
         Assert.Equal(1, Ui(Function() CInt(ağ.Tag)))
+    End Sub
+
+    <Fact>
+    Public Sub ANewProjectHoldsNothingOfTheNetworkLastEdited()
+        Dim main = Yeni()
+        Put(main, 0, 0, "NO", "I 0.0")
+        NewProject("CPU 201 (SC-21410-00)")
+        ' The operand box left the focus when it closed, so nothing of the old network is saved into the new blocks.
+        Dim dolu = Ui(Function() main.Bloklar.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not CStr(r.Cells(0).Value).StartsWith("DB")).
+                          Count(Function(r) Enumerable.Range(3, 256).Any(Function(c) Convert.ToString(r.Cells(c).Value) <> "")))
+        Assert.Equal(0, dolu)
     End Sub
 End Class

@@ -66,6 +66,8 @@ Public Class LinkTests
                    Assert.Equal({0, &H38, 2, &H40, 4, &HFF, &HFE}, Bytes(main.Yaz_Str_Yap("D1.W4", "-2", "SInteger")))
                    Assert.Equal({0, &H38, 1, &H80, &H14, &H3F, &HC0, 0, 0}, Bytes(main.Yaz_Str_Yap("D0.D20", "1.5", "Floating")))
                    Assert.Equal({0, &H37, 0, 4, 0, 5, 1}, Bytes(main.Yaz_Str_Yap("Q 0.5", "True", "Bool")))
+                   ' A date, as the tables check it, goes as its days since 1 Jan 1990.
+                   Assert.Equal({0, &H38, 2, &H40, 6, 0, 31}, Bytes(main.Yaz_Str_Yap("D1.W6", main.Db_val_kontrol(New Date(1990, 2, 1).ToString("d"), "Date"), "Date")))
                    ' Over the serial link the frame carries its CRC.
                    ZenneLio.AnaSayfa.rtu_or_tcp = False
                    main.rcv_str = main.Yaz_Str_Yap("Q 0.5", "True", "Bool")

@@ -11,7 +11,7 @@ Public Class PlcJobTests
     Private Shared Function NewProgram() As ZenneLio.AnaSayfa
         Dim main = Program()
         ' Until the splash screen has gone, the main form's own timers (the online pump Poke) do not tick.
-        Do While Application.OpenForms.OfType(Of ZenneLio.SplashScreen1)().Any()
+        Do While Forms().OfType(Of ZenneLio.SplashScreen1)().Any()
             Thread.Sleep(50)
         Loop
         NewProject("CPU 201 (SC-21410-00)")
@@ -330,7 +330,7 @@ Public Class PlcJobTests
             Assert.True(running())
         Finally
             Boxes()
-            For Each f In Application.OpenForms.OfType(Of Form).Where(Function(d) TypeOf d Is ZenneLio.PlcDownload OrElse TypeOf d Is ZenneLio.Download_Manager).ToList()
+            For Each f In Forms().Where(Function(d) TypeOf d Is ZenneLio.PlcDownload OrElse TypeOf d Is ZenneLio.Download_Manager).ToList()
                 Ui(Sub() f.Close(), f)
             Next
             If CInt(Ui(Function() main.SimulatorOn.Tag)) = 1 Then Ui(Sub() main.SimulatorOn.PerformClick())

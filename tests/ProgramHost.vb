@@ -25,18 +25,18 @@ Public Module ProgramHost
             ' Form1_Load sets LoadComplate as its last step.
             Dim loaded = GetType(ZenneLio.AnaSayfa).GetField("LoadComplate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Do While mainForm Is Nothing OrElse Not CBool(loaded.GetValue(mainForm))
-                mainForm = Application.OpenForms.OfType(Of ZenneLio.AnaSayfa)().FirstOrDefault()
+                mainForm = Forms().OfType(Of ZenneLio.AnaSayfa)().FirstOrDefault()
                 If Now > limit Then Throw New TimeoutException("The main form did not come up.")
                 Thread.Sleep(100)
             Loop
             ' The main window shows once the splash screen has gone; until then it takes no drawing.
-            Do While Application.OpenForms.OfType(Of ZenneLio.SplashScreen1)().Any()
+            Do While Forms().OfType(Of ZenneLio.SplashScreen1)().Any()
                 If Now > limit Then Throw New TimeoutException("The splash screen stayed.")
                 Thread.Sleep(50)
             Loop
             StartState = Ui(Function() New String() {mainForm.Text, CStr(mainForm.DataGridView10.Rows(0).Cells(0).Value), CStr(mainForm.LanguagesCombo.SelectedItem)})
             ' The what's-new window opens beside the main form at the first start of a version.
-            Dim teaching = Application.OpenForms.OfType(Of ZenneLio.Teaching)().FirstOrDefault()
+            Dim teaching = Forms().OfType(Of ZenneLio.Teaching)().FirstOrDefault()
             If teaching IsNot Nothing Then Ui(Sub() teaching.Close())
         End If
         Return mainForm
@@ -57,6 +57,16 @@ Public Module ProgramHost
             If found IsNot Nothing Then Return found
         Next
         Return Nothing
+    End Function
+
+    ''' <summary>The forms open now; when the program's thread opens or closes one while they are read, they are read again.</summary>
+    Public Function Forms() As Form()
+        Do
+            Try
+                Return Application.OpenForms.Cast(Of Form)().ToArray()
+            Catch ex As InvalidOperationException
+            End Try
+        Loop
     End Function
 
     ''' <summary>Runs a step on the program's thread and waits for it.</summary>
@@ -83,7 +93,7 @@ Public Module ProgramHost
         ' Mono raises a form's first Load from a message after it is shown: until then its Load has not run.
         Dim loaded = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Do
-            Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+            Dim f = Forms().OfType(Of T)().FirstOrDefault()
             If f IsNot Nothing AndAlso f.IsHandleCreated AndAlso f.Visible AndAlso CBool(loaded.GetValue(f)) Then Return f
             If Now > limit Then Throw New TimeoutException(GetType(T).Name & " did not open.")
             Thread.Sleep(50)
@@ -94,7 +104,7 @@ Public Module ProgramHost
     Public Function Answer(Optional button As DialogResult = DialogResult.OK, Optional seconds As Integer = 20) As String
         Dim limit = Now.AddSeconds(seconds)
         Do
-            For Each f As Form In Application.OpenForms
+            For Each f In Forms()
                 If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
                     Dim text = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
                     Ui(Sub()

@@ -143,7 +143,7 @@ Public Class SaveTests
         Dim dialog As FileDialog = Nothing
         Dim limit = Now.AddSeconds(20)
         Do While dialog Is Nothing And Now < limit
-            dialog = Application.OpenForms.Cast(Of Form).Select(Function(f) TryCast(f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f), FileDialog)).FirstOrDefault(Function(d) d IsNot Nothing)
+            dialog = Forms().Select(Function(f) TryCast(f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f), FileDialog)).FirstOrDefault(Function(d) d IsNot Nothing)
             Threading.Thread.Sleep(50)
         Loop
         AnswerFileDialog(dialog, file)

@@ -65,7 +65,7 @@ Public Class StatusTableTests
     Public Sub TypedLinesGetTheirAddressSymbolTypeAndErrors()
         Dim main = StatusTab()
         Symbol(main, "IB 3", "Level")
-        EditCell(main.DataGridView1, 0, 0, "ib 3")
+        EditCell(main.DataGridView1, 0, 0, " ib 3")
         EditCell(main.DataGridView1, 1, 0, "q5")
         EditCell(main.DataGridView1, 2, 0, "ib 2000")
         EditCell(main.DataGridView1, 3, 0, "i0,1")
