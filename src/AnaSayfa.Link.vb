@@ -69,33 +69,15 @@ Partial Public Class AnaSayfa
     ''' double word), H bits 0-3 and L = the 12-bit address: I 0+o, Q 1024+o, F 2048+o, T 3072+n,
     ''' C 3328+n, for a DB the byte offset. Bits are read as their whole byte. "D0.B1" gives 01 20
     ''' 01, "QW 4" gives 00 44 04. The expected reply size is added to rcv_data_len. Text that is
-    ''' no such address gives "".
+    ''' no such address gives "". A Temp of the function block shown is H = size + &amp;H10, L = its number.
     ''' </summary>
     Public Function adr_kodla(ByVal adres As String) As String
-        Try
-            Dim boy As Integer = adr_boy(adres)
-            Dim blok, deger As Integer
-            If adres.StartsWith("D") Then
-                Dim p() As String = Split(adres, ".")
-                blok = CInt(Mid(p(0), 2)) + 1
-                deger = CInt(Mid(p(1), 2))
-            Else
-                deger = CInt(Split(Split(adres, " ")(1), ".")(0))
-                Select Case Mid(adres, 1, 1)
-                    Case "I"
-                    Case "Q" : deger += 1024
-                    Case "F" : deger += 2048
-                    Case "T" : deger += 3072
-                    Case "C" : deger += 3328
-                    Case Else : Return ""
-                End Select
-            End If
-            Dim kod As String = Chr(blok) & Chr((boy << 5) Or (deger >> 8)) & Chr(deger And &HFF)
-            rcv_data_len += Math.Max(boy, 1)
-            Return kod
-        Catch ex As Exception
-            Return ""
-        End Try
+        ' The compiler's address code (AdresKodu); a Temp is one of the function block shown, H bit 4.
+        Dim a, v, bitNo As Integer
+        Dim boy As Integer = AdresKodu(adres, If(TextBox2.Text.StartsWith("FB "), Split(TextBox2.Text, " ")(1), ""), a, v, bitNo)
+        If boy < 0 Then Return ""
+        rcv_data_len += Math.Max(boy, 1)
+        Return Chr(a) & Chr((boy << 5) Or (v >> 8)) & Chr(v And &HFF)
     End Function
 
     ''' <summary>

@@ -55,6 +55,31 @@ Public Class LinkTests
     End Sub
 
     <Fact>
+    Public Sub ATempOfTheFunctionBlockShownIsReadWithItsSize()
+        NewProject("CPU 201 (SC-21410-00)")
+        Dim main = Program()
+        ' FB 0 with a word parameter (Temp0), made from the Function Block menu and Add input/output.
+        Ui(Sub()
+               main.TreeView1.SelectedNode = main.TreeView1.Nodes(0).Nodes(5)
+               main.WewqeToolStripMenuItem.PerformClick()
+           End Sub)
+        Dim done = Begin(Sub() main.AddInputOutputToolStripMenuItem.PerformClick())
+        Dim tip = WaitFor(Of ZenneLio.FBAddParameter)()
+        Ui(Sub()
+               tip.RadioButton2.Checked = True
+               tip.OK_Button.PerformClick()
+           End Sub, tip)
+        main.EndInvoke(done)
+        Ui(Sub()
+               Assert.StartsWith("FB 0", main.TextBox2.Text)
+               Dim kod = main.adr_kodla("Temp0")
+               Assert.Equal({0, &H50, 0}, Bytes(kod))
+               Assert.Equal("Temp0", main.Adrden_isim_yap(kod))
+               Assert.Equal(2, main.OkunanByteCnt)
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OnlineWritesBuildTheWriteFrame()
         Dim main = Program()
         Dim tcp = ZenneLio.AnaSayfa.rtu_or_tcp
