@@ -347,17 +347,17 @@ Partial Public Class AnaSayfa
         GetUsage(dd, CStr(symbol_getir(dd)), False)
         ' A word starting at r - 1, and double words starting at r - 1 down to r - 3, also cover
         ' byte r, so they are queried too.
-        If r > 1 Then
+        If r > 0 Then
             dd = Type & "W " & r - 1
             GetUsage(dd, CStr(symbol_getir(dd)), False)
             dd = Type & "D " & r - 1
             GetUsage(dd, CStr(symbol_getir(dd)), False)
         End If
-        If r > 2 Then
+        If r > 1 Then
             dd = Type & "D " & r - 2
             GetUsage(dd, CStr(symbol_getir(dd)), False)
         End If
-        If r > 3 Then
+        If r > 2 Then
             dd = Type & "D " & r - 3
             GetUsage(dd, CStr(symbol_getir(dd)), False)
         End If

@@ -321,6 +321,8 @@ Partial Public Class AnaSayfa
         Net_close = True
         LockWindowUpdate(GetDesktopWindow())  'ekran renderdierman kapalı(blinklamayı önlemek için)
         TabControl2.TabPages.Clear()
+        ' Mono raises SelectedIndexChanged while the pages are cleared (which resets the flag) and again on the first page added.
+        Net_close = True
 
         Do While TabControl2.TabCount < toplam_kutu   'TabCount kadar networkl açılır
             ' Tabs are titled 1, 2, 3 and so on, while their indexes start at 0.

@@ -18,11 +18,11 @@ Public NotInheritable Class PlcStandIn
     Public ReadOnly SerialPath As String = ""
     Private ReadOnly java, socat As Process
 
-    Public Sub New(Optional tip As Integer = 15, Optional serial As Boolean = False, Optional web As Boolean = False)
+    Public Sub New(Optional tip As Integer = 15, Optional serial As Boolean = False, Optional web As Boolean = False, Optional unit As Integer = 0)
         Port = FreePort()
         WebPort = If(web, FreePort(), 0)
         Dim jar = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "plc", "build", "ZenneLio.jar"))
-        Dim args = "-jar """ & jar & """ --host 127.0.0.1 --port " & Port & " --tip " & tip & " --web-port " & WebPort
+        Dim args = "-jar """ & jar & """ --host 127.0.0.1 --port " & Port & " --tip " & tip & " --web-port " & WebPort & " --unit " & unit
         Dim serialPort = If(serial, FreePort(), 0)
         If serial Then args &= " --serial " & serialPort
         java = Start("java", args)
