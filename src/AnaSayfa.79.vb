@@ -119,6 +119,15 @@ Partial Public Class AnaSayfa
         End If
     End Sub
 
+    ' Mono selects the cell under the right button as under the left one (Windows keeps the selection), so a
+    ' selection the press falls in is put back for HardwareDtGrid_CellMouseUp and the menu to keep.
+    Private Sub HardwareDtGrid_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles HardwareDtGrid.CellMouseDown
+        If e.Button = MouseButtons.Right AndAlso HardwareDtGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Selected Then
+            Dim seçili = HardwareDtGrid.SelectedCells.Cast(Of DataGridViewCell).ToArray()
+            BeginInvoke(Sub() Array.ForEach(seçili, Sub(hücre) hücre.Selected = True))
+        End If
+    End Sub
+
     Private Sub HardwareDtGrid_CellMouseUp(sender As Object, e As DataGridViewCellMouseEventArgs) Handles HardwareDtGrid.CellMouseUp
         hrd_r = e.RowIndex
         hrd_c = e.ColumnIndex

@@ -2,13 +2,13 @@
 Public Class HardwareCatalogueTests
 
     ''' <summary>A new project on the Hardware tab.</summary>
-    Private Shared Function HardwareTab() As ZenneLio.AnaSayfa
+    Friend Shared Function HardwareTab() As ZenneLio.AnaSayfa
         NewProject("CPU 201 (SC-21410-00)", 4)
         Return Program()
     End Function
 
     ''' <summary>Slot (row, col) chosen in the rack, the item chosen in the catalogue and Add taken from its menu.</summary>
-    Private Shared Function Add(main As ZenneLio.AnaSayfa, row As Integer, col As Integer, item As String) As IAsyncResult
+    Friend Shared Function Add(main As ZenneLio.AnaSayfa, row As Integer, col As Integer, item As String) As IAsyncResult
         Ui(Sub()
                main.HardwareDtGrid.CurrentCell = main.HardwareDtGrid(col, row)
                main.Hard_TreeView.SelectedNode = FindNode(main.Hard_TreeView.Nodes, item)
@@ -19,11 +19,11 @@ Public Class HardwareCatalogueTests
         Return Begin(Sub() main.AddToolStripMenuItem2.PerformClick())
     End Function
 
-    Private Shared Function Slot(main As ZenneLio.AnaSayfa, row As Integer, col As Integer) As String
+    Friend Shared Function Slot(main As ZenneLio.AnaSayfa, row As Integer, col As Integer) As String
         Return Ui(Function() Convert.ToString(main.DataGridView10(col, row).Value))
     End Function
 
-    Private Shared Function Picture(main As ZenneLio.AnaSayfa, row As Integer, col As Integer) As Bitmap
+    Friend Shared Function Picture(main As ZenneLio.AnaSayfa, row As Integer, col As Integer) As Bitmap
         Return Ui(Function() New Bitmap(CType(main.HardwareDtGrid(col, row).Value, Image)))
     End Function
 

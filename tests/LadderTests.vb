@@ -9,7 +9,7 @@ Public Class LadderTests
     Private Const Gizli As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     ''' <summary>A new project, which opens the Main Block on its one empty network.</summary>
-    Private Shared Function Yeni() As ZenneLio.AnaSayfa
+    Friend Shared Function Yeni() As ZenneLio.AnaSayfa
         NewProject("CPU 201 (SC-21410-00)")
         Return Program()
     End Function
@@ -20,7 +20,7 @@ Public Class LadderTests
     End Sub
 
     ''' <summary>A key pressed (or let go) in a control, dispatched as the message loop does: pre-processing, then the control.</summary>
-    Private Shared Sub Tuş(c As Control, tuş As Keys, Optional bırak As Boolean = False)
+    Friend Shared Sub Tuş(c As Control, tuş As Keys, Optional bırak As Boolean = False)
         Dim m = Message.Create(c.Handle, If(bırak, &H101, &H100), New IntPtr(tuş), IntPtr.Zero)
         If c.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then
             GetType(Control).GetMethod("WndProc", Gizli).Invoke(c, {m})
@@ -58,7 +58,7 @@ Public Class LadderTests
                                     End Sub)
     End Sub
 
-    Private Shared Function Hücre(main As ZenneLio.AnaSayfa, satır As Integer, sütun As Integer) As String
+    Friend Shared Function Hücre(main As ZenneLio.AnaSayfa, satır As Integer, sütun As Integer) As String
         Return Ui(Function() Convert.ToString(main.DataGridView5(sütun, satır).Value))
     End Function
 

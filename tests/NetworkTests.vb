@@ -1,39 +1,18 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The editing jobs of the Program tab around the ladder grid: the parameters of a function block,
 ''' the links drawn with the D, U and L keys, the Refresh that tidies loose lines away, and the
 ''' networks (rungs) of a block with their comments.
 ''' </summary>
 Public Class NetworkTests
-    Private Const Gizli As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-
-    ''' <summary>A new project, which opens the Main Block on its one empty network.</summary>
-    Private Shared Function Yeni() As ZenneLio.AnaSayfa
-        NewProject("CPU 201 (SC-21410-00)")
-        Return Program()
-    End Function
-
-    ''' <summary>A key pressed in a control, dispatched as the message loop does: pre-processing, then the control.</summary>
-    Private Shared Sub Tuş(c As Control, tuş As Keys)
-        Dim m = Message.Create(c.Handle, &H100, New IntPtr(tuş), IntPtr.Zero)
-        If c.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then
-            GetType(Control).GetMethod("WndProc", Gizli).Invoke(c, {m})
-        End If
-    End Sub
 
     ''' <summary>A key pressed in the ladder grid on its current cell.</summary>
     Private Shared Sub Izgara(main As ZenneLio.AnaSayfa, tuş As Keys)
-        Ui(Sub() NetworkTests.Tuş(main.DataGridView4, tuş))
+        Ui(Sub() LadderTests.Tuş(main.DataGridView4, tuş))
     End Sub
 
     Private Shared Sub Hücreye(main As ZenneLio.AnaSayfa, satır As Integer, sütun As Integer)
         Ui(Sub() main.DataGridView4.CurrentCell = main.DataGridView4(sütun, satır))
     End Sub
-
-    Private Shared Function Hücre(main As ZenneLio.AnaSayfa, satır As Integer, sütun As Integer) As String
-        Return Ui(Function() Convert.ToString(main.DataGridView5(sütun, satır).Value))
-    End Function
 
     ''' <summary>A parameter made through a menu item of the function block (FBAddParameter asks its type).</summary>
     Private Shared Sub Parametre(main As ZenneLio.AnaSayfa, menü As ToolStripMenuItem, tip As Func(Of ZenneLio.FBAddParameter, RadioButton))
@@ -48,7 +27,7 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub FbParametersInsertedAndDeletedAreRenumbered()
-        Dim main = Yeni()
+        Dim main = LadderTests.Yeni()
         Dim fb As TreeNode = Ui(Function()
                                    main.TreeView1.SelectedNode = main.TreeView1.Nodes(0).Nodes(5)
                                    main.WewqeToolStripMenuItem.PerformClick()
@@ -71,24 +50,24 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub KeysDrawLinksUpRightAndDownFromTheCursor()
-        Dim main = Yeni()
+        Dim main = LadderTests.Yeni()
         Put(main, 1, 0, "NO", "I 0.1")
         ' U links the contact up and moves the cursor onto the line; L turns it right; D goes down from the next cell.
         Hücreye(main, 1, 0)
         Izgara(main, Keys.U)
-        Assert.EndsWith(";1;", Hücre(main, 1, 0))
-        Assert.Matches("^Vertical Line;.*;2;$", Hücre(main, 0, 0))
+        Assert.EndsWith(";1;", LadderTests.Hücre(main, 1, 0))
+        Assert.Matches("^Vertical Line;.*;2;$", LadderTests.Hücre(main, 0, 0))
         Izgara(main, Keys.L)
-        Assert.Matches("^Horizontal Line;.*;2;$", Hücre(main, 0, 0))
+        Assert.Matches("^Horizontal Line;.*;2;$", LadderTests.Hücre(main, 0, 0))
         Izgara(main, Keys.D)
-        Assert.Matches("^Vertical Line;.*;2;$", Hücre(main, 0, 1))
-        Assert.Matches("^Vertical Line;.*;1;$", Hücre(main, 1, 1))
+        Assert.Matches("^Vertical Line;.*;2;$", LadderTests.Hücre(main, 0, 1))
+        Assert.Matches("^Vertical Line;.*;1;$", LadderTests.Hücre(main, 1, 1))
         Assert.Equal(New Point(1, 1), Ui(Function() main.DataGridView4.CurrentCellAddress))
     End Sub
 
     <Fact>
     Public Sub RefreshTakesAwayLinesThatLeadNowhere()
-        Dim main = Yeni()
+        Dim main = LadderTests.Yeni()
         Put(main, 1, 1, "Q", "Q 0.1")
         Put(main, 0, 0, "NO", "I 0.1")
         ' A line down from the contact to the row of the coil stays; a line down from an empty cell goes.
@@ -96,22 +75,22 @@ Public Class NetworkTests
         Izgara(main, Keys.D)
         Hücreye(main, 0, 3)
         Izgara(main, Keys.D)
-        Assert.StartsWith("Vertical Line;", Hücre(main, 0, 3))
+        Assert.StartsWith("Vertical Line;", LadderTests.Hücre(main, 0, 3))
         Ui(Sub() main.ToolStripButton7.PerformClick())
-        Assert.Equal("", Hücre(main, 0, 3))
-        Assert.Equal("", Hücre(main, 1, 3))
-        Assert.Matches("^Vertical Line;.*;1;$", Hücre(main, 1, 0))
+        Assert.Equal("", LadderTests.Hücre(main, 0, 3))
+        Assert.Equal("", LadderTests.Hücre(main, 1, 3))
+        Assert.Matches("^Vertical Line;.*;1;$", LadderTests.Hücre(main, 1, 0))
         ' F5 in the grid tidies as well.
         Hücreye(main, 0, 3)
         Izgara(main, Keys.D)
-        Assert.StartsWith("Vertical Line;", Hücre(main, 0, 3))
+        Assert.StartsWith("Vertical Line;", LadderTests.Hücre(main, 0, 3))
         Izgara(main, Keys.F5)
-        Assert.Equal("", Hücre(main, 0, 3))
+        Assert.Equal("", LadderTests.Hücre(main, 0, 3))
     End Sub
 
     <Fact>
     Public Sub NetworksAreInsertedCopiedPastedCutAndDeletedWithTheirComments()
-        Dim main = Yeni()
+        Dim main = LadderTests.Yeni()
         Put(main, 0, 0, "NO", "I 0.1")
         Ui(Sub() main.TextBox1.Text = "Start")
         ' Copy of network 1, pasted into a new network 2 with its comment.
@@ -119,9 +98,9 @@ Public Class NetworkTests
                main.CopyToolStripMenuItem1.PerformClick()
                main.AddToolStripMenuItem.PerformClick()
            End Sub)
-        Assert.Equal("", Hücre(main, 0, 0))
+        Assert.Equal("", LadderTests.Hücre(main, 0, 0))
         Ui(Sub() main.PasteToolStripMenuItem1.PerformClick())
-        Assert.StartsWith("NO;I 0.1;", Hücre(main, 0, 0))
+        Assert.StartsWith("NO;I 0.1;", LadderTests.Hücre(main, 0, 0))
         Assert.Equal("Start", Ui(Function() main.TextBox1.Text))
         ' Insert on network 1 puts an empty network in front of it.
         Ui(Sub()
@@ -130,7 +109,7 @@ Public Class NetworkTests
                main.InsertToolStripMenuItem1.PerformClick()
            End Sub)
         Assert.Equal(3, Ui(Function() main.TabControl2.TabCount))
-        Assert.Equal("", Hücre(main, 0, 0))
+        Assert.Equal("", LadderTests.Hücre(main, 0, 0))
         ' Cut of the network now second (after Yes) leaves the empty one first and the paste second.
         Ui(Sub() main.TabControl2.SelectedIndex = 1)
         Assert.Equal("First", Ui(Function() main.TextBox1.Text))
@@ -138,13 +117,13 @@ Public Class NetworkTests
         Answer(DialogResult.Yes)
         main.EndInvoke(done)
         Assert.Equal(2, Ui(Function() main.TabControl2.TabCount))
-        Assert.Equal("", Hücre(main, 0, 0))
+        Assert.Equal("", LadderTests.Hücre(main, 0, 0))
         ' Del in the tabs deletes the empty network.
-        done = Begin(Sub() Tuş(main.TabControl2, Keys.Delete))
+        done = Begin(Sub() LadderTests.Tuş(main.TabControl2, Keys.Delete))
         Answer(DialogResult.Yes)
         main.EndInvoke(done)
         Assert.Equal(1, Ui(Function() main.TabControl2.TabCount))
-        Assert.StartsWith("NO;I 0.1;", Hücre(main, 0, 0))
+        Assert.StartsWith("NO;I 0.1;", LadderTests.Hücre(main, 0, 0))
         Assert.Equal("Start", Ui(Function() main.TextBox1.Text))
     End Sub
 End Class
