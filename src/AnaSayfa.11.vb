@@ -367,6 +367,8 @@ Partial Public Class AnaSayfa
         If e.KeyData = Keys.Enter Then
             Blok.Hide()
             Dim deger() As String = Split(TreeView1.SelectedNode.Text, "'")
+            ' The name box of the open block follows its node, or net_gotur no longer finds the block to save it.
+            If TextBox2.Text = TreeView1.SelectedNode.Text Then TextBox2.Text = deger(0) & "'" & SymbolToolStripTextBox.Text & "'"
             ' The last grid row is not searched.
             For xxx = 0 To DataGridView3.RowCount - 2
                 ' Symbol rows are keyed as the block name followed by "(Block)". An existing row

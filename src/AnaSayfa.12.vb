@@ -103,6 +103,8 @@ Partial Public Class AnaSayfa
             net_gotur()
             blok_diz()
             blok_comment()
+            ' Selecting the new node opened the block before its rows were back, so it is opened again.
+            blok_getir()
             TreeView1.Focus()
         End If
 

@@ -335,11 +335,10 @@ ok:
         If TextBox2.Text = "Interrupt" Then GoTo L1
 
         If TextBox2.Text = "Main Block" Then GoTo L1
-        ' net_gotur splits this suffix off on " '" before saving.
+        ' net_gotur splits this suffix off on " '" before saving. A block with no symbol gets " ''", as its
+        ' tree node does, so that net_gotur finds the block in the tree.
         Dim sat As String = symbol_getir(TextBox2.Text & " (Block)")
-        If sat <> "" Then
-            TextBox2.Text = TextBox2.Text & " '" & sat & "'"
-        End If
+        TextBox2.Text = TextBox2.Text & " '" & sat & "'"
 
 L1:
         If Status_Of.Visible Then SetDataGridView4ToolTip()

@@ -93,7 +93,7 @@ Partial Public Class AnaSayfa
         OkunanByteCnt = Math.Max(boy, 1)
         If (h And &H10) <> 0 Then
             For Each fb As TreeNode In TreeView1.Nodes(0).Nodes(5).Nodes
-                If fb.Text.StartsWith(TextBox2.Text & " ") And l < fb.Nodes.Count Then
+                If Split(fb.Text, " '")(0) = Split(TextBox2.Text, " '")(0) And l < fb.Nodes.Count Then
                     Select Case Split(Split(fb.Nodes(l).Text, " ")(0), ".")(1)
                         Case "W" : OkunanByteCnt = 2
                         Case "D" : OkunanByteCnt = 4

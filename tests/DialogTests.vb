@@ -141,13 +141,7 @@ Public Class DialogTests
                                    main.WewqeToolStripMenuItem.PerformClick()
                                    Return main.TreeView1.SelectedNode
                                End Function)
-        Dim done = Begin(Sub() main.AddInputOutputToolStripMenuItem.PerformClick())
-        Dim dialog = WaitFor(Of ZenneLio.FBAddParameter)()
-        Ui(Sub()
-               dialog.RadioButton2.Checked = True
-               dialog.OK_Button.PerformClick()
-           End Sub, dialog)
-        main.EndInvoke(done)
+        FbParameter(main.AddInputOutputToolStripMenuItem, Function(d) d.RadioButton2)
         Ui(Sub()
                Assert.Equal("Temp0.W", fb.Nodes(0).Text)
                ' The block's parameter list is stored with the block.

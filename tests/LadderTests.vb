@@ -128,13 +128,7 @@ Public Class LadderTests
                main.WewqeToolStripMenuItem.PerformClick()
            End Sub)
         Dim fb = Ui(Function() main.TreeView1.SelectedNode)
-        Dim done = Begin(Sub() main.AddInputOutputToolStripMenuItem.PerformClick())
-        Dim tip = WaitFor(Of ZenneLio.FBAddParameter)()
-        Ui(Sub()
-               tip.RadioButton4.Checked = True
-               tip.OK_Button.PerformClick()
-           End Sub, tip)
-        main.EndInvoke(done)
+        FbParameter(main.AddInputOutputToolStripMenuItem, Function(d) d.RadioButton4)
         ' The Main Block calls it; the parameter's pin is labelled with the parameter's name.
         Ui(Sub() Olay(main.TreeView1, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(main.TreeView1.Nodes(0).Nodes(3), MouseButtons.Left, 2, 0, 0)))
         Yerleştir(main, 0, 0, "Call FB")
@@ -143,7 +137,7 @@ Public Class LadderTests
         Assert.Equal("Temp0", Ui(Function() main.GetFbPrmSymbol(main.GetFbIndex("0"), 0)))
         ' The Symbol menu of the parameter names it (an input box); the redrawn pin shows the name.
         Ui(Sub() main.TreeView1.SelectedNode = fb.Nodes(0))
-        done = Begin(Sub() main.SymbolToolStripMenuItem.PerformClick())
+        Dim done = Begin(Sub() main.SymbolToolStripMenuItem.PerformClick())
         Dim sor As Form = Nothing
         Do While sor Is Nothing
             Threading.Thread.Sleep(50)

@@ -14,17 +14,6 @@ Public Class NetworkTests
         Ui(Sub() main.DataGridView4.CurrentCell = main.DataGridView4(sütun, satır))
     End Sub
 
-    ''' <summary>A parameter made through a menu item of the function block (FBAddParameter asks its type).</summary>
-    Private Shared Sub Parametre(main As ZenneLio.AnaSayfa, menü As ToolStripMenuItem, tip As Func(Of ZenneLio.FBAddParameter, RadioButton))
-        Dim done = Begin(Sub() menü.PerformClick())
-        Dim d = WaitFor(Of ZenneLio.FBAddParameter)()
-        Ui(Sub()
-               tip(d).Checked = True
-               d.OK_Button.PerformClick()
-           End Sub, d)
-        main.EndInvoke(done)
-    End Sub
-
     <Fact>
     Public Sub FbParametersInsertedAndDeletedAreRenumbered()
         Dim main = LadderTests.Yeni()
@@ -33,14 +22,14 @@ Public Class NetworkTests
                                    main.WewqeToolStripMenuItem.PerformClick()
                                    Return main.TreeView1.SelectedNode
                                End Function)
-        Parametre(main, main.AddInputOutputToolStripMenuItem, Function(d) d.RadioButton4)
-        Parametre(main, main.AddInputOutputToolStripMenuItem, Function(d) d.RadioButton2)
+        FbParameter(main.AddInputOutputToolStripMenuItem, Function(d) d.RadioButton4)
+        FbParameter(main.AddInputOutputToolStripMenuItem, Function(d) d.RadioButton2)
         ' The parameters in the tree and as stored with the block.
         Dim liste = Function() Ui(Function() String.Join(";", fb.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text)) & ";|" &
                                       CStr(main.Bloklar.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = Split(fb.Text, " '")(0)).Cells(0).Tag))
         ' Insert on the second parameter puts a byte in front of it.
         Ui(Sub() main.TreeView1.SelectedNode = fb.Nodes(1))
-        Parametre(main, main.InsertToolStripMenuItem2, Function(d) d.RadioButton1)
+        FbParameter(main.InsertToolStripMenuItem2, Function(d) d.RadioButton1)
         Assert.Equal("Temp0.X;Temp1.B;Temp2.W;|Temp0.X;Temp1.B;Temp2.W;", liste())
         ' Delete of the first moves the others up.
         Ui(Sub() main.TreeView1.SelectedNode = fb.Nodes(0))

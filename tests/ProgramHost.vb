@@ -185,6 +185,17 @@ Public Module ProgramHost
            End Sub)
     End Sub
 
+    ''' <summary>A parameter of the function block shown, made through its menu item (add or insert input/output): FBAddParameter asks its type.</summary>
+    Public Sub FbParameter(menu As ToolStripMenuItem, tip As Func(Of ZenneLio.FBAddParameter, RadioButton))
+        Dim done = Begin(Sub() menu.PerformClick())
+        Dim dialog = WaitFor(Of ZenneLio.FBAddParameter)()
+        Ui(Sub()
+               tip(dialog).Checked = True
+               dialog.OK_Button.PerformClick()
+           End Sub, dialog)
+        mainForm.EndInvoke(done)
+    End Sub
+
     ''' <summary>Lets a control raise one of its events through its protected On... method, as Windows Forms does (OnMouseUp, OnKeyDown, OnNodeMouseDoubleClick).</summary>
     Public Sub Raise(control As Control, onEvent As String, e As EventArgs)
         Dim method = control.GetType().GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
