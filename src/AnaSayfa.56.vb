@@ -275,8 +275,8 @@ Firstcapacity:
                     tamSayi = 32
                 End If
                 If (data_bloklar.Rows(i).Cells(2).Value = "Time Of Day") Then
-                    data_bloklar.Rows(i).Cells(0).Value = mySplitBlock(1) & "W0"
-                    tamSayi = 16
+                    data_bloklar.Rows(i).Cells(0).Value = mySplitBlock(1) & "D0"
+                    tamSayi = 32
                 End If
 
             Else

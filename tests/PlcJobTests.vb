@@ -26,7 +26,7 @@ Public Class PlcJobTests
     ''' Load (F9): ticks all blocks and the configuration, or lists one block, presses Load and answers the
     ''' questions asked; returns the questions, other boxes and the dialog's last text, joined by "|".
     ''' </summary>
-    Private Shared Function Download(all As Boolean, hardware As Boolean, Optional block As String = "", Optional answers As DialogResult() = Nothing) As String
+    Friend Shared Function Download(all As Boolean, hardware As Boolean, Optional block As String = "", Optional answers As DialogResult() = Nothing) As String
         Dim main = Program()
         Dim load = Begin(Sub() main.ToolStripButton6.PerformClick())
         Dim manager = WaitFor(Of ZenneLio.Download_Manager)()
