@@ -160,6 +160,9 @@ Partial Public Class AnaSayfa
         ' next tick decode the same reply again.
         Poke.Enabled = False
         Try
+            ' A cell or module clicked online keeps the picture drawn for the click until reset_time
+            ' (CellStatus_Refresh, HardwareDtGrid_CellContentClick), then shows the PLC's values again.
+            If Now > reset_time Then bl_blok_r = -1 : bl_blok_c = -1 : hrd_blok_r = -1 : hrd_blok_c = -1
             If rtu_or_tcp = False Then
                 Dim ar As String = SerialPort1.ReadExisting
                 If ar <> "" Then

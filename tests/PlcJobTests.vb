@@ -8,7 +8,7 @@ Imports System.Threading
 Public Class PlcJobTests
 
     ''' <summary>A new CPU 201 project whose Main Block holds I 0.0 -> Q 0.0 and IW 2 moved to QW 2, shown in the editor.</summary>
-    Private Shared Function NewProgram() As ZenneLio.AnaSayfa
+    Friend Shared Function NewProgram() As ZenneLio.AnaSayfa
         Dim main = Program()
         ' Until the splash screen has gone, the main form's own timers (the online pump Poke) do not tick.
         Do While Forms().OfType(Of ZenneLio.SplashScreen1)().Any()
@@ -69,7 +69,7 @@ Public Class PlcJobTests
     End Function
 
     ''' <summary>Waits until the condition holds on the control's thread.</summary>
-    Private Shared Sub WaitUntil(condition As Func(Of Boolean), control As Control, Optional seconds As Integer = 30)
+    Friend Shared Sub WaitUntil(condition As Func(Of Boolean), control As Control, Optional seconds As Integer = 30)
         Dim limit = Now.AddSeconds(seconds)
         Do Until Ui(condition, control)
             If Now > limit Then Throw New TimeoutException("The PLC job did not get there.")

@@ -1,0 +1,93 @@
+''' <summary>
+''' The ladder and the rack while online (F7) against the PLC stand-in: the drawn cells follow the PLC's
+''' values, and a value typed into the ladder's online value box (StatusSetTextBox) is written to the PLC.
+''' </summary>
+Public Class LadderOnlineTests
+
+    ''' <summary>The colour of pixel (x, y) of the picture in a grid cell.</summary>
+    Private Shared Function Pixel(grid As DataGridView, col As Integer, row As Integer, x As Integer, y As Integer) As Integer
+        Return CType(grid(col, row).Value, Bitmap).GetPixel(x, y).ToArgb()
+    End Function
+
+    <Fact>
+    Public Sub TheLadderAndTheRackShowThePlcsValuesOnline()
+        Dim main = PlcJobTests.NewProgram()
+        ' A second network with NC I 0.1 -> Q 0.1, and an 8 DI 8 DQ module beside the CPU (its inputs are IB 1).
+        Ui(Sub() main.AddToolStripMenuItem.PerformClick())
+        Put(main, 0, 0, "NC", "I 0.1")
+        Put(main, 0, 1, "Q", "Q 0.1")
+        main.EndInvoke(HardwareCatalogueTests.Add(main, 0, 1, "8 DI 8 DQ (SM-30808-00)"))
+        Ui(Sub()
+               main.TabControl2.SelectedIndex = 0
+               main.TabControl1.SelectedIndex = 0
+               main.DataGridView4.CurrentCell = main.DataGridView4(0, 1)
+           End Sub)
+        ' The wire right of the contact in network cell (0, 0), and the lamps of I 0.0 on the CPU and I 1.2 on the module.
+        Dim wire = Function(c As Color) Pixel(main.DataGridView4, 0, 0, 120, 37) = c.ToArgb()
+        Dim lamps = Function(cpu As Color, modul As Color) Pixel(main.HardwareDtGrid, 0, 0, 115, 30) = cpu.ToArgb() AndAlso Pixel(main.HardwareDtGrid, 1, 0, 115, 56) = modul.ToArgb()
+        Using plc As New PlcStandIn()
+            plc.Connect()
+            PlcJobTests.Download(True, True, answers:={DialogResult.Yes})
+            ' I 0.0 and I 1.2 are on in the PLC.
+            plc.Ask(0, &H38, 0, &H20, 0, 1)
+            plc.Ask(0, &H38, 0, &H20, 1, 4)
+            Ui(Sub() main.Status_On.PerformClick())
+            Try
+                ' The closed contact passes the current on (lime).
+                PlcJobTests.WaitUntil(Function() wire(Color.Lime), main, 10)
+                ' A click online draws the cell chosen last (MOV_W) as in the editor; a moment later it is drawn
+                ' from the PLC's values again. I 0.0 off leaves the wire behind the contact dead (blue).
+                Ui(Sub() main.DataGridView4.CurrentCell = main.DataGridView4(0, 0))
+                Dim clicked = Ui(Function() main.DataGridView4(0, 1).Value)
+                plc.Ask(0, &H38, 0, &H20, 0, 0)
+                PlcJobTests.WaitUntil(Function() wire(Color.Blue) AndAlso main.DataGridView4(0, 1).Value IsNot clicked, main, 10)
+                ' The other network read when shown: NC I 0.1 conducts.
+                Ui(Sub() main.TabControl2.SelectedIndex = 1)
+                PlcJobTests.WaitUntil(Function() wire(Color.Lime), main, 10)
+                ' The rack lights the inputs that are on; a module clicked shows its state again after a moment.
+                Ui(Sub() main.TabControl1.SelectedIndex = 4)
+                PlcJobTests.WaitUntil(Function() lamps(Color.LemonChiffon, Color.Lime), main, 10)
+                Raise(main.HardwareDtGrid, "OnCellContentClick", New DataGridViewCellEventArgs(1, 0))
+                plc.Ask(0, &H38, 0, &H20, 0, 1)
+                plc.Ask(0, &H38, 0, &H20, 1, 0)
+                PlcJobTests.WaitUntil(Function() lamps(Color.Lime, Color.LemonChiffon), main, 10)
+            Finally
+                Ui(Sub()
+                       main.Status_Of.PerformClick()
+                       main.TabControl1.SelectedIndex = 0
+                       main.TabControl2.SelectedIndex = 0
+                   End Sub)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AValueTypedIntoTheLadderIsWrittenToThePlc()
+        Dim main = PlcJobTests.NewProgram()
+        Using plc As New PlcStandIn()
+            plc.Connect()
+            PlcJobTests.Download(True, True, answers:={DialogResult.Yes})
+            Ui(Sub() main.Status_On.PerformClick())
+            Try
+                PlcJobTests.WaitUntil(Function() Array.IndexOf(main.val_arr_name, "IW 2") >= 0, main, 10)
+                ' The value box over an operand, for MOV_W's input IW 2 and for the contact I 0.0 (nothing in the code
+                ' opens it: it is opened here as its Tag "address;type" says), then Enter.
+                For Each yaz In {("IW 2;U", "4660"), ("I 0.0;B", "1")}
+                    Ui(Sub()
+                           main.StatusSetTextBox.Tag = yaz.Item1
+                           main.StatusSetTextBox.Text = yaz.Item2
+                           main.StatusSetTextBox.Visible = True
+                           main.StatusSetTextBox.Focus()
+                       End Sub)
+                    Raise(main.StatusSetTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                Next
+                ' Both reach the PLC, and show again: the contact passes the current on, MOV_W reads 4660.
+                PlcJobTests.WaitUntil(Function() Pixel(main.DataGridView4, 0, 0, 120, 37) = Color.Lime.ToArgb() AndAlso
+                                          CInt(main.val_arr_val(Array.IndexOf(main.val_arr_name, "IW 2"))) = 4660, main, 10)
+                Assert.Equal({0, &H36, &H12, &H34, 1}, plc.Ask(0, &H36, 0, &H40, 2, 0, &H20, 0).Select(Function(b) CInt(b)))
+            Finally
+                Ui(Sub() main.Status_Of.PerformClick())
+            End Try
+        End Using
+    End Sub
+End Class
