@@ -22,13 +22,25 @@ stubs/bin/image-links.sh tests/bin/Debug/net48
 cd tests/bin/Debug/net48
 # The runner sits beside the tests, so that Application.StartupPath is the folder that holds the program's data files.
 cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* .
-rm -f test-output.txt
-setarch "$(uname -m)" --uname-2.6 mono xunit.console.exe ZenneLio.Tests.dll -parallel none -noshadow -noappdomain \
-    > >(tee test-output.txt) 2>&1 &
-RUNNER=$!
-# Mono may stay on after the summary while the program's own threads wind down: the summary decides.
-until grep -q "TEST EXECUTION SUMMARY" test-output.txt 2>/dev/null || ! kill -0 $RUNNER 2>/dev/null; do sleep 1; done
-sleep 5; kill $RUNNER 2>/dev/null || true
+run_tests() {
+    rm -f test-output.txt
+    setarch "$(uname -m)" --uname-2.6 mono xunit.console.exe ZenneLio.Tests.dll -parallel none -noshadow -noappdomain \
+        > >(tee test-output.txt) 2>&1 &
+    RUNNER=$!
+    # Mono may stay on after the summary while the program's own threads wind down: the summary decides.
+    until grep -q "TEST EXECUTION SUMMARY\|Native Crash Reporting" test-output.txt 2>/dev/null || ! kill -0 $RUNNER 2>/dev/null; do sleep 1; done
+    sleep 5; kill -9 $RUNNER 2>/dev/null || true
+}
+run_tests
+# libgdiplus is not thread-safe: now and then Mono aborts when its finalizer thread frees a Graphics that the
+# program left undisposed while the program draws. Such a run says nothing of the tests and is made once more.
+if ! grep -q "TEST EXECUTION SUMMARY" test-output.txt && grep -q "Native Crash Reporting" test-output.txt; then
+    echo "Mono crashed in native code; the tests run once more."
+    # The stand-ins the crashed run started hold their ports.
+    pkill -f ZenneLio.jar || true
+    bash "$ROOT/stubs/raspberry/stop.sh" /tmp/zl-pi-test >/dev/null 2>&1 || true
+    run_tests
+fi
 read -r TOTAL ERRORS FAILED < <(sed -nE 's/.*Total: ([0-9]+), Errors: ([0-9]+), Failed: ([0-9]+).*/\1 \2 \3/p' test-output.txt) || true
 echo "$((${TOTAL:-0} - ${ERRORS:-0} - ${FAILED:-0})) passed, $((${ERRORS:-0} + ${FAILED:-0})) failed"
 [ "${TOTAL:-0}" -gt 0 ] && [ "$ERRORS" = 0 ] && [ "$FAILED" = 0 ]

@@ -42,7 +42,7 @@ Partial Public Class AnaSayfa
     Private Sub DataGridView4_CellMouseDoubleClick(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView4.CellMouseDoubleClick
 
         If Status_Of.Visible Then
-
+            GetStatusVariable(e)
         ElseIf row = -1 Or col = -1 Then
             Exit Sub
         Else

@@ -64,6 +64,86 @@ Partial Public Class AnaSayfa
     End Sub
 
     ''' <summary>
+    ''' The online counterpart of GetSelectedVariable, for a double-click on the current cell of
+    ''' DataGridView4: on an operand's label it opens StatusSetTextBox there with the operand's value
+    ''' and Tag "address;typecode" (StatusSetTextBox_Validated writes it); on the type label of a box
+    ''' with a display type (the field StatusSetTypeCombo_DropDownClosed sets) it opens
+    ''' StatusSetTypeCombo with Tag "row;col". Literals and temporaries are not opened, as
+    ''' StatusValueGet refuses them.
+    ''' </summary>
+    Sub GetStatusVariable(ByVal e As DataGridViewCellMouseEventArgs)
+        row = DataGridView4.CurrentCellAddress.Y
+        col = DataGridView4.CurrentCellAddress.X
+        If row < 0 Or col < 0 Then Exit Sub
+        If DataGridView5.Rows(row).Cells(col).Value = "" Then Exit Sub
+        string_çöz(True, DataGridView5.Rows(row).Cells(col).Value)
+        Dim alanlar() As String = Split(DataGridView5.Rows(row).Cells(col).Value, ";")
+        Dim tipAlanı As Integer = 0
+        Select Case komut
+            Case "MOV_B", "MOV_W", "MOV_D" : tipAlanı = 3
+            Case "MOV_BLK", "FILL_BLK", "FIELD_R", "FIELD_W" : tipAlanı = 4
+        End Select
+        Dim rect As Rectangle = DataGridView4.GetCellDisplayRectangle(col, row, True)
+        Dim yer As New Point(DataGridView4.Location.X + rect.X + LadderPanel.Location.X + 41, DataGridView4.Location.Y + rect.Y + LadderPanel.Location.Y)
+        ' The type label is drawn at height 23, in the order of GetConstantToVal's types (MOV_status).
+        If tipAlanı > 0 AndAlso CheckClickLocation(e.Location, 75, 23 + 6) Then
+            StatusSetTypeCombo.Items.Clear()
+            StatusSetTypeCombo.Items.AddRange(New Object() {"UnSigned", "Signed", "Hex", "String", "Floatpoint"})
+            StatusSetTypeCombo.SelectedIndex = DurumTipNo(alanlar(tipAlanı))
+            StatusSetTypeCombo.Tag = row & ";" & col
+            StatusSetTypeCombo.Location = New Point(yer.X, yer.Y + 19)
+            StatusSetTypeCombo.Visible = True
+            StatusSetTypeCombo.BringToFront()
+            StatusSetTypeCombo.Focus()
+            StatusSetTypeCombo.DroppedDown = True
+            Exit Sub
+        End If
+        For Each alan As String In Split(OperandAlanları(komut), " ")
+            Dim p() As String = Split(alan, ",")
+            If alan <> "" AndAlso CheckClickLocation(e.Location, 75, p(2) + 6) Then
+                Dim kod As String = DurumTipi(p(1), p(0))
+                If tipAlanı > 0 And p(1) <> "UV" Then kod = Split("U S BCD STR F")(DurumTipNo(alanlar(tipAlanı)))
+                If Not StatusValueGet(alanlar(p(0)), If(kod = "B", "U", kod)) Then Exit Sub
+                StatusSetTextBox.Text = If(kod = "B", BitValGetir(alanlar(p(0))), StatusValue)
+                StatusSetTextBox.Tag = alanlar(p(0)) & ";" & kod
+                StatusSetTextBox.Location = New Point(yer.X, yer.Y + p(2) - 4)
+                StatusSetTextBox.Visible = True
+                StatusSetTextBox.BringToFront()
+                StatusSetTextBox.Focus()
+                StatusSetTextBox.SelectAll()
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The display type 0-4 kept in a box's type field; any other value shows as 0 (UnSigned).</summary>
+    Private Function DurumTipNo(ByVal alan As String) As Integer
+        If Val(alan) < 0 Or Val(alan) > 4 Then Return 0
+        Return Val(alan)
+    End Function
+
+    ''' <summary>
+    ''' The StatusValueGet type code of an operand of OperandAlanları type tip (field alan of komut), as
+    ''' the online drawing shows it: B a bit, S signed, F float, BCD the hex side of BCD_UI/UI_BCD, IP an
+    ''' IP address, U unsigned. An address-only operand takes its instruction's kind: F for a D of the
+    ''' float instructions, S in the signed ones.
+    ''' </summary>
+    Private Function DurumTipi(ByVal tip As String, ByVal alan As Integer) As String
+        Dim t() As String = Split(tip, ";")
+        If t(0) = "X" Or (t(0) = "FB" AndAlso FbPrmTipi(t(1), alan - 2) = "X") Then Return "B"
+        If (komut = "BCD_UI" And alan = 1) Or (komut = "UI_BCD" And alan = 2) Then Return "BCD"
+        Select Case tip
+            Case "SV" : Return "S"
+            Case "FD" : Return "F"
+            Case "IP" : Return "IP"
+            Case "D"
+                If komut Like "*F" Or komut Like "F_*" Or (komut = "MC_INIT" And alan > 12) Or Array.IndexOf({"SQRT", "SIN", "ASIN", "TAN", "ATAN", "COS", "ACOS", "LN", "EXP", "LOG_10", "EXPT", "SCALE", "PID", "MC_READ"}, komut) > -1 Then Return "F"
+        End Select
+        If tip Like "[VBWD]" And (komut Like "*SI*" Or komut Like "*_I?" Or komut = "SCALE") Then Return "S"
+        Return "U"
+    End Function
+
+    ''' <summary>
     ''' The operand fields of an instruction as "field,type,y" items separated by spaces. Field is the
     ''' index of the operand in the cell text (tag_1 is 1); type is what SaveVariableData checks: X
     ''' bit address; B, W, D address of that size; V any byte/word/double word address; UV, SV

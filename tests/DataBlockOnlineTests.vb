@@ -5,7 +5,7 @@ Public Class DataBlockOnlineTests
     Private Shared Sub Shows(main As ZenneLio.AnaSayfa, ParamArray values() As String)
         Dim limit = Now.AddSeconds(20)
         Do Until DataBlockTests.Column(main, 4).SequenceEqual(values)
-            If Now > limit Then Throw New TimeoutException("The block never showed " & String.Join(", ", values) & ".")
+            If Now > limit Then Throw New TimeoutException("The block never showed " & String.Join(", ", values) & " but " & String.Join(", ", DataBlockTests.Column(main, 4)) & ".")
             Threading.Thread.Sleep(100)
         Loop
     End Sub

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The ladder and the rack while online (F7) against the PLC stand-in: the drawn cells follow the PLC's
-''' values, and a value typed into the ladder's online value box (StatusSetTextBox) is written to the PLC.
+''' values, and a value typed into the value box a double-click opens over a ladder operand (StatusSetTextBox) is written to the PLC.
 ''' </summary>
 Public Class LadderOnlineTests
 
@@ -70,21 +70,29 @@ Public Class LadderOnlineTests
             Ui(Sub() main.Status_On.PerformClick())
             Try
                 PlcJobTests.WaitUntil(Function() Array.IndexOf(main.val_arr_name, "IW 2") >= 0, main, 10)
-                ' The value box over an operand, for MOV_W's input IW 2 and for the contact I 0.0 (nothing in the code
-                ' opens it: it is opened here as its Tag "address;type" says), then Enter.
-                For Each yaz In {("IW 2;U", "4660"), ("I 0.0;B", "1")}
-                    Ui(Sub()
-                           main.StatusSetTextBox.Tag = yaz.Item1
-                           main.StatusSetTextBox.Text = yaz.Item2
-                           main.StatusSetTextBox.Visible = True
-                           main.StatusSetTextBox.Focus()
-                       End Sub)
+                ' A double-click online on the label of MOV_W's input IW 2 (height 48) and of the contact's I 0.0 (height 13)
+                ' opens the value box there with the operand's value; a new value typed and Enter write it.
+                Dim doubleClick = Sub(row As Integer, y As Integer)
+                                      Ui(Sub() main.DataGridView4.CurrentCell = main.DataGridView4(0, row))
+                                      Raise(main.DataGridView4, "OnCellMouseDoubleClick", New DataGridViewCellMouseEventArgs(0, row, 60, y + 6, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+                                  End Sub
+                For Each yaz In {(1, 48, "0", "4660"), (0, 13, "False", "1")}
+                    doubleClick(yaz.Item1, yaz.Item2)
+                    Assert.Equal((True, yaz.Item3), Ui(Function() (main.StatusSetTextBox.Visible, main.StatusSetTextBox.Text)))
+                    Ui(Sub() main.StatusSetTextBox.Text = yaz.Item4)
                     Raise(main.StatusSetTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                 Next
                 ' Both reach the PLC, and show again: the contact passes the current on, MOV_W reads 4660.
                 PlcJobTests.WaitUntil(Function() Pixel(main.DataGridView4, 0, 0, 120, 37) = Color.Lime.ToArgb() AndAlso
                                           CInt(main.val_arr_val(Array.IndexOf(main.val_arr_name, "IW 2"))) = 4660, main, 10)
                 Assert.Equal({0, &H36, &H12, &H34, 1}, plc.Ask(0, &H36, 0, &H40, 2, 0, &H20, 0).Select(Function(b) CInt(b)))
+                ' On MOV_W's type label (height 23) it opens the type list at the cell's type, UnSigned; Signed picked
+                ' there becomes the type field (3) of the cell.
+                doubleClick(1, 23)
+                Assert.Equal((True, "1;0", 0), Ui(Function() (main.StatusSetTypeCombo.Visible, CStr(main.StatusSetTypeCombo.Tag), main.StatusSetTypeCombo.SelectedIndex)))
+                Ui(Sub() main.StatusSetTypeCombo.SelectedIndex = 1)
+                Raise(main.StatusSetTypeCombo, "OnDropDownClosed", EventArgs.Empty)
+                Assert.Equal("1", Ui(Function() Split(CStr(main.DataGridView5(0, 1).Value), ";")(3)))
             Finally
                 Ui(Sub() main.Status_Of.PerformClick())
             End Try
