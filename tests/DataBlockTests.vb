@@ -21,9 +21,7 @@ Public Class DataBlockTests
 
     ''' <summary>A right click on a line's address cell (its menu is closed again).</summary>
     Private Shared Sub RightClick(main As ZenneLio.AnaSayfa, row As Integer)
-        Dim at = Ui(Function() main.data_bloklar.GetCellDisplayRectangle(0, row, False).Location)
-        Raise(main.data_bloklar, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, at.X + 3, at.Y + 3, 0))
-        Ui(Sub() main.data_flex_menu.Close())
+        RightClickLine(main.data_bloklar, row, main.data_flex_menu)
     End Sub
 
     ''' <summary>A key pressed in the grid with Ctrl held down, then Ctrl released.</summary>

@@ -196,6 +196,13 @@ Public Module ProgramHost
         mainForm.EndInvoke(done)
     End Sub
 
+    ''' <summary>A right click on a grid line's first cell; the menu it opens is closed again, its items set as the click left them.</summary>
+    Public Sub RightClickLine(grid As DataGridView, row As Integer, menu As ContextMenuStrip)
+        Dim at = Ui(Function() grid.GetCellDisplayRectangle(0, row, False).Location)
+        Raise(grid, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, at.X + 3, at.Y + 3, 0))
+        Ui(Sub() menu.Close())
+    End Sub
+
     ''' <summary>Lets a control raise one of its events through its protected On... method, as Windows Forms does (OnMouseUp, OnKeyDown, OnNodeMouseDoubleClick).</summary>
     Public Sub Raise(control As Control, onEvent As String, e As EventArgs)
         Dim method = control.GetType().GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

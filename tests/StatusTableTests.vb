@@ -23,9 +23,7 @@ Public Class StatusTableTests
 
     ''' <summary>A right click on a line's address cell (its menu is closed again).</summary>
     Private Shared Sub RightClick(main As ZenneLio.AnaSayfa, row As Integer)
-        Dim at = Ui(Function() main.DataGridView1.GetCellDisplayRectangle(0, row, False).Location)
-        Raise(main.DataGridView1, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, at.X + 3, at.Y + 3, 0))
-        Ui(Sub() main.Status_flex_menu.Close())
+        RightClickLine(main.DataGridView1, row, main.Status_flex_menu)
     End Sub
 
     <Fact>
