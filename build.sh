@@ -24,20 +24,19 @@ cd tests/bin/Debug/net48
 cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* .
 run_tests() {
     rm -f test-output.txt
-    setarch "$(uname -m)" --uname-2.6 mono xunit.console.exe ZenneLio.Tests.dll -parallel none -noshadow -noappdomain \
+    # In a process group of its own: the PLC stand-ins and other helpers the tests start go with it.
+    setsid setarch "$(uname -m)" --uname-2.6 mono xunit.console.exe ZenneLio.Tests.dll -parallel none -noshadow -noappdomain \
         > >(tee test-output.txt) 2>&1 &
     RUNNER=$!
     # Mono may stay on after the summary while the program's own threads wind down: the summary decides.
     until grep -q "TEST EXECUTION SUMMARY\|Native Crash Reporting" test-output.txt 2>/dev/null || ! kill -0 $RUNNER 2>/dev/null; do sleep 1; done
-    sleep 5; kill -9 $RUNNER 2>/dev/null || true
+    sleep 5; kill -9 -- -$RUNNER 2>/dev/null || true
 }
 run_tests
 # libgdiplus is not thread-safe: now and then Mono aborts when its finalizer thread frees a Graphics that the
 # program left undisposed while the program draws. Such a run says nothing of the tests and is made once more.
 if ! grep -q "TEST EXECUTION SUMMARY" test-output.txt && grep -q "Native Crash Reporting" test-output.txt; then
     echo "Mono crashed in native code; the tests run once more."
-    # The stand-ins the crashed run started hold their ports.
-    pkill -f ZenneLio.jar || true
     bash "$ROOT/stubs/raspberry/stop.sh" /tmp/zl-pi-test >/dev/null 2>&1 || true
     run_tests
 fi

@@ -40,7 +40,7 @@ Public Class BlockTests
     Private Shared Function Confirmed(main As ZenneLio.AnaSayfa, item As ToolStripMenuItem) As String
         Dim done = Begin(Sub() item.PerformClick())
         Dim text = Answer(DialogResult.Yes)
-        main.EndInvoke(done)
+        Finish(done)
         Return text
     End Function
 
@@ -76,7 +76,7 @@ Public Class BlockTests
                name.NumericUpDown1.Value = 5
                name.OK_Button.PerformClick()
            End Sub, name)
-        main.EndInvoke(done)
+        Finish(done)
         Assert.Equal({"FB 5 ''"}, Nodes(main, 5))
         Assert.Equal({"Temp0.W"}, Ui(Function() main.TreeView1.Nodes(0).Nodes(5).Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()))
         Assert.StartsWith("NO;I 0.3", FirstCells(main, "FB 5").Single())
@@ -92,7 +92,7 @@ Public Class BlockTests
                name.NumericUpDown1.Value = 4
                name.OK_Button.PerformClick()
            End Sub, name)
-        main.EndInvoke(done)
+        Finish(done)
         Assert.Equal({"DB 0 ''", "DB 4 ''"}, Nodes(main, 6))
         Assert.Equal("D4.X0.0", Split(FirstCells(main, "DB 4").Single(), "Æ")(0))
     End Sub

@@ -20,7 +20,7 @@ Public Class ClosingAndHelpTests
             ' Cancel keeps the program and its project open and stores nothing.
             Dim done = Begin(Sub() main.Close())
             Assert.Equal(AnaSayfa.mesaj(59), Answer(DialogResult.Cancel))
-            main.EndInvoke(done)
+            Finish(done)
             Assert.True(Ui(Function() main.Visible AndAlso Forms().Contains(main)))
             Assert.Contains("Lamp", Ui(Function() main.DataGridView3.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray()))
             Assert.Equal("", ZenneLio.My.MySettings.Default.Ayarlar & ZenneLio.My.MySettings.Default.Version)
@@ -29,8 +29,8 @@ Public Class ClosingAndHelpTests
             AddHandler main.FormClosing, keep
             done = Begin(Sub() main.Close())
             Answer(DialogResult.No)
-            main.EndInvoke(done)
-            Assert.Equal(Ui(Function() New String() {main.ToolStripComboBox1.SelectedIndex, main.LanguagesCombo.SelectedItem, main.OpenFileDialog1.FileName, "Normal", main.Height, main.Width, main.SoftLicKey}),
+            Finish(done)
+            Assert.Equal(Ui(Function() New String() {main.ToolStripComboBox1.SelectedIndex, main.LanguagesCombo.SelectedItem, main.OpenFileDialog1.FileName, "Normal", main.Height, main.Width, main.SoftLicKey & ""}),
                          Split(ZenneLio.My.MySettings.Default.Ayarlar, "&"))
             Assert.Equal(GetType(AnaSayfa).GetField("SoftVersion", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), ZenneLio.My.MySettings.Default.Version)
         Finally
@@ -54,7 +54,7 @@ Public Class ClosingAndHelpTests
         Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "zennelio-help-" & Process.GetCurrentProcess().Id)).FullName
         Dim viewer = Path.Combine(folder, "viewer"), asked = Path.Combine(folder, "asked")
         File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "printf '%s\n' ""$1"" >> """ & asked & """" & vbLf)
-        Process.Start("chmod", "+x """ & viewer & """").WaitForExit()
+        Assert.True(Process.Start("chmod", "+x """ & viewer & """").WaitForExit(20000))
         Dim before = Environment.GetEnvironmentVariable("MONO_HELP_VIEWER")
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", viewer)
         Try

@@ -28,7 +28,7 @@ Public Class CompileTests
                                main.SaveVariableData()
                            End Sub)
         Assert.Equal("Invalid address.", Answer())
-        main.EndInvoke(typing)
+        Finish(typing)
         Raise(main.SetVariableTextBox, "OnKeyUp", New KeyEventArgs(Keys.Escape))
         Assert.StartsWith("NO;D2.X10.3;", Ui(Function() CStr(main.DataGridView5(0, 0).Value)))
 
@@ -77,7 +77,7 @@ Public Class CompileTests
 
         Dim compile = Begin(Sub() main.ToolStripButton5.PerformClick())
         Assert.Equal("Compile error!", Answer())
-        main.EndInvoke(compile)
+        Finish(compile)
         Assert.Equal("Compile error!" & vbCrLf & "Blok: Main Block" & vbCrLf & "Network: 2" & vbCrLf & "Row: 1 Col: 2" & vbCrLf,
                      Ui(Function() main.InfoTextBox.Text))
         ' The faulty network is open with the cell current.
@@ -209,7 +209,7 @@ Public Class CompileTests
         AnswerFileDialog(main.OpenFileDialog1, file)
         Assert.Equal(ZenneLio.AnaSayfa.mesaj(73), Answer())
         NewProjectAnswer(WaitFor(Of ZenneLio.CpuSelectDialog)(), "CPU 201 (SC-21410-00)")
-        main.EndInvoke(open)
+        Finish(open)
         Assert.Equal("New Project", Ui(Function() main.Text))
     End Sub
 
@@ -227,7 +227,7 @@ Public Class CompileTests
         Dim properties = Begin(Sub() GetType(DataGridView).GetMethod("OnCellContentDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.HardwareDtGrid, {New DataGridViewCellEventArgs(0, 0)}))
         Dim dialog = WaitFor(Of ZenneLio.PlcHardDialog)()
         Ui(Sub() dialog.OK_Button.PerformClick(), dialog)
-        main.EndInvoke(properties)
+        Finish(properties)
         Assert.Equal(pi, Ui(Function() CStr(main.DataGridView10(0, 0).Value)))
     End Sub
 End Class

@@ -81,7 +81,7 @@ Public Class DataBlockTests
                dialog.TextBox2.Text = "Hi"
                dialog.OK_Button.PerformClick()
            End Sub, dialog)
-        main.EndInvoke(r)
+        Finish(r)
         Assert.Equal({"72", "105", "0"}, Column(main, 3))
     End Sub
 

@@ -26,7 +26,7 @@ Public Class DialogTests
                    dialog.TextBox1.Text = "pw"
                    dialog.OK_Button.PerformClick()
                End Sub, dialog)
-            main.EndInvoke(done)
+            Finish(done)
             Assert.True(ZenneLio.AnaSayfa.rtu_or_tcp)
             Assert.Equal("127.0.0.1", ZenneLio.AnaSayfa.IpAdr)
             Assert.Equal(1502, CInt(ZenneLio.AnaSayfa.TcpPort))
@@ -48,7 +48,7 @@ Public Class DialogTests
                                          dialog.Cancel_Button.PerformClick()
                                          Return stored
                                      End Function, dialog)
-            main.EndInvoke(done)
+            Finish(done)
             Assert.Equal("127.0.0.1:1502", shown)
             Assert.True(ZenneLio.AnaSayfa.rtu_or_tcp)
             Assert.Equal("127.0.0.1", ZenneLio.AnaSayfa.IpAdr)
@@ -77,7 +77,7 @@ Public Class DialogTests
                                     dialog.OK_Button.PerformClick()
                                     Return list
                                 End Function, dialog)
-        main.EndInvoke(done)
+        Finish(done)
         ' The one use listed was the first cell of network 1.
         Assert.Equal("1:R1C1", uses)
         Assert.StartsWith("NO;I 0.1;", Ui(Function() CStr(main.DataGridView5.Rows(0).Cells(0).Value)))
@@ -98,7 +98,7 @@ Public Class DialogTests
                                          dialog.Button2.PerformClick()
                                          Return shown
                                      End Function, dialog)
-            main.EndInvoke(done)
+            Finish(done)
             Assert.Equal("Unlicensed", state)
             ' OsCheck took the key as typed, found no licence in it and left tier 0; the key is kept
             ' where OsCheck reads it at the next start.
@@ -126,7 +126,7 @@ Public Class DialogTests
                                            dialog.OK_Button.PerformClick()
                                            Return open
                                        End Function, dialog)
-        main.EndInvoke(done)
+        Finish(done)
         Assert.True(stayedOpen)
         Assert.Equal("Motors", Ui(Function() main.TreeView3.SelectedNode.Text))
     End Sub

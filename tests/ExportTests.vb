@@ -30,11 +30,11 @@ Public Class ExportTests
         Dim done = Begin(export)
         AnswerFileDialog(main.SaveFileDialog2, file)
         Answer()
-        main.EndInvoke(done)
+        Finish(done)
         Dim pdftotext As New ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Using p = Process.Start(pdftotext)
             Dim words = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
+            Assert.True(p.WaitForExit(60000), "pdftotext did not end.")
             Return (words, IO.File.ReadAllText(file, Text.Encoding.GetEncoding(28591)).Contains("/Subtype/Image"))
         End Using
     End Function

@@ -67,7 +67,7 @@ Public Class HardwareDialogTests
                                     dialog.OK_Button.PerformClick()
                                     Return paired
                                 End Function, dialog)
-        main.EndInvoke(done)
+        Finish(done)
         Assert.Equal("3 False 8 8 2 | True 1 | 27", seen)
         ' The rack's module string: start 20, both channels type 3 (3 + 3 * 16), both gains x4 (2 + 2 * 32).
         Dim fields = Split(Ui(Function() CStr(main.DataGridView10.Rows(0).Cells(1).Value)), ";")
@@ -92,7 +92,7 @@ Public Class HardwareDialogTests
                                     dialog.OK_Button.PerformClick()
                                     Return state
                                 End Function, dialog)
-        main.EndInvoke(done)
+        Finish(done)
         Assert.Equal("8 True False | 7", seen)
         ' Port 1: mode 0, stop bits index 1 (4), odd parity (0), 7 bits (0), on (128).
         Assert.Equal("132", Split(Ui(Function() CStr(main.DataGridView10.Rows(0).Cells(1).Value)), ";")(7))
@@ -132,7 +132,7 @@ Public Class HardwareDialogTests
                 Assert.Equal(main.mesaj(230), JobEnd(job))
             Finally
                 Ui(Sub() dialog.Cancel_Button.PerformClick(), dialog)
-                main.EndInvoke(done)
+                Finish(done)
                 Directory.Delete(pages, True)
             End Try
         End Using
@@ -153,7 +153,7 @@ Public Class HardwareDialogTests
                                     dialog.Cancel_Button.PerformClick()
                                     Return title
                                 End Function, dialog)
-        main.EndInvoke(done)
+        Finish(done)
         Return page
     End Function
 

@@ -16,7 +16,7 @@ Public Class LadderOnlineTests
         Ui(Sub() main.AddToolStripMenuItem.PerformClick())
         Put(main, 0, 0, "NC", "I 0.1")
         Put(main, 0, 1, "Q", "Q 0.1")
-        main.EndInvoke(HardwareCatalogueTests.Add(main, 0, 1, "8 DI 8 DQ (SM-30808-00)"))
+        Finish(HardwareCatalogueTests.Add(main, 0, 1, "8 DI 8 DQ (SM-30808-00)"))
         Ui(Sub()
                main.TabControl2.SelectedIndex = 0
                main.TabControl1.SelectedIndex = 0

@@ -139,7 +139,9 @@ Public Class LadderTests
         Ui(Sub() main.TreeView1.SelectedNode = fb.Nodes(0))
         Dim done = Begin(Sub() main.SymbolToolStripMenuItem.PerformClick())
         Dim sor As Form = Nothing
+        Dim limit = Now.AddSeconds(20)
         Do While sor Is Nothing
+            If Now > limit Then Throw New TimeoutException("The input box did not open.")
             Threading.Thread.Sleep(50)
             sor = Forms().FirstOrDefault(Function(f) f.GetType() Is GetType(Form) AndAlso f.Visible)
         Loop
@@ -147,7 +149,7 @@ Public Class LadderTests
                sor.Controls.OfType(Of TextBox)().Single().Text = "Start"
                sor.Controls.OfType(Of Button)().Single(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
            End Sub, sor)
-        main.EndInvoke(done)
+        Finish(done)
         Assert.Equal("Start", Ui(Function() main.GetFbPrmSymbol(main.GetFbIndex("0"), 0)))
         Ui(Sub() main.ToolStripButton7.PerformClick())
         Farklı(ad, Resim(main.DataGridView4, 0, 0), "The pin keeps the parameter's name.")

@@ -11,7 +11,9 @@ Public Class PlcJobTests
     Friend Shared Function NewProgram() As ZenneLio.AnaSayfa
         Dim main = Program()
         ' Until the splash screen has gone, the main form's own timers (the online pump Poke) do not tick.
+        Dim limit = Now.AddSeconds(60)
         Do While Forms().OfType(Of ZenneLio.SplashScreen1)().Any()
+            If Now > limit Then Throw New TimeoutException("The splash screen stayed.")
             Thread.Sleep(50)
         Loop
         NewProject("CPU 201 (SC-21410-00)")
@@ -51,7 +53,7 @@ Public Class PlcJobTests
             said.AddRange(Boxes())
             said.Add(Ui(Function() dialog.TextBox1.Text, dialog))
             Ui(Sub() dialog.Close(), dialog)
-            main.EndInvoke(load)
+            Finish(load)
         End Try
         Return String.Join("|", said)
     End Function
@@ -153,7 +155,7 @@ Public Class PlcJobTests
             Assert.Equal("Upload finished.", Ui(Function() manager.TextBox1.Text, manager))
             ' Kaydet puts the blocks and the configuration into the project.
             Ui(Sub() manager.Button3.PerformClick(), manager)
-            main.EndInvoke(upload)
+            Finish(upload)
             Assert.Equal(original, MainBlock(main))
             Assert.Equal("|Lime", Compare())
         End Using
@@ -173,7 +175,7 @@ Public Class PlcJobTests
         WaitUntil(Function() manager.Button1.Enabled, manager)
         Dim result = Ui(Function() String.Join(",", manager.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.DefaultCellStyle.BackColor <> Color.Lime).Select(Function(r) CStr(r.Cells(0).Value))) & "|" & manager.CheckBox2.BackColor.Name, manager)
         Ui(Sub() manager.Close(), manager)
-        main.EndInvoke(job)
+        Finish(job)
         Return result
     End Function
 
@@ -254,7 +256,7 @@ Public Class PlcJobTests
                 ' Clear PLC erases program and configuration after a question.
                 Dim clear = Begin(Sub() main.Button5.PerformClick())
                 Assert.Equal("The whole PLC memory (program and configuration) will be erased. Continue?", Answer(DialogResult.OK))
-                main.EndInvoke(clear)
+                Finish(clear)
                 WaitUntil(Function() main.PictureBox_Stop.Visible AndAlso main.DataGridView6.RowCount = 0, main, 10)
                 ' Empty: the next free block offset is 1024 again, and the PLC is stopped.
                 Dim id = Identify(plc)
@@ -276,7 +278,7 @@ Public Class PlcJobTests
             Dim job = Begin(Sub() main.ArmFirmwareDownload.PerformClick())
             Answer(DialogResult.Yes)
             Assert.Equal("Done.", Answer(DialogResult.OK, 60))
-            main.EndInvoke(job)
+            Finish(job)
             ' The firmware image (zeros here) is at 0x08010000, where the erased flash held FF.
             Assert.All(plc.Ask(0, &H52, 8, 1, 0, 0, 16).Skip(7), Sub(b) Assert.Equal(0, CInt(b)))
         End Using
@@ -285,7 +287,7 @@ Public Class PlcJobTests
             Dim job = Begin(Sub() main.ArmFirmwareDownload.PerformClick())
             Answer(DialogResult.Yes)
             Assert.Equal("The PLC type does not match the CPU in the project.", Answer(DialogResult.OK, 60))
-            main.EndInvoke(job)
+            Finish(job)
         End Using
     End Sub
 

@@ -74,15 +74,37 @@ Public Module ProgramHost
         ' Mono takes the main form for a control of the calling thread (its handle is made inside Load), so Invoke
         ' would run the step here: BeginInvoke always posts it to the program's thread.
         Dim c = If(control, mainForm)
-        c.EndInvoke(c.BeginInvoke(action))
+        Finish(c.BeginInvoke(action), c)
     End Sub
 
     Public Function Ui(Of T)(f As Func(Of T), Optional control As Control = Nothing) As T
         Dim c = If(control, mainForm)
-        Return CType(c.EndInvoke(c.BeginInvoke(f)), T)
+        Return CType(Finish(c.BeginInvoke(f), c), T)
     End Function
 
-    ''' <summary>Starts a step that opens a modal dialog; the test answers the dialog, then waits with EndInvoke.</summary>
+    ''' <summary>
+    ''' Waits for a step posted to the program's thread (Ui, Begin) and returns its result. A step that has not ended
+    ''' within the limit fails the test, naming the forms then open; they are closed, so that the step ends and the
+    ''' next test finds the main window alone.
+    ''' </summary>
+    Public Function Finish(stepResult As IAsyncResult, Optional control As Control = Nothing, Optional seconds As Integer = 120) As Object
+        If Not stepResult.AsyncWaitHandle.WaitOne(seconds * 1000) Then
+            Dim open = Forms()
+            Dim names = String.Join(", ", open.Select(Function(f) f.GetType().Name & " '" & f.Text & "'"))
+            ' The form opened last is closed first: each modal loop runs inside the one before it.
+            For Each f In open.Reverse().Where(Function(x) x IsNot mainForm)
+                Try
+                    f.BeginInvoke(New Action(Sub() f.Close()))
+                Catch ex As InvalidOperationException
+                End Try
+            Next
+            stepResult.AsyncWaitHandle.WaitOne(10000)
+            Throw New TimeoutException("A step on the program's thread did not end within " & seconds & " s. Open forms: " & names & ".")
+        End If
+        Return If(control, mainForm).EndInvoke(stepResult)
+    End Function
+
+    ''' <summary>Starts a step that opens a modal dialog; the test answers the dialog, then waits with Finish.</summary>
     Public Function Begin(action As Action) As IAsyncResult
         Return mainForm.BeginInvoke(action)
     End Function
@@ -124,7 +146,7 @@ Public Module ProgramHost
         Dim main = Program()
         Dim done = Begin(Sub() main.ToolStripButton1.PerformClick())
         NewProjectAnswer(WaitFor(Of ZenneLio.CpuSelectDialog)(), cpu)
-        main.EndInvoke(done)
+        Finish(done)
         ' Each test begins on the tab it works on (the Program tab, where the program opens); the tests run in any order.
         Ui(Sub() main.TabControl1.SelectedIndex = tab)
     End Sub
@@ -137,15 +159,25 @@ Public Module ProgramHost
         Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Dim part = Function(name As String) GetType(FileDialog).GetField(name, flags).GetValue(dialog)
         Dim form = CType(part("form"), Form)
+        Dim loaded = GetType(Form).GetField("is_loaded", flags)
         Dim limit = Now.AddSeconds(seconds)
-        Do Until form.Visible
+        Do Until form.Visible AndAlso CBool(loaded.GetValue(form))
             If Now > limit Then Throw New TimeoutException("The file dialog did not open.")
             Thread.Sleep(50)
         Loop
-        Ui(Sub()
-               CType(part("fileNameComboBox"), ComboBox).Text = fileName
-               CType(part("openSaveButton"), Button).PerformClick()
-           End Sub, form)
+        ' The Open/Save button opens a folder that the dialog's file list holds selected instead of taking the typed
+        ' name, and the list may select one once it is shown: the selection is cleared first, and the answer is given
+        ' again until the dialog has closed.
+        Do While form.Visible
+            If Now > limit Then Throw New TimeoutException("The file dialog did not take " & fileName & ".")
+            Ui(Sub()
+                   If Not form.Visible Then Return
+                   CType(part("mwfFileView"), ListView).SelectedItems.Clear()
+                   CType(part("fileNameComboBox"), ComboBox).Text = fileName
+                   CType(part("openSaveButton"), Button).PerformClick()
+               End Sub)
+            Thread.Sleep(500)
+        Loop
     End Sub
 
     ''' <summary>
@@ -193,7 +225,7 @@ Public Module ProgramHost
                tip(dialog).Checked = True
                dialog.OK_Button.PerformClick()
            End Sub, dialog)
-        mainForm.EndInvoke(done)
+        Finish(done)
     End Sub
 
     ''' <summary>A right click on a grid line's first cell; the menu it opens is closed again, its items set as the click left them.</summary>

@@ -21,7 +21,7 @@ Public Class RaspberryPiTests
 
     Private Function Script(name As String, args As String) As Integer
         Using p = Diagnostics.Process.Start("bash", Path.Combine(stubs, name) & " " & args)
-            p.WaitForExit()
+            Assert.True(p.WaitForExit(120000), name & " did not end.")
             Return p.ExitCode
         End Using
     End Function
@@ -49,7 +49,7 @@ Public Class RaspberryPiTests
             Ui(Sub() form.Close(), form)
             ' Update was pressed: the program offers the Pi's address as its connection.
             Assert.Contains("127.0.0.1", Answer(DialogResult.Yes))
-            main.EndInvoke(menu)
+            Finish(menu)
             Assert.Equal("127.0.0.1", ZenneLio.AnaSayfa.IpAdr)
             Assert.True(ZenneLio.AnaSayfa.rtu_or_tcp)
 

@@ -20,7 +20,7 @@ Public Class SaveTests
         Dim main = Program()
         Dim done = Begin(Sub() item.PerformClick())
         AnswerFileDialog(If(item Is main.ToolStripButton2, CType(main.OpenFileDialog1, FileDialog), main.SaveFileDialog1), file)
-        main.EndInvoke(done)
+        Finish(done)
     End Sub
 
     ''' <summary>Everything the project file holds, as the program shows it.</summary>
@@ -111,7 +111,7 @@ Public Class SaveTests
         Answer(DialogResult.Yes)
         AnswerFileDialog(main.SaveFileDialog1, file)
         AnswerFileDialog(main.OpenFileDialog1, file)
-        main.EndInvoke(done)
+        Finish(done)
         Assert.Equal("ZenneLio   " & file, Ui(Function() main.Text))
 
         Ui(Sub() main.DataGridView3.Rows.Add("Q 0.1", "Lamp", ""))
@@ -147,7 +147,7 @@ Public Class SaveTests
             Threading.Thread.Sleep(50)
         Loop
         AnswerFileDialog(dialog, file)
-        main.EndInvoke(done)
+        Finish(done)
 
         Dim lines = IO.File.ReadAllLines(file)
         ' The symbol table, F written as M, the type learned from the use or from the width; then the address in use

@@ -32,9 +32,9 @@ Public Class SearchAndChartTests
                form.DataGridView1.CurrentCell = form.DataGridView1.Rows(0).Cells(0)
                form.OK_Button.PerformClick()
            End Sub, form)
-        dialog.EndInvoke(searching)
+        Finish(searching)
         Ui(Sub() dialog.OK_Button.PerformClick(), dialog)
-        main.EndInvoke(done)
+        Finish(done)
         Return row
     End Function
 
@@ -120,7 +120,7 @@ Public Class SearchAndChartTests
             Threading.Thread.Sleep(100)
         Loop
         Try
-            main.EndInvoke(done)
+            Finish(done)
         Catch ex As Reflection.TargetInvocationException
             shown.Add(ex.InnerException.Message)
         End Try
@@ -152,7 +152,7 @@ Public Class SearchAndChartTests
             End Try
         End Using
 
-        main.EndInvoke(ChartMenu(main, main.Chart2, main.ClearChartValueToolStripMenuItem))
+        Finish(ChartMenu(main, main.Chart2, main.ClearChartValueToolStripMenuItem))
         Assert.Equal(0, Ui(Function() Points(series)))
         Assert.Same(series, Ui(Function() main.Chart2.Series(0)))
 
@@ -163,7 +163,7 @@ Public Class SearchAndChartTests
 
         Dim cleared = ChartMenu(main, main.Chart2, main.ClearChartToolStripMenuItem)
         Assert.Equal("All charts will be cleared. Continue?", Answer(DialogResult.Yes))
-        main.EndInvoke(cleared)
+        Finish(cleared)
         Assert.Equal(0, Ui(Function() main.Chart2.Series.Count))
         ' An empty chart's menu offers neither clear.
         Raise(main.Chart2, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 10, 10, 0))

@@ -35,7 +35,7 @@ Public Class StatusTableTests
                dialog.TextBox1.Text = "Motors"
                dialog.OK_Button.PerformClick()
            End Sub, dialog)
-        main.EndInvoke(r)
+        Finish(r)
         Assert.Equal("Motors", Ui(Function() main.TreeView3.SelectedNode.Name))
         EditCell(main.DataGridView1, 0, 0, "fb 1")
         ' Each group shows its own lines.
@@ -53,7 +53,7 @@ Public Class StatusTableTests
         Next
         r = Begin(Sub() main.DeleteToolStripMenuItem4.PerformClick())
         Assert.Equal("Motors will be deleted. Are you sure?", Answer(DialogResult.Yes))
-        main.EndInvoke(r)
+        Finish(r)
         Assert.Equal({"Default"}, Ui(Function() main.TreeView3.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Name).ToArray()))
         Assert.Equal(0, Ui(Function() main.DataGridView9.Rows.Cast(Of DataGridViewRow)().Count(Function(x) CStr(x.Cells(0).Value) = "Motors")))
         Assert.Empty(Lines(main))
