@@ -271,8 +271,11 @@ Partial Public Class AnaSayfa
                 net_gotur()
             End If
 
+            ' Mono lays out no page that is not shown, so a block opened on another tab left the ladder
+            ' panel without width: the networks are laid out again, as opening the block does.
             If TabControl1.SelectedIndex = 0 Then
                 reload()
+                CreateOtherNetwork()
             End If
         End If
         blok_comment()

@@ -296,6 +296,10 @@ sor:
         If Not e.Control Then controlkey = False
         ' Errors are ignored here, for example when there is no current cell.
         On Error Resume Next
+        ' Mono's Down, Right or Tab moves the current cell on past the last row or column shown
+        ' and leaves the grid with none, where Windows keeps it; the cell left, still in row and col,
+        ' is made current again, for reload and the compile read its address.
+        If DataGridView4.CurrentCell Is Nothing Then DataGridView4.CurrentCell = DataGridView4(col, row)
         If Not DataGridView4.CurrentCell.Displayed Then
             ' If the current cell is off screen, the view scrolls right by two columns, up to
             ' first column 15.

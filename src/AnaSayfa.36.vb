@@ -136,6 +136,9 @@ Partial Public Class AnaSayfa
                 End If
             Next
             SymbolChanged = False
+            ' The loops draw with row and col (the left rail in column 0) and leave them past the grid:
+            ' they follow the current cell again, which the line tools work on.
+            row = DataGridView4.CurrentCellAddress.Y : col = DataGridView4.CurrentCellAddress.X
         Else
             If undoredo_dan = True Then
                 Exit Sub

@@ -166,7 +166,9 @@ Partial Public Class AnaSayfa
             row = 0 : col = 0
             CellStatus_Refresh()
         Else
-            row = 0 : col = 0
+            ' The loops above draw with row and col and leave them past the grid: they follow the
+            ' current cell again, which the line tools work on.
+            row = DataGridView4.CurrentCellAddress.Y : col = DataGridView4.CurrentCellAddress.X
         End If
 
         ' -2 and -3 are kept so ReSizeLadderPanel can restore the scroll position the caller

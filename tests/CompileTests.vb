@@ -84,6 +84,14 @@ Public Class CompileTests
         Assert.Equal(1, Ui(Function() main.TabControl2.SelectedIndex))
         Assert.Equal(New Point(1, 0), Ui(Function() main.DataGridView4.CurrentCellAddress))
         Assert.StartsWith("NC;I 0.9;", Ui(Function() CStr(main.DataGridView5(1, 0).Value)))
+        ' Down twice goes past the last row shown (Mono then leaves the grid without a current cell), and F8 compiles again.
+        For Each bırak In {False, True, False, True}
+            Ui(Sub() LadderTests.Tuş(main.DataGridView4, Keys.Down, bırak))
+        Next
+        compile = Begin(Sub() LadderTests.Tuş(main.DataGridView4, Keys.F8))
+        Assert.Equal("Compile error!", Answer())
+        main.EndInvoke(compile)
+        Assert.Equal(New Point(1, 0), Ui(Function() main.DataGridView4.CurrentCellAddress))
     End Sub
 
     ''' <summary>The operand checks of the in-place editor on textt, which they leave as the cell keeps it.</summary>

@@ -54,6 +54,37 @@ Public Class NetworkTests
         Assert.Equal(New Point(1, 1), Ui(Function() main.DataGridView4.CurrentCellAddress))
     End Sub
 
+    ''' <summary>
+    ''' The line keys work on the current cell also after the other networks are drawn again: for a symbol typed
+    ''' in the reference pane, and on coming back to the Program tab.
+    ''' </summary>
+    <Fact>
+    Public Sub KeysDrawLinksFromTheCurrentCellAfterTheOtherNetworksAreRedrawn()
+        Dim main = LadderTests.Yeni()
+        Ui(Sub() main.AddToolStripMenuItem.PerformClick())
+        Put(main, 0, 1, "NO", "I 0.1")
+        Hücreye(main, 0, 1)
+        Dim at = Ui(Function() main.ReferansDTGrid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = "I 0.1").Index)
+        EditCell(main.ReferansDTGrid, at, 1, "Start")
+        Izgara(main, Keys.D)
+        Assert.Matches("^NO;.*;2;$", LadderTests.Hücre(main, 0, 1))
+        Ui(Sub()
+               main.TabControl1.SelectedIndex = 3
+               main.TabControl1.SelectedIndex = 0
+           End Sub)
+        Izgara(main, Keys.L)
+        Assert.StartsWith("Horizontal Line;", LadderTests.Hücre(main, 1, 1))
+    End Sub
+
+    ''' <summary>A project made while another tab is in front shows its network when the Program tab is chosen.</summary>
+    <Fact>
+    Public Sub ANewProjectMadeOnAnotherTabIsShownOnTheProgramTab()
+        Dim main = LadderTests.Yeni()
+        Ui(Sub() main.TabControl1.SelectedIndex = 3)
+        NewProject("CPU 201 (SC-21410-00)")
+        Assert.NotEqual(0, Ui(Function() main.DataGridView4.Width))
+    End Sub
+
     <Fact>
     Public Sub RefreshTakesAwayLinesThatLeadNowhere()
         Dim main = LadderTests.Yeni()
