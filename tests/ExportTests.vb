@@ -31,12 +31,7 @@ Public Class ExportTests
         AnswerFileDialog(main.SaveFileDialog2, file)
         Answer()
         main.EndInvoke(done)
-        Dim pdftotext As New ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using p = Process.Start(pdftotext)
-            Dim words = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            Return (words, IO.File.ReadAllText(file, Text.Encoding.GetEncoding(28591)).Contains("/Subtype/Image"))
-        End Using
+        Return (PdfText(file), IO.File.ReadAllText(file, Text.Encoding.GetEncoding(28591)).Contains("/Subtype/Image"))
     End Function
 
     <Fact>

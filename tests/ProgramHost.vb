@@ -203,6 +203,16 @@ Public Module ProgramHost
         Ui(Sub() menu.Close())
     End Sub
 
+    ''' <summary>The text of a PDF's pages (pdftotext); empty while the file is not a whole PDF yet.</summary>
+    Public Function PdfText(file As String) As String
+        Dim pdftotext As New ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p = Process.Start(pdftotext)
+            Dim words = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return words
+        End Using
+    End Function
+
     ''' <summary>Lets a control raise one of its events through its protected On... method, as Windows Forms does (OnMouseUp, OnKeyDown, OnNodeMouseDoubleClick).</summary>
     Public Sub Raise(control As Control, onEvent As String, e As EventArgs)
         Dim method = control.GetType().GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

@@ -104,7 +104,8 @@ Public Class SearchAndChartTests
 
     ''' <summary>
     ''' Waits until a print item's step ends, closing what it shows (message boxes, the preview, a printer's
-    ''' dialog). Gives back the types of the forms it showed and what a failure of the printing said.
+    ''' dialog). Gives back the types of the forms it showed and what a failure of the printing said; "page" after a
+    ''' preview that showed a page.
     ''' </summary>
     Private Shared Function Printed(main As ZenneLio.AnaSayfa, done As IAsyncResult) As List(Of String)
         Dim shown As New List(Of String)
@@ -115,6 +116,14 @@ Public Class SearchAndChartTests
             If Now > limit Then Throw New TimeoutException("The printing step hung.")
             For Each f In open
                 shown.Add(f.GetType().Name)
+                ' A preview makes its pages when it is painted: drawn here, it tells whether a page (white) shows.
+                Dim preview = TryCast(f, PrintPreviewDialog)
+                If preview IsNot Nothing Then
+                    Using b As New Bitmap(400, 400)
+                        Ui(Sub() preview.PrintPreviewControl.DrawToBitmap(b, New Rectangle(0, 0, 400, 400)), f)
+                        If Enumerable.Range(0, 6400).Any(Function(i) b.GetPixel(i Mod 80 * 5, i \ 80 * 5).ToArgb() = Color.White.ToArgb()) Then shown.Add("page")
+                    End Using
+                End If
                 Ui(Sub() f.Close(), f)
             Next
             Threading.Thread.Sleep(100)
@@ -152,14 +161,28 @@ Public Class SearchAndChartTests
             End Try
         End Using
 
+        ' Page setup, preview and print of the chart with its values end; the preview shows. With a printer (README:
+        ' the PDF printer of CUPS), page setup shows, the preview the chart's page, and the print after the preview
+        ' is written: a PDF in PDF/ of the home that the system names for the user. With none, page setup says so.
+        Dim printer = Drawing.Printing.PrinterSettings.InstalledPrinters.Count > 0
+        Dim folder = IO.File.ReadLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(u) u(0) = Environment.UserName)(5) & "/PDF"
+        Dim before = If(Directory.Exists(folder), Directory.GetFiles(folder), {})
+        Assert.Equal(printer, Not Printed(main, ChartMenu(main, main.Chart2, main.PageSetup)).Contains("MessageBoxForm"))
+        Dim previewed = Printed(main, ChartMenu(main, main.Chart2, main.PrintPreview))
+        Assert.Contains("PrintPreviewDialog", previewed)
+        Assert.Equal(printer, previewed.Contains("page"))
+        Printed(main, ChartMenu(main, main.Chart2, main.PrintSeç))
+        If printer Then
+            Dim limit = Now.AddSeconds(30)
+            Do Until Directory.Exists(folder) AndAlso Directory.GetFiles(folder).Except(before).Any(Function(f) PdfText(f).Contains("FB 4"))
+                If Now > limit Then Throw New TimeoutException("The printer wrote no PDF of the chart.")
+                Threading.Thread.Sleep(500)
+            Loop
+        End If
+
         main.EndInvoke(ChartMenu(main, main.Chart2, main.ClearChartValueToolStripMenuItem))
         Assert.Equal(0, Ui(Function() Points(series)))
         Assert.Same(series, Ui(Function() main.Chart2.Series(0)))
-
-        ' Page setup, preview and print end (here with no printer installed, which each says); the preview shows.
-        Printed(main, ChartMenu(main, main.Chart2, main.PageSetup))
-        Assert.Contains("PrintPreviewDialog", Printed(main, ChartMenu(main, main.Chart2, main.PrintPreview)))
-        Printed(main, ChartMenu(main, main.Chart2, main.PrintSeç))
 
         Dim cleared = ChartMenu(main, main.Chart2, main.ClearChartToolStripMenuItem)
         Assert.Equal("All charts will be cleared. Continue?", Answer(DialogResult.Yes))

@@ -141,13 +141,17 @@ Namespace Dundas.Charting.WinControl
             plot.DoPageSetup()
         End Sub
 
+        ' Mono's preview leaves its own print controller on the document, where it would take the next
+        ' print and preview: each starts again from the standard one.
         Public Sub PrintPreview()
             chart.Sync()
+            plot.PrintDocument.PrintController = New Printing.StandardPrintController
             plot.DoPrintPreview()
         End Sub
 
         Public Sub Print(showPrintDialog As Boolean)
             chart.Sync()
+            plot.PrintDocument.PrintController = New Printing.StandardPrintController
             If showPrintDialog Then plot.DoPrint() Else plot.PrintDocument.Print()
         End Sub
     End Class
