@@ -90,7 +90,7 @@ Public Class CompileTests
         Next
         compile = Begin(Sub() LadderTests.Tuş(main.DataGridView4, Keys.F8))
         Assert.Equal("Compile error!", Answer())
-        main.EndInvoke(compile)
+        Finish(compile)
         Assert.Equal(New Point(1, 0), Ui(Function() main.DataGridView4.CurrentCellAddress))
     End Sub
 

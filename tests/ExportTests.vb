@@ -31,12 +31,7 @@ Public Class ExportTests
         AnswerFileDialog(main.SaveFileDialog2, file)
         Answer()
         Finish(done)
-        Dim pdftotext As New ProcessStartInfo("pdftotext", """" & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using p = Process.Start(pdftotext)
-            Dim words = p.StandardOutput.ReadToEnd()
-            Assert.True(p.WaitForExit(60000), "pdftotext did not end.")
-            Return (words, IO.File.ReadAllText(file, Text.Encoding.GetEncoding(28591)).Contains("/Subtype/Image"))
-        End Using
+        Return (PdfText(file), IO.File.ReadAllText(file, Text.Encoding.GetEncoding(28591)).Contains("/Subtype/Image"))
     End Function
 
     <Fact>
