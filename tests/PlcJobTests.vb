@@ -111,14 +111,21 @@ Public Class PlcJobTests
         End Using
         Using plc As New PlcStandIn()
             plc.Connect()
-            ' The configuration protects the CPU with a password.
+            ' The CPU's Module Properties protect it with a password; the PLC then holds the configuration as the project has it.
             Ui(Sub()
-                   Dim cpu = Split(CStr(main.DataGridView10(0, 0).Value), ";")
-                   cpu(4) = "True"
-                   cpu(5) = "abc"
-                   main.DataGridView10(0, 0).Value = String.Join(";", cpu)
+                   main.hrd_r = 0 : main.hrd_c = 0
+                   main.PropertiesToolStripMenuItem.Enabled = True
                End Sub)
-            Download(False, True, answers:={DialogResult.Yes})
+            Dim properties = Begin(Sub() main.PropertiesToolStripMenuItem.PerformClick())
+            Dim dialog = WaitFor(Of ZenneLio.PlcHardDialog)()
+            Ui(Sub()
+                   dialog.WPCheckBox.Checked = True
+                   dialog.PassTextBox.Text = "abc"
+                   dialog.OK_Button.PerformClick()
+               End Sub, dialog)
+            main.EndInvoke(properties)
+            Download(True, True, answers:={DialogResult.Yes})
+            Assert.EndsWith("|Lime", Compare())
             Assert.Equal("Wrong PLC password!|Communication error. Load stopped.", Download(False, False, "Main Block", {DialogResult.OK}))
             plc.Connect(password:="abc")
             Assert.Equal("Load ended.", Download(False, False, "Main Block"))
