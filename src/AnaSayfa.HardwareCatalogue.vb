@@ -37,7 +37,8 @@ Partial Public Class AnaSayfa
     ''' <summary>
     ''' Puts the chosen catalogue item into the rack slot at hrd_r, hrd_c, checked as a pasted
     ''' module is (PasteToolStripMenuItem2_Click): a catalogue module with free I/O addresses
-    ''' (GetModuleString), a CPU with its default settings (AddRaspberry, AddArmCpu). Then the slot's
+    ''' (GetModuleString) and, as a pasted one, a Remote IO CPU numbered after those above it
+    ''' (AdresYap), a CPU with its default settings (AddRaspberry, AddArmCpu). Then the slot's
     ''' picture is drawn.
     ''' </summary>
     Private Sub AddToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddToolStripMenuItem2.Click
@@ -50,7 +51,7 @@ Partial Public Class AnaSayfa
         kaydedilmedi = True
         Dim modul As String = GetModuleString(ad)
         If modul <> "" Then
-            DataGridView10.Rows(hrd_r).Cells(hrd_c).Value = modul
+            DataGridView10.Rows(hrd_r).Cells(hrd_c).Value = AdresYap(modul)
         ElseIf ad = "Raspberry Pi (SC-00808-00)" Then
             AddRaspberry(ad)
         Else

@@ -7,14 +7,8 @@ Imports System.Threading
 ''' back, and the CPU's web pages against the PLC stand-in.
 ''' </summary>
 Public Class HardwareDialogTests
-    ''' <summary>Modules the catalogue has no file for, in the form a project file stores them.</summary>
-    Private Shared ReadOnly storedModules As String() = {
-        "8 AI 16 Bits (SM-40800-00);0;0;16;0;200;0;17;17;17;17;0;0;0;0;0;0;0;0",
-        "1 Loadcell 20 Bits (SM-40100-60);0;0;4;0;300;0;5",
-        "2 Loadcell 20 Bits (SM-40200-60);0;0;8;0;310;0;37",
-        "Motion Control (SM-70808-00);0;0;8;8;400;400;2;0;0;0;0;0",
-        "CP100 Communication (SM-80202-00);0;0;2;2;500;500;176;5;0;5;1;2;3;4",
-        "Remote IO CPU (SM-90000-00);0;0;0;0;600;0;1;100;127;0;0;1;255;0;0;0;127;0;0;1;127;0;0;1;30;108;0;0;0;1;239;0;0;1"}
+    ''' <summary>A CP100 as a project file stores it: port 1 on, no parity, 1 stop bit, 8 data bits; port 2 off.</summary>
+    Private Const storedCp100 As String = "CP100 Communication (SM-80202-00);0;0;2;2;500;500;176;5;0;5;1;2;3;4"
 
     <Fact>
     Public Sub OpensThePageOfEachModuleKind()
@@ -22,10 +16,10 @@ Public Class HardwareDialogTests
         NewProject("CPU 201 (SC-21410-00)")
         Dim modules As New List(Of String)
         Ui(Sub()
-               For Each name In {"8 DI 8 DQ (SM-30808-00)", "2 Counter 32 Bits (SM-98000-00)", "4 AI 16 Bits (SM-40400-00)", "4 AI 16 Bits 2 AQ 12 Bits (SM-60402-00)"}
-                   modules.Add(CStr(main.GetModuleString(name)))
+               ' Every module of the catalogue (Module\*.txt).
+               For Each entry As String In main.ExtensionModule
+                   modules.Add(CStr(main.GetModuleString(Split(entry, ";")(1))))
                Next
-               modules.AddRange(storedModules)
                main.hrd_r = 0 : main.hrd_c = 1
                main.AddRaspberry("Raspberry Pi (SC-00808-00)")
                modules.Add(CStr(main.DataGridView10.Rows(0).Cells(1).Value))
@@ -79,7 +73,7 @@ Public Class HardwareDialogTests
     Public Sub Rs485PortKeepsItsFrameRules()
         Dim main = Program()
         NewProject("CPU 201 (SC-21410-00)")
-        Ui(Sub() main.DataGridView10.Rows(0).Cells(1).Value = storedModules(4))
+        Ui(Sub() main.DataGridView10.Rows(0).Cells(1).Value = storedCp100)
         Dim done = OpenProperties(main, 0, 1)
         Dim dialog = WaitFor(Of ZenneLio.PlcHardDialog)()
         Dim seen As String = Ui(Function()
