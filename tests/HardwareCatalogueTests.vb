@@ -46,8 +46,8 @@ Public Class HardwareCatalogueTests
         Next
         Assert.True(differs, "The slot still shows the empty-slot picture.")
         ' A Remote IO CPU starts a rack row of its own, numbered (field 7) after those above it.
-        main.EndInvoke(Add(main, 0, 3, "Remote IO CPU (SM-90000-00)"))
-        main.EndInvoke(Add(main, 1, 1, "Remote IO CPU (SM-90000-00)"))
+        Finish(Add(main, 0, 3, "Remote IO CPU (SM-90000-00)"))
+        Finish(Add(main, 1, 1, "Remote IO CPU (SM-90000-00)"))
         Assert.Equal({"0", "1"}, {Split(Slot(main, 1, 0), ";")(7), Split(Slot(main, 2, 0), ";")(7)})
         ' A CPU shows the text the new-project dialog shows for it.
         Ui(Sub() main.Hard_TreeView.SelectedNode = FindNode(main.Hard_TreeView.Nodes, "CPU 202 (SC-21210-00)"))

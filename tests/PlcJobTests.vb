@@ -125,7 +125,7 @@ Public Class PlcJobTests
                    dialog.PassTextBox.Text = "abc"
                    dialog.OK_Button.PerformClick()
                End Sub, dialog)
-            main.EndInvoke(properties)
+            Finish(properties)
             Download(True, True, answers:={DialogResult.Yes})
             Assert.EndsWith("|Lime", Compare())
             Assert.Equal("Wrong PLC password!|Communication error. Load stopped.", Download(False, False, "Main Block", {DialogResult.OK}))
