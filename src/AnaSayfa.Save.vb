@@ -13,12 +13,12 @@ Partial Public Class AnaSayfa
     End Sub
 
     ''' <summary>
-    ''' Save As: the new name becomes the project's file, the one Proje_Getir and the settings read.
+    ''' Save As: the new name becomes the project's file, the one Proje_Getir and the settings read,
+    ''' once Proje_Kaydet has written it.
     ''' </summary>
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            OpenFileDialog1.FileName = SaveFileDialog1.FileName
-            Proje_Kaydet()
+            Proje_Kaydet(SaveFileDialog1.FileName)
         End If
     End Sub
 
@@ -36,7 +36,8 @@ Partial Public Class AnaSayfa
     End Sub
 
     ''' <summary>
-    ''' Writes the project to OpenFileDialog1.FileName as Proje_Getir reads it, one record a line,
+    ''' Writes the project to dosya (by default OpenFileDialog1.FileName, which takes dosya once it is
+    ''' written) as Proje_Getir reads it, one record a line,
     ''' fields split by "Œ" (the newer separator, so an ampersand in a comment stays): Ver, Hb, one blok
     ''' line a Bloklar row (cells 0-258, then the FB parameters), symbol, status (cells 0-4 and the
     ''' error texts of cells 1 and 3), hardware (the 16 rack cells and a closing separator), Chart2
@@ -44,12 +45,13 @@ Partial Public Class AnaSayfa
     ''' again on the ampersand alone, so their fields follow "symbolŒ" with ampersands between
     ''' (and an ampersand in a symbol or its comment ends that field there).
     ''' </summary>
-    Private Sub Proje_Kaydet()
+    Private Sub Proje_Kaydet(Optional dosya As String = Nothing)
+        If dosya Is Nothing Then dosya = OpenFileDialog1.FileName
         duzenleyici_gotur()
         Dim Ay As String = "Œ"
         Dim satir As String
         Try
-            Using yazici As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(OpenFileDialog1.FileName, False, System.Text.Encoding.UTF8)
+            Using yazici As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(dosya, False, System.Text.Encoding.UTF8)
                 yazici.WriteLine("Ver" & Ay & SoftVersion)
                 yazici.WriteLine("Hb" & Ay & rtu_or_tcp & Ay & IpAdr & Ay & TcpPort & Ay & SerPort & Ay & Baudrate & Ay & Parity & Ay & StpBit & Ay & TimeOut & Ay & PlcAdres & Ay & PlcPassword)
                 For Each r As DataGridViewRow In Bloklar.Rows
@@ -88,6 +90,7 @@ Partial Public Class AnaSayfa
             MsgBox(ex.Message)
             Exit Sub
         End Try
+        OpenFileDialog1.FileName = dosya
         kaydedilmedi = False
         Me.Text = "ZenneLio   " & OpenFileDialog1.FileName
     End Sub

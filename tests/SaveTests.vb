@@ -99,7 +99,7 @@ Public Class SaveTests
 
     ''' <summary>
     ''' Saving a project that has no file yet (here from the Open prompt) asks for one; a saved project is
-    ''' written in place without a dialog.
+    ''' written in place without a dialog, also after a refused Save As.
     ''' </summary>
     <Fact>
     Public Sub SaveOfANewProjectAsksForAFileThenWritesInPlace()
@@ -111,6 +111,13 @@ Public Class SaveTests
         Answer(DialogResult.Yes)
         AnswerFileDialog(main.SaveFileDialog1, file)
         AnswerFileDialog(main.OpenFileDialog1, file)
+        main.EndInvoke(done)
+        Assert.Equal("ZenneLio   " & file, Ui(Function() main.Text))
+
+        ' A Save As that could not write (no such folder) leaves the project on its file.
+        done = Begin(Sub() main.ToolStripButton4.PerformClick())
+        AnswerFileDialog(main.SaveFileDialog1, Path.Combine(Folder, "no such folder", "x.lad"))
+        Answer()
         main.EndInvoke(done)
         Assert.Equal("ZenneLio   " & file, Ui(Function() main.Text))
 
