@@ -420,12 +420,12 @@ atla_:
         ' From here on errors are ignored, so a failed backup copy is not reported.
         On Error Resume Next
 
-        ' The folder is rebuilt from the path parts: "C:\p\a.prj" gives "C:\p\Last Loaded
-        ' a.prj.bak".
-        Dim myoutputpath() As String = Split(OpenFileDialog1.FileName, "\")
+        ' The folder is rebuilt from the path parts (split at the system's separator): "C:\p\a.prj"
+        ' gives "C:\p\Last Loaded a.prj.bak".
+        Dim myoutputpath() As String = Split(OpenFileDialog1.FileName, IO.Path.DirectorySeparatorChar)
         Dim kyt As String = ""
         For col = 0 To myoutputpath.Length - 2
-            kyt = kyt & myoutputpath(col) & "\"
+            kyt = kyt & myoutputpath(col) & IO.Path.DirectorySeparatorChar
         Next
         FileCopy(OpenFileDialog1.FileName, kyt & "Last Loaded " & myoutputpath(myoutputpath.Length - 1) & ".bak")
         Exit Sub

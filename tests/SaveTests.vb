@@ -95,6 +95,8 @@ Public Class SaveTests
         Click(main.ToolStripButton2, file)
         Assert.Equal(saved, Project(main))
         Assert.Equal("ZenneLio   " & file, Ui(Function() main.Text))
+        ' Open keeps a copy of what it read beside the project.
+        Assert.True(IO.File.Exists(Path.Combine(Folder, "Last Loaded round trip.lad.bak")))
     End Sub
 
     ''' <summary>
