@@ -3,10 +3,13 @@ Public Class DataBlockString
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
 
         Dim i As Integer
+        ' The text starts at the line of the Start Byte Address, the line Load reads from.
+        Do While i < AnaSayfa.data_bloklar.RowCount - 1 AndAlso CDec(Mid(Split(AnaSayfa.data_bloklar.Rows(i).Cells(0).Value, ".")(1), 2)) <> NumericUpDown1.Value
+            i += 1
+        Loop
         ' While Status_On is visible the text only fills column 3. Otherwise each byte goes to
         ' column 5 and is queued as a write command.
         If AnaSayfa.Status_On.Visible = True Then
-            i = Convert.ToInt32(NumericUpDown1.Value)
             Dim sayac As Integer
             sayac = TextBox2.Text.Length
             For d = 1 To sayac
@@ -23,7 +26,7 @@ Public Class DataBlockString
             Next
         Else
             Dim adr_lst As Integer
-            adr_lst = Convert.ToInt32(NumericUpDown1.Value)
+            adr_lst = i
 
             Dim adr_split() As String = Split(AnaSayfa.data_bloklar.Rows(adr_lst).Cells(0).Value, ".")
             Dim blok_adi As String

@@ -73,8 +73,9 @@ Public Class DataBlockTests
 
     <Fact>
     Public Sub AStringGoesIntoTheBytesOfTheBlock()
-        Dim main = NewDb("UInteger Byte", "UInteger Byte", "UInteger Byte")
-        Ui(Sub() main.data_bloklar.CurrentCell = main.data_bloklar.Rows(0).Cells(3))
+        ' From the line at byte 3 (D1.B3) on.
+        Dim main = NewDb("Bool", "UInteger Word", "UInteger Byte", "UInteger Byte", "UInteger Byte")
+        Ui(Sub() main.data_bloklar.CurrentCell = main.data_bloklar.Rows(2).Cells(3))
         Dim r = Begin(Sub() main.DbStringDialog.PerformClick())
         Dim dialog = WaitFor(Of ZenneLio.DataBlockString)()
         Ui(Sub()
@@ -82,7 +83,7 @@ Public Class DataBlockTests
                dialog.OK_Button.PerformClick()
            End Sub, dialog)
         main.EndInvoke(r)
-        Assert.Equal({"72", "105", "0"}, Column(main, 3))
+        Assert.Equal({"False", "0", "72", "105", "0"}, Column(main, 3))
     End Sub
 
 End Class
