@@ -311,7 +311,7 @@ Partial Public Class AnaSayfa
                                 byt_arr(0) = bt_array(i)
                                 Try
                                     Dim dtb3 As DateTime = TimeOfDay(BitConverter.ToUInt32(byt_arr, 0))
-                                    rcv_val = dtb3.ToString("hh:mm:ss.fff")
+                                    rcv_val = dtb3.ToString("HH:mm:ss.fff")
                                 Catch er As Exception
                                     ' If the time cannot be built, the cell keeps its old value
                                     ' instead of going blank.
@@ -499,7 +499,7 @@ Partial Public Class AnaSayfa
                                     byt_arr(0) = bt_array(i)
                                     Try
                                         Dim dtb3 As DateTime = TimeOfDay(BitConverter.ToUInt32(byt_arr, 0))
-                                        rcv_val = dtb3.ToString("hh:mm:ss.fff")
+                                        rcv_val = dtb3.ToString("HH:mm:ss.fff")
                                     Catch er As Exception
                                         ' If the time cannot be built, cell 4 keeps its old value.
                                         rcv_val = data_bloklar.Rows(send_db_last_index).Cells(4).Value
@@ -814,7 +814,7 @@ panel_ac:
                                     PlcClockToolTip.SetToolTip(TextBox5, "Time Error: " & tcp_tmp.TotalMilliseconds & " ms.")
                                 End If
                             End If
-                            TextBox5.Text = trace_time.ToString("dd.MM.yyyy hh:mm:ss.fff")
+                            TextBox5.Text = trace_time.ToString("dd.MM.yyyy HH:mm:ss.fff")
                             ' Only values 0 to 6 are valid ListBox1 indexes. Higher values leave
                             ' the selection unchanged.
                             If bt_array(10) < 7 Then ListBox1.SelectedIndex = bt_array(10)

@@ -73,7 +73,7 @@ Partial Public Class AnaSayfa
         dateInDateTime = dateInDateTime.AddMilliseconds(BitConverter.ToUInt32(ByteArray, 0))
 
         ' With the examples above this gives "16.09.1990 01:00:00.000".
-        dst = CDate(dateInDateTime).ToString("dd.MM.yyyy hh:mm:ss.fff")
+        dst = CDate(dateInDateTime).ToString("dd.MM.yyyy HH:mm:ss.fff")
 
 
         ' Clamps the index so Insert never goes past the end. Inserting at RowCount appends.

@@ -14,7 +14,7 @@ Public Class DataBlockOnlineTests
     Public Sub TheActualValuesAreThePlcsAndAWriteValueIsWritten()
         ' A Time Of Day takes 4 bytes in the block, in the first line too.
         Dim main = DataBlockTests.NewDb("Time Of Day", "UInteger Word", "Date")
-        EditCell(main.data_bloklar, 0, 3, "10:20:30.250")
+        EditCell(main.data_bloklar, 0, 3, "15:20:30.250")
         EditCell(main.data_bloklar, 1, 3, "513")
         EditCell(main.data_bloklar, 2, 3, New Date(2000, 2, 1).ToShortDateString)
         Assert.Equal({"D1.D0", "D1.W4", "D1.W6"}, DataBlockTests.Column(main, 0))
@@ -24,14 +24,14 @@ Public Class DataBlockOnlineTests
             Ui(Sub() main.Status_On.PerformClick())
             Try
                 ' The block's initial values, loaded into the PLC, are read back from it.
-                Shows(main, "10:20:30.250", "513", "01.02.2000")
+                Shows(main, "15:20:30.250", "513", "01.02.2000")
                 ' A value that does not fit the type is cleared and not written.
                 EditCell(main.data_bloklar, 1, 5, "70000")
                 Assert.Equal("", Ui(Function() CStr(main.data_bloklar(5, 1).Value)))
                 ' The values typed in reach the PLC and come back.
                 EditCell(main.data_bloklar, 1, 5, "4660")
                 EditCell(main.data_bloklar, 2, 5, New Date(2026, 12, 15).ToShortDateString)
-                Shows(main, "10:20:30.250", "4660", "15.12.2026")
+                Shows(main, "15:20:30.250", "4660", "15.12.2026")
             Finally
                 Ui(Sub() main.Status_Of.PerformClick())
             End Try
