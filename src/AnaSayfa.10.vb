@@ -388,7 +388,7 @@ hata:
                 ' up by one.
                 If TabControl2.SelectedIndex <= Bloklar.Rows(i).Cells(1).Value Then
                     If son_secildi = False Then
-                        Bloklar.Rows.Insert(i, blok_name, Bloklar.Rows(i).Cells(1).Value, "Network " & Bloklar.Rows(i).Cells(1).Value & " Comment:")
+                        Bloklar.Rows.Insert(i, blok_name, Bloklar.Rows(i).Cells(1).Value, "Network " & Bloklar.Rows(i).Cells(1).Value + 1 & " Comment:")
                     End If
                     son_secildi = True
                     Bloklar.Rows(i).Cells(1).Value = net_no ' eşit olanda yapılacak ınteger yapılı =net nosu ayarlanır...

@@ -91,7 +91,7 @@ Public Class NetworkTests
         Ui(Sub() main.PasteToolStripMenuItem1.PerformClick())
         Assert.StartsWith("NO;I 0.1;", LadderTests.Hücre(main, 0, 0))
         Assert.Equal("Start", Ui(Function() main.TextBox1.Text))
-        ' Insert on network 1 puts an empty network in front of it.
+        ' Insert on network 1 puts an empty network in front of it, numbered as the first.
         Ui(Sub()
                main.TabControl2.SelectedIndex = 0
                main.TextBox1.Text = "First"
@@ -99,6 +99,7 @@ Public Class NetworkTests
            End Sub)
         Assert.Equal(3, Ui(Function() main.TabControl2.TabCount))
         Assert.Equal("", LadderTests.Hücre(main, 0, 0))
+        Assert.Equal("Network 1 Comment:", Ui(Function() main.TextBox1.Text))
         ' Cut of the network now second (after Yes) leaves the empty one first and the paste second.
         Ui(Sub() main.TabControl2.SelectedIndex = 1)
         Assert.Equal("First", Ui(Function() main.TextBox1.Text))
