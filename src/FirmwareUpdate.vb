@@ -260,7 +260,7 @@ Hata:
       If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
         Dim s As SftpClient = New SftpClient(TextBox4.Text, CInt(NumericUpDown3.Value), TextBox1.Text, TextBox2.Text)
         s.Connect()
-        Dim logFile As IO.Stream = IO.File.OpenWrite(dlg.SelectedPath & "/ZenneLio.log")
+        Dim logFile As IO.Stream = IO.File.Create(dlg.SelectedPath & "/ZenneLio.log")
         s.DownloadFile("/home/pi/ZenneLio/ZenneLio.log", logFile)
         logFile.Close()
         System.Diagnostics.Process.Start(dlg.SelectedPath & "/ZenneLio.log")

@@ -167,7 +167,7 @@ Public Class HardwareDialogTests
     ''' Answers the file or folder dialog a job opens for itself: files as AnswerFileDialog types them
     ''' (each in quotes), a folder by choosing it in the folder tree and pressing OK.
     ''' </summary>
-    Private Shared Sub FileDialogAnswer(choice As String)
+    Friend Shared Sub FileDialogAnswer(choice As String)
         Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
         Dim limit = Now.AddSeconds(30)
         Do

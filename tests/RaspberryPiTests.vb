@@ -46,6 +46,15 @@ Public Class RaspberryPiTests
             Ui(Sub() form.TextBox2.Text = "pi", form)
             form.BeginInvoke(Sub() form.OK_Button.PerformClick())
             Assert.Equal(ZenneLio.AnaSayfa.mesaj(178), Answer(seconds:=60))
+            ' Get Log File writes the Pi's log over an older, longer copy: the file holds the fetched log alone.
+            Dim logs = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "zl-pi-log")).FullName
+            File.WriteAllText(Path.Combine(sandbox, "home", "pi", "ZenneLio", "ZenneLio.log"), "STOP" & vbLf)
+            File.WriteAllText(Path.Combine(logs, "ZenneLio.log"), "old log" & vbLf & "RUN" & vbLf)
+            form.BeginInvoke(Sub() form.Button7.PerformClick())
+            HardwareDialogTests.FileDialogAnswer(logs)
+            ' Mono has no program here to show the log with, and says so.
+            Answer(seconds:=60)
+            Assert.Equal("STOP" & vbLf, File.ReadAllText(Path.Combine(logs, "ZenneLio.log")))
             Ui(Sub() form.Close(), form)
             ' Update was pressed: the program offers the Pi's address as its connection.
             Assert.Contains("127.0.0.1", Answer(DialogResult.Yes))
