@@ -362,7 +362,8 @@ Partial Public Class AnaSayfa
         End If
     End Sub
 
-    Private Sub SymbolToolStripTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SymbolToolStripTextBox.KeyDown
+    ' Mono's drop-down takes the Enter key down and closes: the key up still reaches the box.
+    Private Sub SymbolToolStripTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SymbolToolStripTextBox.KeyDown, SymbolToolStripTextBox.KeyUp
         Dim xxx As Integer
         If e.KeyData = Keys.Enter Then
             Blok.Hide()

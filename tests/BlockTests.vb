@@ -44,6 +44,18 @@ Public Class BlockTests
         Return text
     End Function
 
+    ''' <summary>
+    ''' A key pressed and released as Mono's message loop gets it from X, where an open menu takes the keys
+    ''' before the control with the focus (raising the control's key events would miss that).
+    ''' </summary>
+    Private Shared Sub Press(control As Control, key As Keys)
+        Dim msg = GetType(Control).Assembly.GetType("System.Windows.Forms.Msg")
+        Dim post = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("PostMessage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        For Each message In {&H100, &H101}
+            post.Invoke(Nothing, {control.Handle, [Enum].ToObject(msg, message), New IntPtr(key), IntPtr.Zero})
+        Next
+    End Sub
+
     <Fact>
     Public Sub NewBlocksTakeTheFirstFreeNumberAndOpen()
         NewProject("CPU 201 (SC-21410-00)")
@@ -145,14 +157,19 @@ Public Class BlockTests
         NewBlock(main, "Program Block")
         ' The Block Symbol item of the block's menu: the box shows the symbol, Enter stores it.
         Dim symbol = Function(text As String)
-                         RightClick(main, Ui(Function() main.TreeView1.Nodes(0).Nodes(4).Nodes(0).Text))
+                         Dim at = Ui(Function() main.TreeView1.Nodes(0).Nodes(4).Nodes(0).Bounds.Location)
+                         Raise(main.TreeView1, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, at.X + 3, at.Y + 3, 0))
                          Dim shown = Ui(Function()
                                             main.BlockSymbolToolStripMenuItem.ShowDropDown()
                                             Dim before = main.SymbolToolStripTextBox.Text
+                                            ' The box is the menu's selected item, as under the mouse that clicks into it.
+                                            main.SymbolToolStripTextBox.Select()
+                                            main.SymbolToolStripTextBox.Focus()
                                             main.SymbolToolStripTextBox.Text = text
                                             Return before
                                         End Function)
-                         Raise(main.SymbolToolStripTextBox.TextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                         ' A real Enter, which Mono's open menu takes first.
+                         Ui(Sub() Press(main.SymbolToolStripTextBox.TextBox, Keys.Enter))
                          Return shown
                      End Function
         Assert.Equal("", symbol("Pump"))
