@@ -34,13 +34,7 @@ Public Class DataBlockOnlineTests
                 Shows(main, "15:20:30.250", "4660", "15.12.2026", "0", "0")
                 ' A string set from the line at byte 8 on is written into the bytes of that line and the next.
                 Ui(Sub() main.data_bloklar.CurrentCell = main.data_bloklar(3, 3))
-                Dim r = Begin(Sub() main.DbStringDialog.PerformClick())
-                Dim dialog = WaitFor(Of ZenneLio.DataBlockString)()
-                Ui(Sub()
-                       dialog.TextBox2.Text = "AB"
-                       dialog.OK_Button.PerformClick()
-                   End Sub, dialog)
-                main.EndInvoke(r)
+                DataBlockTests.StringDialog(main, "AB")
                 Shows(main, "15:20:30.250", "4660", "15.12.2026", "65", "66")
             Finally
                 Ui(Sub() main.Status_Of.PerformClick())

@@ -31,6 +31,17 @@ Public Class DataBlockTests
         Raise(main.data_bloklar, "OnKeyUp", New KeyEventArgs(Keys.ControlKey))
     End Sub
 
+    ''' <summary>Sets the text through DataBlockString (the String Dialog item) from the current line on.</summary>
+    Friend Shared Sub StringDialog(main As ZenneLio.AnaSayfa, text As String)
+        Dim r = Begin(Sub() main.DbStringDialog.PerformClick())
+        Dim dialog = WaitFor(Of ZenneLio.DataBlockString)()
+        Ui(Sub()
+               dialog.TextBox2.Text = text
+               dialog.OK_Button.PerformClick()
+           End Sub, dialog)
+        main.EndInvoke(r)
+    End Sub
+
     <Fact>
     Public Sub DeletedLinesLeaveTheOthersReaddressed()
         Dim main = NewDb("Bool", "UInteger Byte", "UInteger Word", "Bool")
@@ -76,13 +87,7 @@ Public Class DataBlockTests
         ' From the line at byte 3 (D1.B3) on.
         Dim main = NewDb("Bool", "UInteger Word", "UInteger Byte", "UInteger Byte", "UInteger Byte")
         Ui(Sub() main.data_bloklar.CurrentCell = main.data_bloklar.Rows(2).Cells(3))
-        Dim r = Begin(Sub() main.DbStringDialog.PerformClick())
-        Dim dialog = WaitFor(Of ZenneLio.DataBlockString)()
-        Ui(Sub()
-               dialog.TextBox2.Text = "Hi"
-               dialog.OK_Button.PerformClick()
-           End Sub, dialog)
-        main.EndInvoke(r)
+        StringDialog(main, "Hi")
         Assert.Equal({"False", "0", "72", "105", "0"}, Column(main, 3))
     End Sub
 
