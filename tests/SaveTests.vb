@@ -95,11 +95,13 @@ Public Class SaveTests
         Click(main.ToolStripButton2, file)
         Assert.Equal(saved, Project(main))
         Assert.Equal("ZenneLio   " & file, Ui(Function() main.Text))
+        ' Open keeps a copy of what it read beside the project.
+        Assert.True(IO.File.Exists(Path.Combine(Folder, "Last Loaded round trip.lad.bak")))
     End Sub
 
     ''' <summary>
     ''' Saving a project that has no file yet (here from the Open prompt) asks for one; a saved project is
-    ''' written in place without a dialog.
+    ''' written in place without a dialog, also after a refused Save As.
     ''' </summary>
     <Fact>
     Public Sub SaveOfANewProjectAsksForAFileThenWritesInPlace()
@@ -111,6 +113,13 @@ Public Class SaveTests
         Answer(DialogResult.Yes)
         AnswerFileDialog(main.SaveFileDialog1, file)
         AnswerFileDialog(main.OpenFileDialog1, file)
+        Finish(done)
+        Assert.Equal("ZenneLio   " & file, Ui(Function() main.Text))
+
+        ' A Save As that could not write (no such folder) leaves the project on its file.
+        done = Begin(Sub() main.ToolStripButton4.PerformClick())
+        AnswerFileDialog(main.SaveFileDialog1, Path.Combine(Folder, "no such folder", "x.lad"))
+        Answer()
         Finish(done)
         Assert.Equal("ZenneLio   " & file, Ui(Function() main.Text))
 
