@@ -8,6 +8,7 @@ Imports System.Threading
 Public Module ProgramHost
     Private uiThread As Thread
     Private mainForm As ZenneLio.AnaSayfa
+    Private stuck As Boolean
     ''' <summary>What the main window showed right after the start: its title, rack slot 0 and language.</summary>
     Public StartState As String()
 
@@ -88,7 +89,8 @@ Public Module ProgramHost
     ''' next test finds the main window alone.
     ''' </summary>
     Public Function Finish(stepResult As IAsyncResult, Optional control As Control = Nothing, Optional seconds As Integer = 120) As Object
-        If Not stepResult.AsyncWaitHandle.WaitOne(seconds * 1000) Then
+        ' Once a step has stayed on after its forms were closed, the program's thread takes no step any more.
+        If Not stepResult.AsyncWaitHandle.WaitOne(If(stuck, 1, seconds) * 1000) Then
             Dim open = Forms()
             Dim names = String.Join(", ", open.Select(Function(f) f.GetType().Name & " '" & f.Text & "'"))
             ' The form opened last is closed first: each modal loop runs inside the one before it.
@@ -98,7 +100,7 @@ Public Module ProgramHost
                 Catch ex As InvalidOperationException
                 End Try
             Next
-            stepResult.AsyncWaitHandle.WaitOne(10000)
+            stuck = Not stepResult.AsyncWaitHandle.WaitOne(10000)
             Throw New TimeoutException("A step on the program's thread did not end within " & seconds & " s. Open forms: " & names & ".")
         End If
         Return If(control, mainForm).EndInvoke(stepResult)
@@ -168,8 +170,16 @@ Public Module ProgramHost
         ' The Open/Save button opens a folder that the dialog's file list holds selected instead of taking the typed
         ' name, and the list may select one once it is shown: the selection is cleared first, and the answer is given
         ' again until the dialog has closed.
+        ' Mono's dialog makes thumbnails of the pictures in the folder it lists on a thread of its own, which holds a
+        ' lock while the program's thread draws each one; the Open/Save button waits for that lock to stop the thread,
+        ' so a click while a thumbnail is drawn never ends. The thumbnails are stopped from here, before the click.
+        Dim view = part("mwfFileView")
+        Dim thumbnails = view.GetType().GetField("thumbCreator", flags)
         Do While form.Visible
             If Now > limit Then Throw New TimeoutException("The file dialog did not take " & fileName & ".")
+            Dim creator = thumbnails.GetValue(view)
+            If creator IsNot Nothing Then creator.GetType().GetMethod("Stop").Invoke(creator, Nothing)
+            Thread.Sleep(200)
             Ui(Sub()
                    If Not form.Visible Then Return
                    CType(part("mwfFileView"), ListView).SelectedItems.Clear()
