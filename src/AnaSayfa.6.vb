@@ -159,6 +159,7 @@ Partial Public Class AnaSayfa
         StatusSetTypeCombo.Parent = Me.SplitContainer6.Panel2
         SetVariableCombo.Parent = Me.SplitContainer6.Panel2
         SetVariableTextBox.Parent = Me.SplitContainer6.Panel2
+        Application.AddMessageFilter(New SayıKutusuTuşları)
         On Error GoTo 100
         Dim info As New DirectoryInfo(Application.StartupPath & "\Module\")
         For Each fir As System.IO.FileInfo In info.GetFiles

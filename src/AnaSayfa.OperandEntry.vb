@@ -84,9 +84,11 @@ Partial Public Class AnaSayfa
             Case "MOV_BLK", "FILL_BLK", "FIELD_R", "FIELD_W" : tipAlanı = 4
         End Select
         Dim rect As Rectangle = DataGridView4.GetCellDisplayRectangle(col, row, True)
+        ' Mono's e.Location is the point in the grid (on Windows in the cell): the point inside the cell.
+        Dim nokta As Point = e.Location - New Size(rect.Location)
         Dim yer As New Point(DataGridView4.Location.X + rect.X + LadderPanel.Location.X + 41, DataGridView4.Location.Y + rect.Y + LadderPanel.Location.Y)
         ' The type label is drawn at height 23, in the order of GetConstantToVal's types (MOV_status).
-        If tipAlanı > 0 AndAlso CheckClickLocation(e.Location, 75, 23 + 6) Then
+        If tipAlanı > 0 AndAlso CheckClickLocation(nokta, 75, 23 + 6) Then
             StatusSetTypeCombo.Items.Clear()
             StatusSetTypeCombo.Items.AddRange(New Object() {"UnSigned", "Signed", "Hex", "String", "Floatpoint"})
             StatusSetTypeCombo.SelectedIndex = DurumTipNo(alanlar(tipAlanı))
@@ -100,7 +102,7 @@ Partial Public Class AnaSayfa
         End If
         For Each alan As String In Split(OperandAlanları(komut), " ")
             Dim p() As String = Split(alan, ",")
-            If alan <> "" AndAlso CheckClickLocation(e.Location, 75, p(2) + 6) Then
+            If alan <> "" AndAlso CheckClickLocation(nokta, 75, p(2) + 6) Then
                 Dim kod As String = DurumTipi(p(1), p(0))
                 If tipAlanı > 0 And p(1) <> "UV" Then kod = Split("U S BCD STR F")(DurumTipNo(alanlar(tipAlanı)))
                 If Not StatusValueGet(alanlar(p(0)), If(kod = "B", "U", kod)) Then Exit Sub

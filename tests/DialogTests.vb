@@ -17,12 +17,13 @@ Public Class DialogTests
             unsavedField.SetValue(main, False)
             Dim done = Begin(Sub() main.PlcBağlantıAyarlarıToolStripMenuItem.PerformClick())
             Dim dialog = WaitFor(Of ZenneLio.PlcConDialog)()
+            ' A number typed into a box is taken as the user typed it.
+            TypeNumber(dialog.NumericUpDown2, "3")
             Ui(Sub()
                    dialog.ModbusTcp.Checked = True
                    dialog.TextBox4.Text = "127.0.0.1"
                    dialog.NumericUpDown3.Value = 1502
                    dialog.NumericUpDown1.Value = 700
-                   dialog.NumericUpDown2.Value = 3
                    dialog.TextBox1.Text = "pw"
                    dialog.OK_Button.PerformClick()
                End Sub, dialog)

@@ -52,26 +52,26 @@ Public Class HardwareDialogTests
                                 End Function)
         Dim done = OpenProperties(main, 0, 1)
         Dim dialog = WaitFor(Of ZenneLio.PlcHardDialog)()
+        ' The start address typed; the end address follows it: start + 8 inputs - 1.
+        TypeNumber(dialog.NumericUpDown1, "9")
         Dim seen As String = Ui(Function()
+                                    Dim paired = dialog.NumericUpDown2.Value & " |"
                                     ' A thermocouple (a double-word type) on channel 1 takes channel 2 with it.
                                     Commit(dialog.TypeCombo1, 3)
-                                    Dim paired = dialog.TypeCombo2.SelectedIndex & " " & dialog.TypeCombo2.Enabled & " " & dialog.GainCombo1.Items.Count & " " & dialog.GainCombo2.Items.Count
+                                    paired &= " " & dialog.TypeCombo2.SelectedIndex & " " & dialog.TypeCombo2.Enabled & " " & dialog.GainCombo1.Items.Count & " " & dialog.GainCombo2.Items.Count
                                     dialog.GainCombo1.SelectedIndex = 2
                                     paired &= " " & dialog.GainCombo2.SelectedIndex
                                     ' 0-10 V on channel 3 frees channel 4 and allows one gain.
                                     Commit(dialog.TypeCombo3, 1)
                                     paired &= " | " & dialog.TypeCombo4.Enabled & " " & dialog.GainCombo3.Items.Count
-                                    ' The end address follows the start: start + 8 inputs - 1.
-                                    dialog.NumericUpDown1.Value = 20
-                                    paired &= " | " & dialog.NumericUpDown2.Value
                                     dialog.OK_Button.PerformClick()
                                     Return paired
                                 End Function, dialog)
         main.EndInvoke(done)
-        Assert.Equal("3 False 8 8 2 | True 1 | 27", seen)
-        ' The rack's module string: start 20, both channels type 3 (3 + 3 * 16), both gains x4 (2 + 2 * 32).
+        Assert.Equal("16 | 3 False 8 8 2 | True 1", seen)
+        ' The rack's module string: start 9, both channels type 3 (3 + 3 * 16), both gains x4 (2 + 2 * 32).
         Dim fields = Split(Ui(Function() CStr(main.DataGridView10.Rows(0).Cells(1).Value)), ";")
-        Assert.Equal({"20", "51", "17", "66"}, {fields(5), fields(7), fields(8), fields(9)})
+        Assert.Equal({"9", "51", "17", "66"}, {fields(5), fields(7), fields(8), fields(9)})
         Assert.Equal(Split(slot, ";").Length, fields.Length)
     End Sub
 

@@ -71,10 +71,14 @@ Public Class LadderOnlineTests
             Try
                 PlcJobTests.WaitUntil(Function() Array.IndexOf(main.val_arr_name, "IW 2") >= 0, main, 10)
                 ' A double-click online on the label of MOV_W's input IW 2 (height 48) and of the contact's I 0.0 (height 13)
-                ' opens the value box there with the operand's value; a new value typed and Enter write it.
+                ' opens the value box there with the operand's value; a new value typed and Enter write it. The grid's
+                ' double-click comes at the point in the grid, as the mouse gives it.
                 Dim doubleClick = Sub(row As Integer, y As Integer)
-                                      Ui(Sub() main.DataGridView4.CurrentCell = main.DataGridView4(0, row))
-                                      Raise(main.DataGridView4, "OnCellMouseDoubleClick", New DataGridViewCellMouseEventArgs(0, row, 60, y + 6, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+                                      Dim cell = Ui(Function()
+                                                        main.DataGridView4.CurrentCell = main.DataGridView4(0, row)
+                                                        Return main.DataGridView4.GetCellDisplayRectangle(0, row, False).Location
+                                                    End Function)
+                                      Raise(main.DataGridView4, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, cell.X + 60, cell.Y + y + 6, 0))
                                   End Sub
                 For Each yaz In {(1, 48, "0", "4660"), (0, 13, "False", "1")}
                     doubleClick(yaz.Item1, yaz.Item2)

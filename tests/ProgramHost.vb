@@ -166,6 +166,22 @@ Public Module ProgramHost
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Types a number into a number box (NumericUpDown) as a user does, with the X display's own mouse and keys
+    ''' (xdotool): a double-click selects the number shown, the keys typed replace it, and Tab leaves the box.
+    ''' </summary>
+    Public Sub TypeNumber(box As NumericUpDown, text As String)
+        Dim at = Ui(Function() box.PointToScreen(New Point(box.Width \ 4, box.Height \ 2)), box)
+        Using xdotool = Diagnostics.Process.Start("xdotool", $"mousemove {at.X} {at.Y} click --repeat 2 1 key {String.Join(" ", text.ToCharArray())} Tab")
+            xdotool.WaitForExit(20000)
+        End Using
+        Dim limit = Now.AddSeconds(20)
+        Do Until Ui(Function() box.Text = text, box)
+            If Now > limit Then Throw New TimeoutException("The number was not typed.")
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
     ''' <summary>An instruction picked for a ladder cell, then its operands typed one field after the other.</summary>
     Public Sub Put(main As ZenneLio.AnaSayfa, row As Integer, col As Integer, komut As String, ParamArray operands() As String)
         Ui(Sub()

@@ -1,0 +1,25 @@
+Imports System.Reflection
+
+''' <summary>
+''' Lets a number typed into a number box (NumericUpDown) be taken. Mono's UpDownBase sets ChangingText
+''' before UpdateEditText writes the box's text, and only the text box's TextChanged clears it again; when the
+''' text stays the same (after EndInit, after Enter or leaving the box, or a Value the box already shows) it
+''' stays set, and the user's next change is taken for the program's own: UserEdit stays False, so Value,
+''' ValueChanged and OK keep the old number. Windows clears the flag once the text is written; here each key
+''' for a number box clears it first. AnaSayfa adds it as a message filter when it loads.
+''' </summary>
+Friend Class SayıKutusuTuşları
+    Implements IMessageFilter
+
+    Private Shared ReadOnly ChangingText As PropertyInfo = GetType(UpDownBase).GetProperty("ChangingText", BindingFlags.NonPublic Or BindingFlags.Instance)
+
+    Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        ' WM_KEYDOWN, which comes before the key's character; the box or the text box inside it has the focus.
+        If m.Msg = &H100 Then
+            Dim kutu As Control = Control.FromHandle(m.HWnd)
+            If kutu IsNot Nothing AndAlso TypeOf kutu.Parent Is UpDownBase Then kutu = kutu.Parent
+            If TypeOf kutu Is UpDownBase Then ChangingText.SetValue(kutu, False)
+        End If
+        Return False
+    End Function
+End Class
