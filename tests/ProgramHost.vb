@@ -182,7 +182,7 @@ Public Module ProgramHost
             Thread.Sleep(200)
             Ui(Sub()
                    If Not form.Visible Then Return
-                   CType(part("mwfFileView"), ListView).SelectedItems.Clear()
+                   CType(view, ListView).SelectedItems.Clear()
                    CType(part("fileNameComboBox"), ComboBox).Text = fileName
                    CType(part("openSaveButton"), Button).PerformClick()
                End Sub)
