@@ -277,12 +277,9 @@ atla1:
 atla:
         Next
         For i = 0 To TreeView1.Nodes(0).Nodes(4).Nodes.Count - 1
-            element_name = Split(TreeView1.Nodes(0).Nodes(4).Nodes(i).Text, "'")
-            ' Drops the last character before the apostrophe, expected to be a space. "FB 2
-            ' 'Pump'" yields "FB 2", then "FB 2 (Block)". Without an apostrophe, the last
-            ' character of the whole text is cut instead. An empty text gives Mid a negative
-            ' length, which raises an error.
-            element_name(0) = Mid(element_name(0), 1, element_name(0).Length - 1)
+            ' The name ends at " '": "FB 2 'Pump'" yields "FB 2", then "FB 2 (Block)". A node New has
+            ' just added has no symbol part until blok_comment: "FB 2" stays "FB 2".
+            element_name = Split(TreeView1.Nodes(0).Nodes(4).Nodes(i).Text, " '")
             cell_str = element_name(0) & " (Block)"
             m = Array.IndexOf(Eleman, cell_str)
             If m = -1 Then
@@ -291,8 +288,7 @@ atla:
             End If
         Next
         For k = 0 To TreeView1.Nodes(0).Nodes(5).Nodes.Count - 1
-            element_name = Split(TreeView1.Nodes(0).Nodes(5).Nodes(k).Text, "'")
-            element_name(0) = Mid(element_name(0), 1, element_name(0).Length - 1)
+            element_name = Split(TreeView1.Nodes(0).Nodes(5).Nodes(k).Text, " '")
             cell_str = element_name(0) & " (Block)"
             m = Array.IndexOf(Eleman, cell_str)
             If m = -1 Then
@@ -329,8 +325,7 @@ TAMAM:
         ' Blocks under node 6 are kept as used even when no rung calls them. They also bypass the
         ' "D" split above.
         For i = 0 To TreeView1.Nodes(0).Nodes(6).Nodes.Count - 1
-            element_name = Split(TreeView1.Nodes(0).Nodes(6).Nodes(i).Text, "'")
-            element_name(0) = Mid(element_name(0), 1, element_name(0).Length - 1)
+            element_name = Split(TreeView1.Nodes(0).Nodes(6).Nodes(i).Text, " '")
             cell_str = element_name(0) & " (Block)"
             For j = 0 To DataGridView3.RowCount - 2
                 If cell_str = DataGridView3.Rows(j).Cells(0).Value Then

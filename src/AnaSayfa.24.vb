@@ -64,7 +64,7 @@ Partial Public Class AnaSayfa
                 ToolStripButton16.PerformClick()
             End If
         End If
-        ' Home and End jump to the corners of the 16 by 16 grid.
+        ' Home and End jump to the corners of the grid.
         If e.KeyCode = Keys.Home Then
             col = 0
             row = 0
@@ -74,6 +74,10 @@ Partial Public Class AnaSayfa
         If e.KeyCode = Keys.End Then
             col = 15
             row = 15
+            ' Rows and columns past the network's last element are hidden, and DataGridView takes no
+            ' hidden cell as CurrentCell: the corner is the last cell shown (row 0 and column 0 always are).
+            Do While Not DataGridView4.Columns(col).Visible : col -= 1 : Loop
+            Do While Not DataGridView4.Rows(row).Visible : row -= 1 : Loop
             DataGridView4.CurrentCell = DataGridView4(col, row)
             reload()
         End If

@@ -71,6 +71,11 @@ Public Class BlockTests
         Assert.Equal({"DB 0 ''", "DB 1 ''"}, Nodes(main, 6))
         Assert.Equal({"DB 1 ''", "True"}, Ui(Function() {main.TextBox2.Text, CStr(main.data_bloklar.Visible)}))
         Assert.Equal({"Network Comment:"}, Ui(Function() main.Bloklar.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CStr(r.Cells(0).Value) = "PB 1").Select(Function(r) CStr(r.Cells(2).Value)).ToArray()))
+        ' Made while a data block is open, the new block is opened from there: the symbol table takes it by its name.
+        NewBlock(main, "Function Block")
+        Dim symbols = Ui(Function() main.DataGridView3.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
+        Assert.Contains("FB 1 (Block)", symbols)
+        Assert.DoesNotContain("FB  (Block)", symbols)
     End Sub
 
     <Fact>

@@ -92,6 +92,14 @@ Public Class CompileTests
         Assert.Equal("Compile error!", Answer())
         Finish(compile)
         Assert.Equal(New Point(1, 0), Ui(Function() main.DataGridView4.CurrentCellAddress))
+        ' End goes to the last cell shown (elements up to column 3 show 7 columns, row 1 shows row 2), F8 compiles from there.
+        For Each bırak In {False, True}
+            Ui(Sub() LadderTests.Tuş(main.DataGridView4, Keys.End, bırak))
+        Next
+        Assert.Equal(New Point(6, 1), Ui(Function() main.DataGridView4.CurrentCellAddress))
+        compile = Begin(Sub() LadderTests.Tuş(main.DataGridView4, Keys.F8))
+        Assert.Equal("Compile error!", Answer())
+        Finish(compile)
     End Sub
 
     ''' <summary>The operand checks of the in-place editor on textt, which they leave as the cell keeps it.</summary>
