@@ -295,6 +295,9 @@ sor:
         renk_duvar = Color.FromArgb(200, 255, 255)
         pic_yap(False)
     End Sub
+    Private Sub DataGridView4_ScrollBarGotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+        DataGridView4.Focus()
+    End Sub
     Private Sub DataGridView4_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView4.KeyUp
         If Not e.Shift Then shiftkey = False
         If Not e.Control Then controlkey = False

@@ -160,6 +160,11 @@ Partial Public Class AnaSayfa
         SetVariableCombo.Parent = Me.SplitContainer6.Panel2
         SetVariableTextBox.Parent = Me.SplitContainer6.Panel2
         Application.AddMessageFilter(New SayıKutusuTuşları)
+        ' Mono's DataGridView gives its scroll bars the focus when they are clicked, Windows' keep it in the grid:
+        ' the ladder grid takes it back, so that its keys go to its own handlers.
+        For Each kaydırma As Control In DataGridView4.Controls
+            AddHandler kaydırma.GotFocus, AddressOf DataGridView4_ScrollBarGotFocus
+        Next
         On Error GoTo 100
         Dim info As New DirectoryInfo(Application.StartupPath & "\Module\")
         For Each fir As System.IO.FileInfo In info.GetFiles

@@ -360,7 +360,9 @@ Partial Public Class AnaSayfa
     ''' and mesaj(83) when the address or number does not suit the operand, and returns False. The
     ''' message belongs to the in-place editor, so it shows only while that is open; and a symbol
     ''' typed in place of its address gets none, since SaveVariableData then looks the symbol up in
-    ''' the suggestion list (CheckFromSymbol, items "symbol 'address") and checks its address.
+    ''' the suggestion list (CheckFromSymbol, items "symbol 'address") and checks its address. The
+    ''' message comes while the focus moves from the editor to the ladder grid (Validated); Mono then
+    ''' gives it to no control, so the grid takes it, as Windows gives it back.
     ''' </summary>
     Private Function OperandRed(ByVal no As Integer) As Boolean
         If Not SetVariableTextBox.Visible Then Return False
@@ -369,6 +371,7 @@ Partial Public Class AnaSayfa
             If parca.Length = 2 AndAlso parca(0).ToUpper = textt.ToUpper & " " Then Return False
         Next
         MsgBox(mesaj(no))
+        DataGridView4.Focus()
         Return False
     End Function
 

@@ -20,17 +20,18 @@ Public Class CompileTests
         For k = 0 To network.Length - 1
             Put(main, k \ 3, k Mod 3, network(k)(0), network(k).Skip(1).ToArray())
         Next
-        ' A wrong operand typed over one gets the editor's message, and the cell keeps its operand.
-        Dim typing = Begin(Sub()
-                               main.DataGridView4.CurrentCell = main.DataGridView4(0, 0)
-                               main.Element_Dialog(False, Nothing)
-                               main.SetVariableTextBox.Text = "I 0.8"
-                               main.SaveVariableData()
-                           End Sub)
+        ' A wrong operand typed over one gets the editor's message, and the cell keeps its operand; the grid has the
+        ' focus again, and Enter on the cell opens the editor for the right one.
+        Ui(Sub()
+               main.DataGridView4.CurrentCell = main.DataGridView4(0, 0)
+               main.DataGridView4.Focus()
+           End Sub)
+        Dim typing = Begin(Sub() Operand(main, "I 0.8"))
         Assert.Equal("Invalid address.", Answer())
         Finish(typing)
-        Raise(main.SetVariableTextBox, "OnKeyUp", New KeyEventArgs(Keys.Escape))
         Assert.StartsWith("NO;D2.X10.3;", Ui(Function() CStr(main.DataGridView5(0, 0).Value)))
+        Ui(Sub() Operand(main, "D2.X10.3"))
+        Assert.False(Ui(Function() main.SetVariableTextBox.Visible))
 
         Ui(Sub() main.ToolStripButton5.PerformClick())
         Assert.StartsWith("Compile completed without errors.", Ui(Function() main.InfoTextBox.Text))
@@ -56,6 +57,24 @@ Public Class CompileTests
         Dim cells = Ui(Function() Enumerable.Range(0, network.Length).Select(Function(k) CStr(main.DataGridView5(k Mod 3, k \ 3).Value)).ToArray())
         Dim decoded = Ui(Function() Enumerable.Range(0, network.Length).Select(Function(k) upload.Instruction_Tag_bul(3, start(k), k) & "0;").ToArray())
         Assert.Equal(cells, decoded)
+    End Sub
+
+    ''' <summary>The control that has the focus, to which the message loop sends the keys; Nothing when none has it.</summary>
+    Private Shared Function Odak(c As Control) As Control
+        If c.Focused Then Return c
+        For Each k As Control In c.Controls
+            If Odak(k) IsNot Nothing Then Return Odak(k)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Enter pressed where the focus is (the ladder grid opens the editor on its current cell), the operand typed and Enter.</summary>
+    Private Shared Sub Operand(main As ZenneLio.AnaSayfa, text As String)
+        LadderTests.Tuş(Odak(main), Keys.Enter)
+        LadderTests.Tuş(main.SetVariableTextBox, Keys.Enter, True)
+        main.SetVariableTextBox.Text = text
+        LadderTests.Tuş(main.SetVariableTextBox, Keys.Enter)
+        LadderTests.Tuş(main.SetVariableTextBox, Keys.Enter, True)
     End Sub
 
     <Fact>
@@ -100,6 +119,14 @@ Public Class CompileTests
         compile = Begin(Sub() LadderTests.Tuş(main.DataGridView4, Keys.F8))
         Assert.Equal("Compile error!", Answer())
         Finish(compile)
+        ' A click on the grid's scroll bar leaves the focus with the grid, as on Windows (Mono gave it to the scroll bar,
+        ' whose Enter moved the grid's cell into a hidden row): Enter edits the contact, and F8 compiles.
+        Ui(Sub() main.DataGridView4.CurrentCell = main.DataGridView4(1, 0))
+        LadderTests.Tıkla(Ui(Function() main.DataGridView4.Controls.OfType(Of HScrollBar)().Single()), New Point(20, 3))
+        Ui(Sub() Operand(main, "I 0.2"))
+        Assert.StartsWith("NC;I 0.2;", Ui(Function() CStr(main.DataGridView5(1, 0).Value)))
+        Ui(Sub() LadderTests.Tuş(main.DataGridView4, Keys.F8))
+        Assert.StartsWith("Compile completed without errors.", Ui(Function() main.InfoTextBox.Text))
     End Sub
 
     ''' <summary>The operand checks of the in-place editor on textt, which they leave as the cell keeps it.</summary>

@@ -27,6 +27,13 @@ Public Class LadderTests
         End If
     End Sub
 
+    ''' <summary>A left click at a point of a control, dispatched as the message loop does.</summary>
+    Friend Shared Sub Tıkla(c As Control, yer As Point)
+        For Each mesaj In {&H201, &H202}
+            Ui(Sub() GetType(Control).GetMethod("WndProc", Gizli).Invoke(c, {Message.Create(c.Handle, mesaj, New IntPtr(If(mesaj = &H201, 1, 0)), New IntPtr(yer.Y << 16 Or yer.X))}), c)
+        Next
+    End Sub
+
     ''' <summary>Runs a step with the ladder grid's cell current, as a click on it makes it.</summary>
     Private Shared Sub Hücrede(main As ZenneLio.AnaSayfa, satır As Integer, sütun As Integer, adım As Action)
         Ui(Sub()
