@@ -63,7 +63,8 @@ Public Class CompileTests
     Private Shared Function Odak(c As Control) As Control
         If c.Focused Then Return c
         For Each k As Control In c.Controls
-            If Odak(k) IsNot Nothing Then Return Odak(k)
+            Dim odakta = Odak(k)
+            If odakta IsNot Nothing Then Return odakta
         Next
         Return Nothing
     End Function
