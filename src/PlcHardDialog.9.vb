@@ -68,12 +68,19 @@ Partial Public Class PlcHardDialog
                 PiCombo2.Enabled = True
                 PiCombo21.Enabled = True
 
+                Me.Height = 687
+                Me.Width = 1194
+
+                ' Mono moves no hidden anchored control with the dialog and keeps the anchor it measured at
+                ' the size another module's page gave the dialog: anchored again at this size, and shown
+                ' only then, the buttons stay at the bottom of the dialog.
+                For Each düğme As Button In {SetDefaultSettings, SetBralarioCpuSettings, SetBralarioCpuSettingsSpi}
+                    düğme.Anchor = AnchorStyles.None
+                    düğme.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
+                Next
                 SetDefaultSettings.Visible = True
                 SetBralarioCpuSettings.Visible = True
                 SetBralarioCpuSettingsSpi.Visible = True
-
-                Me.Height = 687
-                Me.Width = 1194
 
                 TabPage1.Text = "Raspberry Pi (SC-00808-00)"
                 TabControl1.TabPages.Add(TabPage1)

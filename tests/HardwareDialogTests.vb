@@ -138,17 +138,36 @@ Public Class HardwareDialogTests
         Return Begin(Sub() doubleClick.Invoke(main.HardwareDtGrid, {New DataGridViewCellEventArgs(col, row)}))
     End Function
 
-    ''' <summary>Opens the slot's dialog, reads the title of the one page it shows, and cancels.</summary>
+    ''' <summary>
+    ''' Opens the slot's dialog, reads the title of the one page it shows, checks that every control it
+    ''' shows lies whole within its parent, and cancels.
+    ''' </summary>
     Private Function OpenedPage(main As ZenneLio.AnaSayfa, row As Integer, col As Integer) As String
         Dim done = OpenProperties(main, row, col)
         Dim dialog = WaitFor(Of ZenneLio.PlcHardDialog)()
+        Dim cut = ""
         Dim page As String = Ui(Function()
                                     Dim title = String.Join(",", dialog.TabControl1.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text))
+                                    cut = CutOff(dialog)
                                     dialog.Cancel_Button.PerformClick()
                                     Return title
                                 End Function, dialog)
         Finish(done)
+        Assert.True(cut = "", page & " is cut off at" & cut)
         Return page
+    End Function
+
+    ''' <summary>The shown controls under the control that stand out of their parent's client area.</summary>
+    Private Shared Function CutOff(parent As Control) As String
+        Dim cut = ""
+        ' A page that scrolls shows the rest of what it holds on a turn of its scroll bar.
+        Dim scrolls = TypeOf parent Is ScrollableControl AndAlso CType(parent, ScrollableControl).AutoScroll
+        For Each c As Control In parent.Controls
+            If Not c.Visible Then Continue For
+            If Not scrolls AndAlso Not parent.ClientRectangle.Contains(c.Bounds) Then cut &= " " & c.Name & " " & c.Bounds.ToString()
+            cut &= CutOff(c)
+        Next
+        Return cut
     End Function
 
     ''' <summary>Picks an entry of the combo box as a user does, which raises SelectionChangeCommitted.</summary>

@@ -11,6 +11,9 @@ fi
 export LOCPATH="$ZL_LOCALE"
 export LANG=en_US.ISO-8859-1 LC_ALL=en_US.ISO-8859-1 2>/dev/null
 export MONO_IOMAP=all
+# The forms are laid out for Microsoft Sans Serif (AutoScaleDimensions 6, 13): fontconfig would give DejaVu Sans,
+# which Mono measures at 7x14 and so scales every form up past the sizes the code sets; Liberation Sans has its metrics.
+export FONTCONFIG_FILE="$ZL_ROOT/stubs/bin/fonts.conf"
 export PATH="$ZL_ROOT/stubs/bin:$PATH"
 # Mono keeps the registry in files: the program looks for HKCR\Excel.Application before it exports to Excel,
 # so the Excel stand-in (stubs/Office) is registered there as an install would.
