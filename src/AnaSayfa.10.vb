@@ -75,6 +75,7 @@ Partial Public Class AnaSayfa
             If col_check(adres) = 0 Then
                 reload()
                 MsgBox(mesaj(62))
+                DataGridView4.Focus()
                 Exit Sub
             Else
                 DataGridView5.Rows(Me.row).Cells(Me.col).Value = clipboard_
@@ -95,7 +96,10 @@ Partial Public Class AnaSayfa
         For i As Integer = 0 To 15
             ' Row 15 is discarded by the shift, so the user must confirm if it holds anything.
             If DataGridView5.Rows(15).Cells(i).Value <> "" Then
-                If MsgBox(mesaj(63), MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
+                ' Either way the ladder grid takes the focus back, which Mono gives to no control when the box closes.
+                Dim cevap = MsgBox(mesaj(63), MsgBoxStyle.OkCancel)
+                DataGridView4.Focus()
+                If cevap = MsgBoxResult.Cancel Then Exit Sub
                 Exit For
             End If
         Next
@@ -117,7 +121,10 @@ Partial Public Class AnaSayfa
         For i As Integer = 0 To 15
             ' Column 15 is discarded by the shift, so the user must confirm if it holds anything.
             If DataGridView5.Rows(i).Cells(15).Value <> "" Then
-                If MsgBox(mesaj(64), MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
+                ' Either way the ladder grid takes the focus back, which Mono gives to no control when the box closes.
+                Dim cevap = MsgBox(mesaj(64), MsgBoxStyle.OkCancel)
+                DataGridView4.Focus()
+                If cevap = MsgBoxResult.Cancel Then Exit Sub
                 Exit For
             End If
         Next

@@ -6,7 +6,8 @@ Imports System.Reflection
 ''' text stays the same (after EndInit, after Enter or leaving the box, or a Value the box already shows) it
 ''' stays set, and the user's next change is taken for the program's own: UserEdit stays False, so Value,
 ''' ValueChanged and OK keep the old number. Windows clears the flag once the text is written; here each key
-''' for a number box clears it first. AnaSayfa adds it as a message filter when it loads.
+''' for a number box clears it first. It also selects the number a double-click on a number box falls on (see below).
+''' AnaSayfa adds it as a message filter when it loads.
 ''' </summary>
 Friend Class SayıKutusuTuşları
     Implements IMessageFilter
@@ -19,6 +20,12 @@ Friend Class SayıKutusuTuşları
             Dim kutu As Control = Control.FromHandle(m.HWnd)
             If kutu IsNot Nothing AndAlso TypeOf kutu.Parent Is UpDownBase Then kutu = kutu.Parent
             If TypeOf kutu Is UpDownBase Then ChangingText.SetValue(kutu, False)
+        End If
+        ' WM_LBUTTONDBLCLK on a number box's text: on the pixel where the text ends, Mono puts the caret one place past it and
+        ' its SelectWord then reads there, and the program ends. The number, the box's one word, is selected here, as Windows does.
+        If m.Msg = &H203 Then
+            Dim metin = TryCast(Control.FromHandle(m.HWnd), TextBox)
+            If metin IsNot Nothing AndAlso TypeOf metin.Parent Is UpDownBase Then metin.SelectAll() : Return True
         End If
         Return False
     End Function

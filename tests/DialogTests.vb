@@ -62,13 +62,49 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub ADoubleClickOnANumberBoxSelectsItsNumber()
+        Dim main = Program()
+        Dim done = Begin(Sub() main.PlcBağlantıAyarlarıToolStripMenuItem.PerformClick())
+        Dim dialog = WaitFor(Of ZenneLio.PlcConDialog)()
+        Dim box = dialog.NumericUpDown2.Controls.OfType(Of TextBox)().Single()
+        Dim msg = GetType(Control).Assembly.GetType("System.Windows.Forms.Msg")
+        Dim post = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("PostMessage", BindingFlags.NonPublic Or BindingFlags.Static, Nothing, {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        ' The program's message loop ends at an exception raised by a message; here the test takes it.
+        Dim fault As Exception = Nothing
+        Dim record As New Threading.ThreadExceptionEventHandler(Sub(o, e) fault = e.Exception)
+        AddHandler Application.ThreadException, record
+        Try
+            Ui(Sub() dialog.NumericUpDown2.Value = 0, dialog)
+            Dim selected As New List(Of String)
+            ' A double-click on each pixel across the "0" and past it, as X brings it: down, up, double-click, up. A click well
+            ' aside comes first, so that each is a double-click of its own.
+            For x = 0 To 15
+                For Each m In {(x + 20, &H201), (x + 20, &H202), (x, &H201), (x, &H202), (x, &H203), (x, &H202)}
+                    post.Invoke(Nothing, {box.Handle, [Enum].ToObject(msg, m.Item2), New IntPtr(If(m.Item2 = &H202, 0, 1)), New IntPtr(5 << 16 Or m.Item1)})
+                Next
+                selected.Add(Ui(Function() box.SelectedText, dialog))
+            Next
+            Assert.Null(fault)
+            Assert.All(selected, Sub(s) Assert.Equal("0", s))
+        Finally
+            RemoveHandler Application.ThreadException, record
+            Ui(Sub() dialog.Cancel_Button.PerformClick(), dialog)
+            Finish(done)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ReplacedOperandShowsInTheNetwork()
         Dim main = Program()
         NewProject("CPU 201 (SC-21410-00)")
         ' A normally open contact on I 0.0 in the first cell of the network being edited, in the
         ' form the editor stores it (instruction; 20 operands; links).
-        Ui(Sub() main.DataGridView5.Rows(0).Cells(0).Value = "NO;I 0.0" & New String(";"c, 20) & "0;")
-        Dim done = Begin(Sub() main.ToolStripButton8.PerformClick())
+        Ui(Sub()
+               main.DataGridView5.Rows(0).Cells(0).Value = "NO;I 0.0" & New String(";"c, 20) & "0;"
+               main.DataGridView4.Focus()
+           End Sub)
+        ' F6 in the ladder opens the dialog.
+        Dim done = Begin(Sub() LadderTests.Tuş(main.DataGridView4, Keys.F6))
         Dim dialog = WaitFor(Of ZenneLio.ReplaceDialog)()
         Dim uses As String = Ui(Function()
                                     dialog.TextBox1.Text = "i0.0"
@@ -82,6 +118,8 @@ Public Class DialogTests
         ' The one use listed was the first cell of network 1.
         Assert.Equal("1:R1C1", uses)
         Assert.StartsWith("NO;I 0.1;", Ui(Function() CStr(main.DataGridView5.Rows(0).Cells(0).Value)))
+        ' The ladder has the focus again, so its keys reach it.
+        Assert.True(Ui(Function() main.DataGridView4.Focused))
     End Sub
 
     <Fact>

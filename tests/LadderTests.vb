@@ -65,6 +65,14 @@ Public Class LadderTests
                                     End Sub)
     End Sub
 
+    ''' <summary>A menu item that asks first, clicked and answered; after the box the ladder has the focus again.</summary>
+    Private Shared Sub Sorulu(main As ZenneLio.AnaSayfa, öğe As ToolStripMenuItem, yanıt As DialogResult)
+        Dim done = Begin(Sub() öğe.PerformClick())
+        Answer(yanıt)
+        Finish(done)
+        Assert.True(Ui(Function() main.DataGridView4.Focused))
+    End Sub
+
     Friend Shared Function Hücre(main As ZenneLio.AnaSayfa, satır As Integer, sütun As Integer) As String
         Return Ui(Function() Convert.ToString(main.DataGridView5(sütun, satır).Value))
     End Function
@@ -188,6 +196,30 @@ Public Class LadderTests
         Hücrede(main, 0, 0, Sub() main.ColumnToolStripMenuItem.PerformClick())
         Assert.StartsWith("NO;", Hücre(main, 1, 1))
         Farklı(Resim(main.DataGridView4, 1, 1), Resim(main.DataGridView4, 2, 1), "The moved contact is not drawn.")
+        ' With the last row and column in use, Insert asks first: Cancel keeps the cells, and the ladder has the focus again.
+        Ui(Sub() main.DataGridView5(15, 15).Value = "NO;I 0.0" & New String(";"c, 20) & "0;")
+        For Each ekle In {main.RowToolStripMenuItem, main.ColumnToolStripMenuItem}
+            Sorulu(main, ekle, DialogResult.Cancel)
+            Assert.StartsWith("NO;", Hücre(main, 15, 15))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AContactKeyedIntoTheLastColumnIsRefused()
+        Dim main = Yeni()
+        ' A coil in column 15 (Insert > Column moves it there and shows that column).
+        Ui(Sub() main.DataGridView5(14, 0).Value = "Q;Q 0.0" & New String(";"c, 20) & "0;")
+        Hücrede(main, 0, 0, Sub() main.ColumnToolStripMenuItem.PerformClick())
+        ' O (a normally open contact) over the coil of the last column gets the editor's message and leaves the coil; the
+        ' ladder has the focus again after the box.
+        Dim done = Begin(Sub()
+                             main.DataGridView4.CurrentCell = main.DataGridView4(15, 0)
+                             Tuş(main.DataGridView4, Keys.O)
+                         End Sub)
+        Assert.Equal(ZenneLio.AnaSayfa.mesaj(62), Answer())
+        Finish(done)
+        Assert.StartsWith("Q;", Hücre(main, 0, 15))
+        Assert.True(Ui(Function() main.DataGridView4.Focused))
     End Sub
 
     <Fact>
@@ -212,6 +244,11 @@ Public Class LadderTests
         Assert.StartsWith("Vertical Line;", Hücre(main, 1, 0))
         Hücrede(main, 1, 0, Sub() main.ToolStripButton15.PerformClick())
         Assert.Equal("", Hücre(main, 1, 0))
+        ' Delete > Network asks first: No keeps the network, Yes empties it; after the box the ladder has the focus again.
+        For Each yanıt In {DialogResult.No, DialogResult.Yes}
+            Sorulu(main, main.NetworkToolStripMenuItem, yanıt)
+            Assert.Equal(yanıt = DialogResult.No, Hücre(main, 0, 0) <> "")
+        Next
     End Sub
 
     <Fact>

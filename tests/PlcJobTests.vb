@@ -55,6 +55,8 @@ Public Class PlcJobTests
             Ui(Sub() dialog.Close(), dialog)
             Finish(load)
         End Try
+        ' The ladder has the focus again once the dialog has closed.
+        Assert.True(Ui(Function() main.DataGridView4.Focused))
         Return String.Join("|", said)
     End Function
 
@@ -163,6 +165,7 @@ Public Class PlcJobTests
             ' Kaydet puts the blocks and the configuration into the project.
             Ui(Sub() manager.Button3.PerformClick(), manager)
             Finish(upload)
+            Assert.True(Ui(Function() main.DataGridView4.Focused))
             Assert.Equal(original, MainBlock(main))
             Assert.Equal("|Lime", Compare())
         End Using
@@ -183,6 +186,7 @@ Public Class PlcJobTests
         Dim result = Ui(Function() String.Join(",", manager.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.DefaultCellStyle.BackColor <> Color.Lime).Select(Function(r) CStr(r.Cells(0).Value))) & "|" & manager.CheckBox2.BackColor.Name, manager)
         Ui(Sub() manager.Close(), manager)
         Finish(job)
+        Assert.True(Ui(Function() main.DataGridView4.Focused))
         Return result
     End Function
 
@@ -235,6 +239,23 @@ Public Class PlcJobTests
                    End Sub)
             End Try
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub MonitoringWithoutAnAnswerEndsWithAMessage()
+        Dim main = NewProgram()
+        ' The stand-in's address, with nothing listening there any more.
+        Using plc As New PlcStandIn()
+            plc.Connect()
+        End Using
+        ' F7 in the ladder goes online.
+        Ui(Sub()
+               main.DataGridView4.Focus()
+               LadderTests.Tuş(main.DataGridView4, Keys.F7)
+           End Sub)
+        Assert.Equal(ZenneLio.AnaSayfa.mesaj(229), Answer(DialogResult.OK, 60))
+        ' Offline again once the box is closed, with the focus back in the ladder.
+        WaitUntil(Function() main.Status_On.Visible AndAlso main.DataGridView4.Focused, main, 10)
     End Sub
 
     <Fact>
