@@ -75,7 +75,6 @@ Partial Public Class AnaSayfa
             If col_check(adres) = 0 Then
                 reload()
                 MsgBox(mesaj(62))
-                DataGridView4.Focus()
                 Exit Sub
             Else
                 DataGridView5.Rows(Me.row).Cells(Me.col).Value = clipboard_
@@ -96,10 +95,7 @@ Partial Public Class AnaSayfa
         For i As Integer = 0 To 15
             ' Row 15 is discarded by the shift, so the user must confirm if it holds anything.
             If DataGridView5.Rows(15).Cells(i).Value <> "" Then
-                ' Either way the ladder grid takes the focus back, which Mono gives to no control when the box closes.
-                Dim cevap = MsgBox(mesaj(63), MsgBoxStyle.OkCancel)
-                DataGridView4.Focus()
-                If cevap = MsgBoxResult.Cancel Then Exit Sub
+                If MsgBox(mesaj(63), MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
                 Exit For
             End If
         Next
@@ -121,10 +117,7 @@ Partial Public Class AnaSayfa
         For i As Integer = 0 To 15
             ' Column 15 is discarded by the shift, so the user must confirm if it holds anything.
             If DataGridView5.Rows(i).Cells(15).Value <> "" Then
-                ' Either way the ladder grid takes the focus back, which Mono gives to no control when the box closes.
-                Dim cevap = MsgBox(mesaj(64), MsgBoxStyle.OkCancel)
-                DataGridView4.Focus()
-                If cevap = MsgBoxResult.Cancel Then Exit Sub
+                If MsgBox(mesaj(64), MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
                 Exit For
             End If
         Next

@@ -75,8 +75,6 @@ Partial Public Class AnaSayfa
             RtuSlave1.Connect_ = True
         End If
         If calisirenı = True Then RtuServer_1.Connect_ = True
-        ' As after Replace (F6): the ladder grid takes the focus back, which Mono gives to no control when the dialog closes.
-        DataGridView4.Focus()
 
     End Sub
 
@@ -108,7 +106,5 @@ Partial Public Class AnaSayfa
 
         End If
 
-        ' As after Replace (F6): the ladder grid takes the focus back, which Mono gives to no control when the dialog closes.
-        DataGridView4.Focus()
     End Sub
 End Class

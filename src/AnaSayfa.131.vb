@@ -333,8 +333,6 @@ Partial Public Class AnaSayfa
     Private Sub ToolStripButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton8.Click
         SetVariableTextBox.Visible = False
         ReplaceDialog.ShowDialog()
-        ' Mono gives the focus back to no control of this form when the dialog closes: the ladder grid takes it.
-        DataGridView4.Focus()
     End Sub
 
     ''' <summary>

@@ -266,8 +266,7 @@ ss:
         ' A result of 0 means the instruction is not allowed in this column, and nothing is
         ' changed.
         If col_check(yeni_komut) = 0 Then
-            ' The ladder grid takes the focus back, which Mono gives to no control when the box closes.
-            MsgBox(mesaj(62)) : DataGridView4.Focus() : Exit Sub
+            MsgBox(mesaj(62)) : Exit Sub
         End If
         ' This re-parses the cell's existing content into komut and tag_1 so it can be compared
         ' with the new instruction.

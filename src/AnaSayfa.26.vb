@@ -88,7 +88,6 @@ Cik:
             ' A zero result rejects the instruction for this cell and shows message 62.
             If col_check(InstructionCombo.SelectedItem) = 0 Then
                 MsgBox(mesaj(62))
-                DataGridView4.Focus()
             Else
                 komut = InstructionCombo.SelectedItem
                 row = DataGridView4.CurrentCellAddress.Y

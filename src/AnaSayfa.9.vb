@@ -286,11 +286,8 @@ Partial Public Class AnaSayfa
     End Sub
 
     Private Sub NetworkToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NetworkToolStripMenuItem.Click
-        ' Unless the answer is Yes, nothing is cleared and kaydedilmedi is left as it was. Either way the ladder grid takes
-        ' the focus back, which Mono gives to no control when the message box closes.
-        Dim cevap = MsgBox(mesaj(61), MsgBoxStyle.YesNo)
-        DataGridView4.Focus()
-        If cevap <> MsgBoxResult.Yes Then Exit Sub
+        ' Unless the answer is Yes, nothing is cleared and kaydedilmedi is left as it was.
+        If MsgBox(mesaj(61), MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
         kaydedilmedi = True
         ' Rows.Clear removes every row. RowCount must be set back to 16 because all handlers here
         ' index rows 0 to 15.

@@ -33,8 +33,6 @@ Partial Public Class AnaSayfa
             MsgBox(mesaj(76))
         End If
         DownloadSimulator = False
-        ' As after Replace (F6): the ladder grid takes the focus back, which Mono gives to no control when the dialog closes.
-        DataGridView4.Focus()
     End Sub
 
     ''' <summary>

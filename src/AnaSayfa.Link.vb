@@ -215,8 +215,6 @@ Partial Public Class AnaSayfa
             MsgBox(ex.Message)
         Finally
             Poke.Enabled = StatusOnClick
-            ' The session has ended, after a message box as a rule; Mono gives the focus back to no control of the form.
-            If Not StatusOnClick Then DataGridView4.Focus()
         End Try
     End Sub
 

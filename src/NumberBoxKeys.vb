@@ -6,13 +6,16 @@ Imports System.Reflection
 ''' text stays the same (after EndInit, after Enter or leaving the box, or a Value the box already shows) it
 ''' stays set, and the user's next change is taken for the program's own: UserEdit stays False, so Value,
 ''' ValueChanged and OK keep the old number. Windows clears the flag once the text is written; here each key
-''' for a number box clears it first. It also selects the number a double-click on a number box falls on (see below).
-''' AnaSayfa adds it as a message filter when it loads.
+''' for a number box clears it first. It also selects the number a double-click on a number box falls on, and gives the
+''' focus back when a form of the program closes (see below). AnaSayfa adds it as a message filter when it loads.
 ''' </summary>
 Friend Class SayıKutusuTuşları
     Implements IMessageFilter
 
     Private Shared ReadOnly ChangingText As PropertyInfo = GetType(UpDownBase).GetProperty("ChangingText", BindingFlags.NonPublic Or BindingFlags.Instance)
+    ' How many forms of the program were open at the last message, and whether one has closed since.
+    Private formSayısı As Integer
+    Private formKapandı As Boolean
 
     Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
         ' WM_KEYDOWN, which comes before the key's character; the box or the text box inside it has the focus.
@@ -26,6 +29,27 @@ Friend Class SayıKutusuTuşları
         If m.Msg = &H203 Then
             Dim metin = TryCast(Control.FromHandle(m.HWnd), TextBox)
             If metin IsNot Nothing AndAlso TypeOf metin.Parent Is UpDownBase Then metin.SelectAll() : Return True
+        End If
+        ' A form of the program has closed (a dialog, a message box): Windows activates the form left in front, and that gives
+        ' the focus back to its ActiveControl; Mono, with no window manager, gives it to no control. The first message to a form
+        ' that takes input (the form left in front is repainted at once) does it here, if no control of the program holds the focus.
+        Dim sayı = Application.OpenForms.Count
+        If sayı < formSayısı Then formKapandı = True
+        formSayısı = sayı
+        If formKapandı Then
+            Dim kontrol As Control = Control.FromHandle(m.HWnd)
+            Dim form As Form = Nothing
+            If kontrol IsNot Nothing Then form = TryCast(kontrol.TopLevelControl, Form)
+            If form IsNot Nothing AndAlso form.Enabled AndAlso form.Visible Then
+                formKapandı = False
+                If Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.ContainsFocus) Then
+                    Dim etkin As Control = form.ActiveControl
+                    Do While TypeOf etkin Is ContainerControl AndAlso CType(etkin, ContainerControl).ActiveControl IsNot Nothing
+                        etkin = CType(etkin, ContainerControl).ActiveControl
+                    Loop
+                    If etkin IsNot Nothing Then etkin.Focus()
+                End If
+            End If
         End If
         Return False
     End Function

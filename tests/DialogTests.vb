@@ -15,6 +15,7 @@ Public Class DialogTests
         Dim adres = ZenneLio.AnaSayfa.PlcAdres, parola = ZenneLio.AnaSayfa.PlcPassword
         Try
             unsavedField.SetValue(main, False)
+            Ui(Sub() main.DataGridView4.Focus())
             Dim done = Begin(Sub() main.PlcBağlantıAyarlarıToolStripMenuItem.PerformClick())
             Dim dialog = WaitFor(Of ZenneLio.PlcConDialog)()
             ' A number typed into a box is taken as the user typed it.
@@ -28,6 +29,8 @@ Public Class DialogTests
                    dialog.OK_Button.PerformClick()
                End Sub, dialog)
             Finish(done)
+            ' The ladder, which had the focus before the dialog, has it again, so its keys reach it.
+            PlcJobTests.WaitUntil(Function() main.DataGridView4.Focused, main, 10)
             Assert.True(ZenneLio.AnaSayfa.rtu_or_tcp)
             Assert.Equal("127.0.0.1", ZenneLio.AnaSayfa.IpAdr)
             Assert.Equal(1502, CInt(ZenneLio.AnaSayfa.TcpPort))
@@ -50,6 +53,7 @@ Public Class DialogTests
                                          Return stored
                                      End Function, dialog)
             Finish(done)
+            PlcJobTests.WaitUntil(Function() main.DataGridView4.Focused, main, 10)
             Assert.Equal("127.0.0.1:1502", shown)
             Assert.True(ZenneLio.AnaSayfa.rtu_or_tcp)
             Assert.Equal("127.0.0.1", ZenneLio.AnaSayfa.IpAdr)
@@ -119,7 +123,7 @@ Public Class DialogTests
         Assert.Equal("1:R1C1", uses)
         Assert.StartsWith("NO;I 0.1;", Ui(Function() CStr(main.DataGridView5.Rows(0).Cells(0).Value)))
         ' The ladder has the focus again, so its keys reach it.
-        Assert.True(Ui(Function() main.DataGridView4.Focused))
+        PlcJobTests.WaitUntil(Function() main.DataGridView4.Focused, main, 10)
     End Sub
 
     <Fact>

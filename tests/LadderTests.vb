@@ -70,7 +70,7 @@ Public Class LadderTests
         Dim done = Begin(Sub() öğe.PerformClick())
         Answer(yanıt)
         Finish(done)
-        Assert.True(Ui(Function() main.DataGridView4.Focused))
+        PlcJobTests.WaitUntil(Function() main.DataGridView4.Focused, main, 10)
     End Sub
 
     Friend Shared Function Hücre(main As ZenneLio.AnaSayfa, satır As Integer, sütun As Integer) As String
@@ -219,7 +219,7 @@ Public Class LadderTests
         Assert.Equal(ZenneLio.AnaSayfa.mesaj(62), Answer())
         Finish(done)
         Assert.StartsWith("Q;", Hücre(main, 0, 15))
-        Assert.True(Ui(Function() main.DataGridView4.Focused))
+        PlcJobTests.WaitUntil(Function() main.DataGridView4.Focused, main, 10)
     End Sub
 
     <Fact>

@@ -30,6 +30,7 @@ Public Class PlcJobTests
     ''' </summary>
     Friend Shared Function Download(all As Boolean, hardware As Boolean, Optional block As String = "", Optional answers As DialogResult() = Nothing) As String
         Dim main = Program()
+        Dim ladder = Ui(Function() main.DataGridView4.Focused)
         Dim load = Begin(Sub() main.ToolStripButton6.PerformClick())
         Dim manager = WaitFor(Of ZenneLio.Download_Manager)()
         Ui(Sub()
@@ -55,8 +56,8 @@ Public Class PlcJobTests
             Ui(Sub() dialog.Close(), dialog)
             Finish(load)
         End Try
-        ' The ladder has the focus again once the dialog has closed.
-        Assert.True(Ui(Function() main.DataGridView4.Focused))
+        ' Where the ladder had the focus, it has it again once the dialog has closed.
+        If ladder Then WaitUntil(Function() main.DataGridView4.Focused, main, 10)
         Return String.Join("|", said)
     End Function
 
@@ -165,7 +166,7 @@ Public Class PlcJobTests
             ' Kaydet puts the blocks and the configuration into the project.
             Ui(Sub() manager.Button3.PerformClick(), manager)
             Finish(upload)
-            Assert.True(Ui(Function() main.DataGridView4.Focused))
+            WaitUntil(Function() main.DataGridView4.Focused, main, 10)
             Assert.Equal(original, MainBlock(main))
             Assert.Equal("|Lime", Compare())
         End Using
@@ -186,7 +187,7 @@ Public Class PlcJobTests
         Dim result = Ui(Function() String.Join(",", manager.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.DefaultCellStyle.BackColor <> Color.Lime).Select(Function(r) CStr(r.Cells(0).Value))) & "|" & manager.CheckBox2.BackColor.Name, manager)
         Ui(Sub() manager.Close(), manager)
         Finish(job)
-        Assert.True(Ui(Function() main.DataGridView4.Focused))
+        WaitUntil(Function() main.DataGridView4.Focused, main, 10)
         Return result
     End Function
 
