@@ -142,7 +142,7 @@ Partial Public Class AnaSayfa
                         ' Double, and storing it in a Long rounds half to even. 7/2 = 3.5 becomes
                         ' 4, and since 4*2 = 8 > 7 it is stepped down to 3. -7/2 = -3.5 becomes
                         ' -4, and since -8 > -7 is false it stays -4.
-                        If Val(lng_) * Val(Signed_deger2) > Val(Signed_deger1) Then
+                        If Signed_deger2 > 0 AndAlso Val(lng_) * Val(Signed_deger2) > Val(Signed_deger1) Then
                             lng_ = lng_ - 1
                         End If
                         hesap_sonuc = SInt_Limit(tip_, CStr(lng_))
@@ -211,6 +211,7 @@ Partial Public Class AnaSayfa
         End If
 
 Hata_Alndi_:
+        If g IsNot Nothing Then g.Dispose()
     End Sub
 
 
@@ -362,6 +363,7 @@ Hata_Alndi_:
             DataGridView4.Rows(row_).Cells(col_).Value = bm
         End If
 Hata_Alndi_:
+        If g IsNot Nothing Then g.Dispose()
     End Sub
 
 End Class
