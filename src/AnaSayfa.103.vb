@@ -46,7 +46,11 @@ Partial Public Class AnaSayfa
         Dim yukseklik As Integer = GetRowHeight(row_)
         Dim imgBitmap As New Bitmap(150, yukseklik)
         Dim cizim_ortami As Graphics = Graphics.FromImage(imgBitmap)
-        cizim_ortami.FillRectangle(New SolidBrush(renk_duvar),
+        Dim yazi_8 As New Font("Arial", 8)
+        Dim yazi_10 As New Font("Arial", 10)
+        Dim firca_yazi As New SolidBrush(Renk_yazı)
+        Dim firca_duvar As New SolidBrush(renk_duvar)
+        cizim_ortami.FillRectangle(firca_duvar,
                                    New Rectangle(0, 0, 150, yukseklik))
 
         ' Only the first column draws the left power rail. It is lime whenever aktif is nonzero.
@@ -67,8 +71,8 @@ Partial Public Class AnaSayfa
         cikis = Signed_val_getir(tag_2, "")
 
         Dim x_pos As Integer
-        cizim_ortami.DrawString("Input", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 48)
-        cizim_ortami.DrawString("Output", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 37)
+        cizim_ortami.DrawString("Input", yazi_8, Brushes.Gray, 0, 48)
+        cizim_ortami.DrawString("Output", yazi_8, Brushes.Gray, 111, 37)
 
         ' aktif 0 and 1 only show the stored values. Only aktif 2 computes and writes.
         Select Case aktif
@@ -77,23 +81,23 @@ Partial Public Class AnaSayfa
                 cizim_ortami.DrawLine(aktif_pasif, 0, 37, 40, 37)
                 cizim_ortami.DrawRectangle(aktif_pasif, 41, 6, 70, 60)
                 cizim_ortami.DrawLine(aktif_pasif, 112, 37, 150, 37)
-                cizim_ortami.DrawString(Instruction, New Font("Arial", 10), New SolidBrush(Color.LightGray), 43, 6)
-                cizim_ortami.DrawString(giris, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 48)
+                cizim_ortami.DrawString(Instruction, yazi_10, Brushes.LightGray, 43, 6)
+                cizim_ortami.DrawString(giris, yazi_8, firca_yazi, 41, 48)
                 Label_en.Text = cikis
                 ' Label_en measures the output text so its right edge lands on the box border at
                 ' 112. This relies on the label resizing to its text.
                 x_pos = 112 - Label_en.Width
-                cizim_ortami.DrawString(cikis, New Font("Arial", 8), New SolidBrush(Renk_yazı), x_pos, 37)
+                cizim_ortami.DrawString(cikis, yazi_8, firca_yazi, x_pos, 37)
 
             Case 1
                 cizim_ortami.DrawLine(aktif_olumsuz2, 0, 37, 40, 37)
                 cizim_ortami.DrawRectangle(aktif_olumsuz2, 41, 6, 70, 60)
                 cizim_ortami.DrawLine(aktif_olumsuz2, 112, 37, 150, 37)
-                cizim_ortami.DrawString(Instruction, New Font("Arial", 10), New SolidBrush(Color.Black), 43, 6)
-                cizim_ortami.DrawString(giris, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 48)
+                cizim_ortami.DrawString(Instruction, yazi_10, Brushes.Black, 43, 6)
+                cizim_ortami.DrawString(giris, yazi_8, firca_yazi, 41, 48)
                 Label_en.Text = cikis
                 x_pos = 112 - Label_en.Width
-                cizim_ortami.DrawString(cikis, New Font("Arial", 8), New SolidBrush(Renk_yazı), x_pos, 37)
+                cizim_ortami.DrawString(cikis, yazi_8, firca_yazi, x_pos, 37)
 
             Case 2
 
@@ -122,9 +126,9 @@ Partial Public Class AnaSayfa
                 cizim_ortami.DrawLine(aktif_olumlu, 0, 37, 40, 37)
                 cizim_ortami.DrawRectangle(aktif_olumlu, 41, 6, 70, 60)
                 cizim_ortami.DrawLine(aktif_olumlu, 112, 37, 150, 37)
-                cizim_ortami.DrawString(Instruction, New Font("Arial", 10), New SolidBrush(Color.Lime), 43, 6)
+                cizim_ortami.DrawString(Instruction, yazi_10, Brushes.Lime, 43, 6)
 
-                cizim_ortami.DrawString(giris, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 48)
+                cizim_ortami.DrawString(giris, yazi_8, firca_yazi, 41, 48)
 
                 Select Case Instruction
                     Case "NEG_IB"
@@ -363,17 +367,23 @@ Partial Public Class AnaSayfa
 
                 Label_en.Text = cikis
                 x_pos = 112 - Label_en.Width
-                cizim_ortami.DrawString(cikis, New Font("Arial", 8), New SolidBrush(Renk_yazı), x_pos, 37)
+                cizim_ortami.DrawString(cikis, yazi_8, firca_yazi, x_pos, 37)
 
         End Select
 
+        Cizim_kaynaklarini_birak(cizim_ortami, yazi_8, yazi_10, firca_yazi, firca_duvar)
+
         ' The cell at bl_blok_r, bl_blok_c never receives the new bitmap from this sub.
-        If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
+        If bl_blok_r = row_ And bl_blok_c = col_ Then
+            imgBitmap.Dispose()
+            Exit Sub
+        End If
 
         DataGridView4.Rows(row_).Cells(col_).Value = imgBitmap
 
         Exit Sub
 hata:
+        Cizim_kaynaklarini_birak(cizim_ortami, yazi_8, yazi_10, firca_yazi, firca_duvar, imgBitmap)
 
     End Sub
 
@@ -386,7 +396,11 @@ hata:
         Dim yukseklik As Integer = GetRowHeight(row_)
         Dim imgBitmap As New Bitmap(150, yukseklik)
         Dim cizim_ortami As Graphics = Graphics.FromImage(imgBitmap)
-        cizim_ortami.FillRectangle(New SolidBrush(renk_duvar),
+        Dim yazi_8 As New Font("Arial", 8)
+        Dim yazi_10 As New Font("Arial", 10)
+        Dim firca_yazi As New SolidBrush(Renk_yazı)
+        Dim firca_duvar As New SolidBrush(renk_duvar)
+        cizim_ortami.FillRectangle(firca_duvar,
                                    New Rectangle(0, 0, 150, yukseklik))
 
         If col_ = 0 Then
@@ -408,9 +422,9 @@ hata:
         cikis = Float_val_getir(tag_3)
 
         Dim x_pos As Integer
-        cizim_ortami.DrawString("Input 1", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 38)
-        cizim_ortami.DrawString("Input 2", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 51)
-        cizim_ortami.DrawString("Output", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 22)
+        cizim_ortami.DrawString("Input 1", yazi_8, Brushes.Gray, 0, 38)
+        cizim_ortami.DrawString("Input 2", yazi_8, Brushes.Gray, 0, 51)
+        cizim_ortami.DrawString("Output", yazi_8, Brushes.Gray, 111, 22)
 
         Select Case aktif
 
@@ -418,24 +432,24 @@ hata:
                 cizim_ortami.DrawLine(aktif_pasif, 0, 37, 40, 37)
                 cizim_ortami.DrawRectangle(aktif_pasif, 41, 6, 70, 60)
                 cizim_ortami.DrawLine(aktif_pasif, 112, 37, 150, 37)
-                cizim_ortami.DrawString(Instruction, New Font("Arial", 10), New SolidBrush(Color.LightGray), 43, 6)
-                cizim_ortami.DrawString(giris1, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 38)
-                cizim_ortami.DrawString(giris2, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 51)
+                cizim_ortami.DrawString(Instruction, yazi_10, Brushes.LightGray, 43, 6)
+                cizim_ortami.DrawString(giris1, yazi_8, firca_yazi, 41, 38)
+                cizim_ortami.DrawString(giris2, yazi_8, firca_yazi, 41, 51)
                 Label_en.Text = cikis
                 x_pos = 112 - Label_en.Width
-                cizim_ortami.DrawString(cikis, New Font("Arial", 8), New SolidBrush(Renk_yazı), x_pos, 22)
+                cizim_ortami.DrawString(cikis, yazi_8, firca_yazi, x_pos, 22)
 
             Case 1
                 cizim_ortami.DrawLine(aktif_olumsuz2, 0, 37, 40, 37)
                 cizim_ortami.DrawRectangle(aktif_olumsuz2, 41, 6, 70, 60)
                 cizim_ortami.DrawLine(aktif_olumsuz2, 112, 37, 150, 37)
-                cizim_ortami.DrawString(Instruction, New Font("Arial", 10), New SolidBrush(Color.Black), 43, 6)
-                cizim_ortami.DrawString(giris1, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 38)
-                cizim_ortami.DrawString(giris2, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 51)
+                cizim_ortami.DrawString(Instruction, yazi_10, Brushes.Black, 43, 6)
+                cizim_ortami.DrawString(giris1, yazi_8, firca_yazi, 41, 38)
+                cizim_ortami.DrawString(giris2, yazi_8, firca_yazi, 41, 51)
 
                 Label_en.Text = cikis
                 x_pos = 112 - Label_en.Width
-                cizim_ortami.DrawString(cikis, New Font("Arial", 8), New SolidBrush(Renk_yazı), x_pos, 22)
+                cizim_ortami.DrawString(cikis, yazi_8, firca_yazi, x_pos, 22)
 
             Case 2
 
@@ -446,9 +460,9 @@ hata:
                 cizim_ortami.DrawLine(aktif_olumlu, 0, 37, 40, 37)
                 cizim_ortami.DrawRectangle(aktif_olumlu, 41, 6, 70, 60)
                 cizim_ortami.DrawLine(aktif_olumlu, 112, 37, 150, 37)
-                cizim_ortami.DrawString(Instruction, New Font("Arial", 10), New SolidBrush(Color.Lime), 43, 6)
-                cizim_ortami.DrawString(giris1, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 38)
-                cizim_ortami.DrawString(giris2, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 51)
+                cizim_ortami.DrawString(Instruction, yazi_10, Brushes.Lime, 43, 6)
+                cizim_ortami.DrawString(giris1, yazi_8, firca_yazi, 41, 38)
+                cizim_ortami.DrawString(giris2, yazi_8, firca_yazi, 41, 51)
 
                 Select Case Instruction
                     Case "ADD_F"
@@ -500,18 +514,30 @@ hata:
 
                 Label_en.Text = cikis
                 x_pos = 112 - Label_en.Width
-                cizim_ortami.DrawString(cikis, New Font("Arial", 8), New SolidBrush(Renk_yazı), x_pos, 22)
+                cizim_ortami.DrawString(cikis, yazi_8, firca_yazi, x_pos, 22)
 
         End Select
 
+        Cizim_kaynaklarini_birak(cizim_ortami, yazi_8, yazi_10, firca_yazi, firca_duvar)
+
         ' Same exception as above: the cell at bl_blok_r, bl_blok_c is left as it was.
-        If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
+        If bl_blok_r = row_ And bl_blok_c = col_ Then
+            imgBitmap.Dispose()
+            Exit Sub
+        End If
 
         DataGridView4.Rows(row_).Cells(col_).Value = imgBitmap
 
         Exit Sub
 hata:
+        Cizim_kaynaklarini_birak(cizim_ortami, yazi_8, yazi_10, firca_yazi, firca_duvar, imgBitmap)
 
+    End Sub
+
+    Private Sub Cizim_kaynaklarini_birak(ByVal ParamArray nesneler() As IDisposable)
+        For Each nesne As IDisposable In nesneler
+            If nesne IsNot Nothing Then nesne.Dispose()
+        Next
     End Sub
 
 #End Region
