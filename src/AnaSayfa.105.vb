@@ -224,10 +224,11 @@ Partial Public Class AnaSayfa
             Case 3  'string 32 bit için
                 II = 0
 
-                If Value.Length > 3 Then II += Asc(Mid(Value, 4, 1)) * 16777215
-                If Value.Length > 2 Then II += Asc(Mid(Value, 3, 1)) * 65536
-                If Value.Length > 1 Then II += Asc(Mid(Value, 2, 1)) * 255
-                If Value.Length > 0 Then II += Asc(Mid(Value, 1, 1)) * 0
+                ' Up to four characters, the first in the highest byte, as GetConstantToVal reads
+                ' them back: "AB" gives 65 * 256 + 66.
+                For Each harf As Char In Mid(Value, 1, 4)
+                    II = II * 256 + Asc(harf)
+                Next
 
                 Select Case BWD
                     Case "B"
@@ -291,10 +292,17 @@ Partial Public Class AnaSayfa
         Dim mygraphic As Graphics               'eklendi 16.01.2013
         Dim rowHeit, wid As Integer
         Dim dg_canvas As Bitmap
+        Dim f8, f10 As Font
+        Dim duvarBrush, yaziBrush As SolidBrush
+        Dim eskiResim As Object
         rowHeit = GetRowHeight(row_)
         dg_canvas = New Bitmap(150, rowHeit)
         mygraphic = Graphics.FromImage(dg_canvas)      ' yenii 
-        mygraphic.FillRectangle(New SolidBrush(renk_duvar), New Rectangle(0, 0, 150, rowHeit))
+        f8 = New Font("Arial", 8)
+        f10 = New Font("Arial", 10)
+        duvarBrush = New SolidBrush(renk_duvar)
+        yaziBrush = New SolidBrush(Renk_yazı)
+        mygraphic.FillRectangle(duvarBrush, New Rectangle(0, 0, 150, rowHeit))
         ' Only column 0 draws the left power rail, lime while aktif is above zero.
         If col_ = 0 Then
             If aktif > 0 Then
@@ -309,8 +317,8 @@ Partial Public Class AnaSayfa
         bwd = Tip_bul(tag_2)
         strValue1 = GetConstantToVal(tag_1, tag_3, bwd)
         strValue2 = GetConstantToVal(tag_2, tag_3, bwd)
-        mygraphic.DrawString("Input", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 48)
-        mygraphic.DrawString("Output", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 37)
+        mygraphic.DrawString("Input", f8, Brushes.Gray, 0, 48)
+        mygraphic.DrawString("Output", f8, Brushes.Gray, 111, 37)
         Select Case tag_3
             Case 1
                 strHolder = "Signed"
@@ -323,36 +331,36 @@ Partial Public Class AnaSayfa
             Case Else
                 strHolder = "UnSigned"
         End Select
-        mygraphic.DrawString(strHolder, New Font("Arial", 8), New SolidBrush(Color.Gray), 43, 23)
+        mygraphic.DrawString(strHolder, f8, Brushes.Gray, 43, 23)
         On Error GoTo Adres_bulunamadı
         Select Case aktif
             Case 0
                 mygraphic.DrawLine(aktif_pasif, 0, 37, 40, 37)
                 mygraphic.DrawRectangle(aktif_pasif, 41, 6, 70, 60)
                 mygraphic.DrawLine(aktif_pasif, 112, 37, 150, 37)
-                mygraphic.DrawString(Instruction, New Font("Arial", 10), New SolidBrush(Color.LightGray), 43, 6)
-                mygraphic.DrawString(strValue1, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 48)
+                mygraphic.DrawString(Instruction, f10, Brushes.LightGray, 43, 6)
+                mygraphic.DrawString(strValue1, f8, yaziBrush, 41, 48)
                 Label_en.Text = strValue2        'eskiden grid_100 idi
                 ' Label_en is given the text first so that its width can be used to right-align
                 ' the output against the box edge at x=112.
                 wid = 112 - Label_en.Width
-                mygraphic.DrawString(strValue2, New Font("Arial", 8), New SolidBrush(Renk_yazı), wid, 37)
+                mygraphic.DrawString(strValue2, f8, yaziBrush, wid, 37)
 
             Case 1                                  'Hata durumu fonksiyonu tamamlanmadı -- eskiden 2 idi
                 mygraphic.DrawLine(aktif_olumsuz2, 0, 37, 40, 37)
                 mygraphic.DrawRectangle(aktif_olumsuz2, 41, 6, 70, 60)
                 mygraphic.DrawLine(aktif_olumsuz2, 112, 37, 150, 37)
-                mygraphic.DrawString(Instruction, New Font("Arial", 10), New SolidBrush(Color.Black), 43, 6)
-                mygraphic.DrawString(strValue1, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 48)
+                mygraphic.DrawString(Instruction, f10, Brushes.Black, 43, 6)
+                mygraphic.DrawString(strValue1, f8, yaziBrush, 41, 48)
                 Label_en.Text = strValue2
                 wid = 112 - Label_en.Width
-                mygraphic.DrawString(strValue2, New Font("Arial", 8), New SolidBrush(Renk_yazı), wid, 37)
+                mygraphic.DrawString(strValue2, f8, yaziBrush, wid, 37)
             Case 2
                 mygraphic.DrawLine(aktif_olumlu, 0, 37, 40, 37)
                 mygraphic.DrawRectangle(aktif_olumlu, 41, 6, 70, 60)
                 mygraphic.DrawLine(aktif_olumlu, 112, 37, 150, 37)
-                mygraphic.DrawString(Instruction, New Font("Arial", 10), New SolidBrush(Color.Lime), 43, 6)
-                mygraphic.DrawString(strValue1, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 48)
+                mygraphic.DrawString(Instruction, f10, Brushes.Lime, 43, 6)
+                mygraphic.DrawString(strValue1, f8, yaziBrush, 41, 48)
                 'yapılan değişiklikler için inputu ilk önce yazıyoruz
                 'eğer bu farklı ise output değişiyor demektir
 
@@ -361,14 +369,22 @@ Partial Public Class AnaSayfa
                 End If
                 Label_en.Text = strValue2        'eskiden a idi
                 wid = 112 - Label_en.Width
-                mygraphic.DrawString(strValue2, New Font("Arial", 8), New SolidBrush(Renk_yazı), wid, 37)
+                mygraphic.DrawString(strValue2, f8, yaziBrush, wid, 37)
         End Select
 
         '************   eklendi  (resim yazı yazılıyor)   *************   eklendi
-        If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
+        If bl_blok_r = row_ And bl_blok_c = col_ Then GoTo Adres_bulunamadı
+        eskiResim = DataGridView4.Rows(row_).Cells(col_).Value
         DataGridView4.Rows(row_).Cells(col_).Value = dg_canvas
-        Exit Sub
+        dg_canvas = Nothing
+        If TypeOf eskiResim Is Bitmap Then DirectCast(eskiResim, Bitmap).Dispose()
 Adres_bulunamadı:
+        If mygraphic IsNot Nothing Then mygraphic.Dispose()
+        If dg_canvas IsNot Nothing Then dg_canvas.Dispose()
+        If f8 IsNot Nothing Then f8.Dispose()
+        If f10 IsNot Nothing Then f10.Dispose()
+        If duvarBrush IsNot Nothing Then duvarBrush.Dispose()
+        If yaziBrush IsNot Nothing Then yaziBrush.Dispose()
     End Sub
 
 End Class
