@@ -46,11 +46,15 @@ Partial Public Class AnaSayfa
         Q_Adr = USigned_val_getir(tag_2)
         counval = GetConstantToVal(tag_3, tag_4, Tip_bul(tag_3))
 
-        MyGraphics.DrawString("I.Addr", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 38)
-        MyGraphics.DrawString("Count", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 51)
-        MyGraphics.DrawString("Q.Addr", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 22)
-        MyGraphics.DrawString(ril, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 38)
-        MyGraphics.DrawString(Q_Adr, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 51)
+        Dim yaziFont As New Font("Arial", 8)
+        Dim griFirca As New SolidBrush(Color.Gray)
+        Dim yaziFirca As New SolidBrush(Renk_yazı)
+        MyGraphics.DrawString("I.Addr", yaziFont, griFirca, 0, 38)
+        MyGraphics.DrawString("Count", yaziFont, griFirca, 0, 51)
+        MyGraphics.DrawString("Q.Addr", yaziFont, griFirca, 111, 22)
+        MyGraphics.DrawString(ril, yaziFont, yaziFirca, 41, 38)
+        MyGraphics.DrawString(Q_Adr, yaziFont, yaziFirca, 41, 51)
+        yaziFont.Dispose() : griFirca.Dispose() : yaziFirca.Dispose()
 
         ' Maps the data type code in tag_4 to its short label. Any other value, including an empty
         ' string, shows as "US".
@@ -109,7 +113,8 @@ Partial Public Class AnaSayfa
         ' When the target cell is the one held in bl_blok_r and bl_blok_c, the image is built but
         ' never stored, so that cell keeps its previous value. VB's And evaluates both comparisons
         ' here.
-        If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
+        MyGraphics.Dispose()
+        If bl_blok_r = row_ And bl_blok_c = col_ Then MyImage.Dispose() : Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = MyImage
         Exit Sub
 hata:
@@ -193,6 +198,7 @@ hata:
                 MyGraphics.DrawString(counval, New Font("Arial", 8), New SolidBrush(Renk_yazı), res3, 22)
         End Select
 
+        MyGraphics.Dispose()
         If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = MyImage
         Exit Sub
@@ -276,6 +282,7 @@ hata:
                 Dim res3 As Integer = 112 - Label_en.Width
                 MyGraphics.DrawString(counval, New Font("Arial", 8), New SolidBrush(Renk_yazı), res3, 22)
         End Select
+        MyGraphics.Dispose()
         If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = MyImage
         Exit Sub
@@ -361,6 +368,7 @@ hata:
                 Dim res3 As Integer = 112 - Label_en.Width
                 MyGraphics.DrawString(counval, New Font("Arial", 8), New SolidBrush(Renk_yazı), res3, 22)
         End Select
+        MyGraphics.Dispose()
         If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = MyImage
         Exit Sub
