@@ -35,24 +35,26 @@ Partial Public Class AnaSayfa
         Dim deger_1 As String = BitValGetir(tag_2)
         Dim deger_2 As String = BitValGetir(tag_3)
         Dim deger_3 As String = BitValGetir(tag_4)
+        Dim fnt As New Font("Arial", 8)
+        Dim br_yazi As New SolidBrush(Renk_yazı)
 
-        grp.DrawString(tag_1, New Font("Arial", 8), New SolidBrush(Color.Crimson), 41, 22)
-        grp.DrawString("Ax.No", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 22)
+        grp.DrawString(tag_1, fnt, Brushes.Crimson, 41, 22)
+        grp.DrawString("Ax.No", fnt, Brushes.Gray, 0, 22)
         ' Label_en is used only to measure the text. Its width after the text is set is taken as
         ' the rendered width, so the value ends at x 112, next to the caption at 111. For a width
         ' of 30 the value starts at 82.
         Label_en.Text = deger_1
         Dim sag_pos As Int32 = 112 - Label_en.Width
-        grp.DrawString(deger_1, New Font("Arial", 8), New SolidBrush(Renk_yazı), sag_pos, 38)
-        grp.DrawString("Done", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 38)
+        grp.DrawString(deger_1, fnt, br_yazi, sag_pos, 38)
+        grp.DrawString("Done", fnt, Brushes.Gray, 111, 38)
         Label_en.Text = deger_2
         sag_pos = 112 - Label_en.Width
-        grp.DrawString(deger_2, New Font("Arial", 8), New SolidBrush(Renk_yazı), sag_pos, 51)
-        grp.DrawString("Busy.", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 51)
+        grp.DrawString(deger_2, fnt, br_yazi, sag_pos, 51)
+        grp.DrawString("Busy.", fnt, Brushes.Gray, 111, 51)
         Label_en.Text = deger_3
         sag_pos = 112 - Label_en.Width
-        grp.DrawString(deger_3, New Font("Arial", 8), New SolidBrush(Renk_yazı), sag_pos, 64)
-        grp.DrawString("Error", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 64)
+        grp.DrawString(deger_3, fnt, br_yazi, sag_pos, 64)
+        grp.DrawString("Error", fnt, Brushes.Gray, 111, 64)
 
         ' Each case draws the block frame and its title in one state colour. The lines at y 37
         ' join the frame (x 41 to 111) to the left and right cell edges. Any aktif other than 0, 1
@@ -76,6 +78,9 @@ Partial Public Class AnaSayfa
                 grp.DrawRectangle(aktif_olumlu, 41, 6, 70, 73)
                 grp.DrawString("MC_HALT", New Font("Arial", 9), New SolidBrush(Color.Lime), 43, 6)
         End Select
+        grp.Dispose()
+        fnt.Dispose()
+        br_yazi.Dispose()
         ' The bitmap is still drawn but not stored when row_ and col_ match bl_blok_r and
         ' bl_blok_c, so that one cell keeps whatever it showed before. The second test reads as
         ' (bl_blok_c = col_) = True, and And is applied after both comparisons.
@@ -150,6 +155,7 @@ MKR:
                 grp.DrawRectangle(aktif_olumlu, 41, 6, 70, 99)
                 grp.DrawString("MC_MV_ABS", New Font("Arial", 8), New SolidBrush(Color.Lime), 41, 6)
         End Select
+        grp.Dispose()
         If bl_blok_r = row_ And bl_blok_c = col_ = True Then Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = blk
 MKRA:
@@ -217,6 +223,7 @@ MKRA:
                 grp.DrawRectangle(aktif_olumlu, 41, 6, 70, 99)
                 grp.DrawString("MC_MV_REL", New Font("Arial", 8), New SolidBrush(Color.Lime), 41, 6)
         End Select
+        grp.Dispose()
         If bl_blok_r = row_ And bl_blok_c = col_ = True Then Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = blk
 MKRA:
@@ -285,6 +292,7 @@ MKRA:
                 grp.DrawRectangle(aktif_olumlu, 41, 6, 70, 99)
                 grp.DrawString("MC_MV_VEL", New Font("Arial", 8), New SolidBrush(Color.Lime), 41, 6)
         End Select
+        grp.Dispose()
         If bl_blok_r = row_ And bl_blok_c = col_ = True Then Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = blk
 MKRA:
