@@ -75,9 +75,10 @@ Partial Public Class AnaSayfa
         End Select
         ' The bitmap is always built, but the cell at bl_blok_r, bl_blok_c keeps its current
         ' image; only the grid write is skipped.
-        If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
+        If bl_blok_r = row_ And bl_blok_c = col_ Then GoTo çık
         DataGridView4.Rows(row_).Cells(col_).Value = b
 çık:
+        If g IsNot Nothing Then g.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the MC_WRITE block with the same layout as MC_READ, except that the value is drawn as
@@ -134,9 +135,10 @@ Partial Public Class AnaSayfa
                 g.DrawRectangle(aktif_olumlu, CInt(41), CInt(6), CInt(70), CInt(86))
                 g.DrawString("MC_WRITE", New Font("Arial", 9), New SolidBrush(Color.Lime), CSng(43), CSng(6))
         End Select
-        If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
+        If bl_blok_r = row_ And bl_blok_c = col_ Then GoTo çık
         DataGridView4.Rows(row_).Cells(col_).Value = b
 çık:
+        If g IsNot Nothing Then g.Dispose()
     End Sub
     Private Sub MC_READ_status(ByVal aktif As Byte)
         On Error GoTo çık
@@ -184,9 +186,10 @@ Partial Public Class AnaSayfa
                 g.DrawRectangle(aktif_olumlu, CInt(41), CInt(6), CInt(70), CInt(86))
                 g.DrawString("MC_READ", New Font("Arial", 9), New SolidBrush(Color.Lime), CSng(43), CSng(6))
         End Select
-        If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
+        If bl_blok_r = row_ And bl_blok_c = col_ Then GoTo çık
         DataGridView4.Rows(row_).Cells(col_).Value = b
 çık:
+        If g IsNot Nothing Then g.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the TON block and, in states 1 and 2, also writes the timer bit "T " &amp; tag_1, so
@@ -271,5 +274,6 @@ Partial Public Class AnaSayfa
                 End If
         End Select
 çık:
+        If g IsNot Nothing Then g.Dispose()
     End Sub
 End Class
