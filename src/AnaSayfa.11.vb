@@ -368,6 +368,7 @@ Partial Public Class AnaSayfa
         If e.KeyData = Keys.Enter Then
             Blok.Hide()
             Dim deger() As String = Split(TreeView1.SelectedNode.Text, "'")
+            deger(0) = Trim(deger(0)) & " "
             ' The name box of the open block follows its node, or net_gotur no longer finds the block to save it.
             If TextBox2.Text = TreeView1.SelectedNode.Text Then TextBox2.Text = deger(0) & "'" & SymbolToolStripTextBox.Text & "'"
             ' The last grid row is not searched.
