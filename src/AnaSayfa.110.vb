@@ -60,9 +60,12 @@ Partial Public Class AnaSayfa
         enable = USigned_val_getir(tag_2)
         preset = USigned_val_getir(tag_3)
         Dim durum As Integer
-        grafik.DrawString("Tmr.No", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 6)
-        grafik.DrawString("T.Msec", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 48)
-        grafik.DrawString("Value", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 37)
+        Dim font8 As New Font("Arial", 8)
+        Dim font10 As New Font("Arial", 10)
+        Dim fırça_yazı As New SolidBrush(Renk_yazı)
+        grafik.DrawString("Tmr.No", font8, Brushes.Gray, 111, 6)
+        grafik.DrawString("T.Msec", font8, Brushes.Gray, 0, 48)
+        grafik.DrawString("Value", font8, Brushes.Gray, 111, 37)
         ' Only states 0, 1 and 2 draw the box. Any other value leaves just the background and
         ' captions, and writes no bit. State 0 draws the block but never writes the bit.
         Select Case aktif
@@ -70,15 +73,15 @@ Partial Public Class AnaSayfa
                 grafik.DrawLine(aktif_pasif, 0, 37, 40, 37)
                 grafik.DrawLine(aktif_pasif, 112, 37, 150, 37)
                 grafik.DrawRectangle(aktif_pasif, 41, 6, 70, 60)
-                grafik.DrawString("TOF", New Font("Arial", 10), New SolidBrush(Color.LightGray), 43, 6)
-                grafik.DrawString(tag_1, New Font("Arial", 10), New SolidBrush(Color.LightGray), 75, 6)
-                grafik.DrawString(enable, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 48)
+                grafik.DrawString("TOF", font10, Brushes.LightGray, 43, 6)
+                grafik.DrawString(tag_1, font10, Brushes.LightGray, 75, 6)
+                grafik.DrawString(enable, font8, fırça_yazı, 41, 48)
                 Label_en.Text = preset
                 ' Label_en only measures text here. Once its Text holds the value, its Width
                 ' places the value so it ends at x=112, the box's right edge. A value 30 pixels
                 ' wide starts at x=82.
                 durum = 112 - Label_en.Width
-                grafik.DrawString(preset, New Font("Arial", 8), New SolidBrush(Renk_yazı), durum, 37)
+                grafik.DrawString(preset, font8, fırça_yazı, durum, 37)
 
             Case 1
                 ' Both pens are drawn over the same line, so their strokes overlay.
@@ -129,6 +132,10 @@ Partial Public Class AnaSayfa
         End Select
 
 hata:
+        If grafik IsNot Nothing Then grafik.Dispose()
+        If font8 IsNot Nothing Then font8.Dispose()
+        If font10 IsNot Nothing Then font10.Dispose()
+        If fırça_yazı IsNot Nothing Then fırça_yazı.Dispose()
     End Sub
 
     ''' <summary>
@@ -231,6 +238,7 @@ hata:
         End Select
 
 hata:
+        If grafik IsNot Nothing Then grafik.Dispose()
     End Sub
 
     ''' <summary>
@@ -350,9 +358,12 @@ hata:
         ' bl_blok_c cell is skipped here too.
         If Not (bl_blok_r = row_ And bl_blok_c = col_) Then
             DataGridView4.Rows(row_).Cells(col_).Value = sayı
+        Else
+            sayı.Dispose()
         End If
 
 hata:
+        If grafik IsNot Nothing Then grafik.Dispose()
     End Sub
 
 
