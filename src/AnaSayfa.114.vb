@@ -151,10 +151,13 @@ Partial Public Class AnaSayfa
                 D_A_scn.DrawRectangle(aktif_olumlu, 41, 6, 70, 176)
                 D_A_scn.DrawString("MASTER", New Font("Arial", 10), New SolidBrush(Color.Lime), 43, 6)
         End Select
+        D_A_scn.Dispose()
         ' When this cell matches bl_blok_r/bl_blok_c, the card is drawn but never assigned, so the
         ' grid keeps the image it already had for that cell.
-        If bl_blok_r = row_ And bl_blok_c = col_ Then : Exit Sub : End If
+        If bl_blok_r = row_ And bl_blok_c = col_ Then : scn_bay.Dispose() : Exit Sub : End If
+        Dim eski_resim As Image = TryCast(DataGridView4.Rows(row_).Cells(col_).Value, Image)
         DataGridView4.Rows(row_).Cells(col_).Value = scn_bay
+        If eski_resim IsNot Nothing AndAlso eski_resim IsNot scn_bay Then eski_resim.Dispose()
 parca21:
     End Sub
     ''' <summary>
@@ -265,10 +268,13 @@ parca21:
                 D_A_scn.DrawRectangle(aktif_olumlu, 41, 6, 70, 163)
                 D_A_scn.DrawString("SLAVE", New Font("Arial", 10), New SolidBrush(Color.Lime), 43, 6)
         End Select
+        D_A_scn.Dispose()
         ' When this cell matches bl_blok_r/bl_blok_c, the new card is discarded and the grid keeps
         ' the existing image.
-        If bl_blok_r = row_ And bl_blok_c = col_ Then : Exit Sub : End If
+        If bl_blok_r = row_ And bl_blok_c = col_ Then : scn_bay.Dispose() : Exit Sub : End If
+        Dim eski_resim As Image = TryCast(DataGridView4.Rows(row_).Cells(col_).Value, Image)
         DataGridView4.Rows(row_).Cells(col_).Value = scn_bay
+        If eski_resim IsNot Nothing AndAlso eski_resim IsNot scn_bay Then eski_resim.Dispose()
 parca21:
     End Sub
 
