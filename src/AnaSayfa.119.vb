@@ -66,30 +66,36 @@ Partial Public Class AnaSayfa
         Cmp_Done = BitValGetir(tag_6)
 
 
-        yazdir.DrawString(Port_ip_a, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 38)
-        yazdir.DrawString("Port S.", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 38)
+        Dim yazi_font As New Font("Arial", 8)
+        Dim yazi_firca As New SolidBrush(Renk_yazı)
+        Dim gri_firca As New SolidBrush(Color.Gray)
+        yazdir.DrawString(Port_ip_a, yazi_font, yazi_firca, 41, 38)
+        yazdir.DrawString("Port S.", yazi_font, gri_firca, 0, 38)
 
-        yazdir.DrawString(Port_ip_p, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 51)
-        yazdir.DrawString("S.Addr", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 51)
+        yazdir.DrawString(Port_ip_p, yazi_font, yazi_firca, 41, 51)
+        yazdir.DrawString("S.Addr", yazi_font, gri_firca, 0, 51)
 
-        yazdir.DrawString(Slave_addr, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 64)
-        yazdir.DrawString("R.Addr", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 64)
+        yazdir.DrawString(Slave_addr, yazi_font, yazi_firca, 41, 64)
+        yazdir.DrawString("R.Addr", yazi_font, gri_firca, 0, 64)
 
-        yazdir.DrawString(Reg_addr, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 77)
-        yazdir.DrawString("Count", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 77)
+        yazdir.DrawString(Reg_addr, yazi_font, yazi_firca, 41, 77)
+        yazdir.DrawString("Count", yazi_font, gri_firca, 0, 77)
 
         ' Label_en is used only to measure text. Its Width after setting Text gives the string
         ' width, so the value ends at the box's right edge at x=112. For example, a width of 20
         ' draws the value at x=92.
         Label_en.Text = Count
         genişlik = 112 - Label_en.Width
-        yazdir.DrawString(Count, New Font("Arial", 8), New SolidBrush(Renk_yazı), genişlik, 22)
-        yazdir.DrawString("Done", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 22)
+        yazdir.DrawString(Count, yazi_font, yazi_firca, genişlik, 22)
+        yazdir.DrawString("Done", yazi_font, gri_firca, 111, 22)
 
         Label_en.Text = Cmp_Done
         genişlik = 112 - Label_en.Width
-        yazdir.DrawString(Cmp_Done, New Font("Arial", 8), New SolidBrush(Renk_yazı), genişlik, 90)
-        yazdir.DrawString("Error", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 90)
+        yazdir.DrawString(Cmp_Done, yazi_font, yazi_firca, genişlik, 90)
+        yazdir.DrawString("Error", yazi_font, gri_firca, 111, 90)
+        yazi_font.Dispose()
+        yazi_firca.Dispose()
+        gri_firca.Dispose()
 
 
         Select Case aktif
@@ -112,9 +118,13 @@ Partial Public Class AnaSayfa
                 yazdir.DrawRectangle(aktif_olumlu, 41, 6, 70, 98)
                 yazdir.DrawString("SPI", New Font("Arial", 10), New SolidBrush(Color.Lime), 43, 6)
         End Select
+        yazdir.Dispose()
         ' The tile is drawn but not assigned when this cell is the blocked one, so its current
         ' content is kept.
-        If (bl_blok_r = row_ And bl_blok_c = col_) Then Exit Sub
+        If (bl_blok_r = row_ And bl_blok_c = col_) Then
+            Resim.Dispose()
+            Exit Sub
+        End If
         DataGridView4.Rows(row_).Cells(col_).Value = Resim
 
 HATA:
@@ -206,8 +216,9 @@ HATA:
         genişlik = 112 - Label_en.Width
         yazdir.DrawString(cr_don, New Font("Arial", 8), New SolidBrush(Renk_yazı), genişlik, 90)
 
+        yazdir.Dispose()
         ' The blocked cell keeps its content, as in SPI_status.
-        If (bl_blok_r = row_ And bl_blok_c = col_) Then Exit Sub
+        If (bl_blok_r = row_ And bl_blok_c = col_) Then Resim.Dispose() : Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = Resim
 
 HATA:
@@ -291,8 +302,9 @@ HATA:
                 yazdir.DrawString(dl_err, New Font("Arial", 8), New SolidBrush(Renk_yazı), genişlik, 51)
 
         End Select
+        yazdir.Dispose()
         ' The blocked cell keeps its content, as in SPI_status.
-        If (bl_blok_r = row_ And bl_blok_c = col_) Then Exit Sub
+        If (bl_blok_r = row_ And bl_blok_c = col_) Then Resim.Dispose() : Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = Resim
 
 HATA:
