@@ -123,7 +123,7 @@ Partial Public Class AnaSayfa
         Dim yeni_index As Integer
         Dim bulunan_unit_no As Integer = blok_no_bul(blok_name)
         For a As Integer = bulunan_unit_no To dongu - 1
-            yeni_index = dongu - (a - bulunan_unit_no)
+            yeni_index = a + 1
             For z As Integer = 0 To 31
                 undoredo_cnt_(z, yeni_index - 1) = undoredo_cnt_(z, yeni_index)
                 undoredo_max_(z, yeni_index - 1) = undoredo_max_(z, yeni_index)
@@ -162,8 +162,8 @@ Partial Public Class AnaSayfa
             sw = True
             If data_bloklar.Visible = True Then db_gotur() : DataOrLadder(False) Else net_gotur()
         End If
-        ' There is room for 17 matching row indices, 0 to 16.
-        ReDim Delete(16)
+        ' There is room for one matching row index per row of Bloklar.
+        ReDim Delete(Bloklar.RowCount)
         header = TreeView1.SelectedNode.Text
         undoredo_sil(TreeView1.SelectedNode.Text)
         For a As Integer = 1 To header.Length
@@ -245,10 +245,11 @@ son:
     End Sub
 
     Private Sub PasteToolStripMenuItem__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasteToolStripMenuItem_.Click
+        If Not Clipboard.ContainsData("Ladder_Lad_Block") Then Exit Sub
         kaydedilmedi = True
         If data_bloklar.Visible = True Then db_gotur() : DataOrLadder(False) Else net_gotur()
         Dim Delete() As Integer
-        ReDim Delete(16)
+        ReDim Delete(Bloklar.RowCount)
         Dim header As String = TreeView1.SelectedNode.Text
         For a As Integer = 1 To header.Length
             If Mid(header, a, 1) = "'" Then header = Mid(header, 1, a - 2) : Exit For
