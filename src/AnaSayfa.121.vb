@@ -46,15 +46,19 @@ Partial Public Class AnaSayfa
 
         ' Captions are drawn before the Select, so they appear whatever aktif is. Row y values are
         ' 22, 38, then steps of 13: 51, 64, 77.
-        g.DrawString("ID", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 22)
-        g.DrawString("Addr.", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 22 + 16)
-        g.DrawString("Line", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 22 + 16 + 13)
-        g.DrawString("Index", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 22 + 16 + 26)
-        g.DrawString("Length", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 22 + 16 + 39)
+        Dim fntCap As New Font("Arial", 8)
+        Dim brCap As New SolidBrush(Color.Gray)
+        g.DrawString("ID", fntCap, brCap, 0, 22)
+        g.DrawString("Addr.", fntCap, brCap, 0, 22 + 16)
+        g.DrawString("Line", fntCap, brCap, 0, 22 + 16 + 13)
+        g.DrawString("Index", fntCap, brCap, 0, 22 + 16 + 26)
+        g.DrawString("Length", fntCap, brCap, 0, 22 + 16 + 39)
         ' Done and Error captions start at x 111, the frame's right edge, so they sit outside the
         ' frame.
-        g.DrawString("Done", New Font("Arial", 8), New SolidBrush(Color.Gray), 151 - 40, 90)
-        g.DrawString("Error", New Font("Arial", 8), New SolidBrush(Color.Gray), 151 - 40, 103)
+        g.DrawString("Done", fntCap, brCap, 151 - 40, 90)
+        g.DrawString("Error", fntCap, brCap, 151 - 40, 103)
+        fntCap.Dispose()
+        brCap.Dispose()
 
         Select Case aktif
 
@@ -132,11 +136,14 @@ Partial Public Class AnaSayfa
 
         ' The selected cell is left as it is, and the bitmap built above is not used.
         If bl_blok_r = row_ And bl_blok_c = col_ Then 'if block is selected... 
+            g.Dispose()
+            myBitmap.Dispose()
             Exit Sub
         End If
 
         DataGridView4.Rows(row_).Cells(col_).Value = myBitmap
 hata:
+        If g IsNot Nothing Then g.Dispose()
     End Sub
 
 
@@ -241,10 +248,13 @@ hata:
         End Select
 
         If bl_blok_r = row_ And bl_blok_c = col_ Then 'if block is selected... 
+            g.Dispose()
+            myBitmap.Dispose()
             Exit Sub
         End If
 
         DataGridView4.Rows(row_).Cells(col_).Value = myBitmap
 hata:
+        If g IsNot Nothing Then g.Dispose()
     End Sub
 End Class
