@@ -97,6 +97,7 @@ Partial Public Class AnaSayfa
             DataGridView4.Rows(row_).Cells(col_).Value = image
         End If
 hata:
+        If write IsNot Nothing Then write.Dispose()
     End Sub
     ''' <summary>
     ''' This method has no error handler, so a failure while drawing or assigning reaches the
@@ -148,6 +149,7 @@ hata:
                 write.DrawString(tag_1, New Font("Arial", 8), New SolidBrush(Color.Lime), 40, 38)
                 write.DrawString(tag_2, New Font("Arial", 8), New SolidBrush(Color.Lime), 40, 51)
         End Select
+        write.Dispose()
         DataGridView4.Rows(row_).Cells(col_).Value = image
     End Sub
     ''' <summary>
