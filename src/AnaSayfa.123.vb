@@ -10,7 +10,7 @@ Partial Public Class AnaSayfa
 
         ' Any failure jumps to the end, so the grid cell keeps whatever image it had before.
         On Error GoTo hata
-        Dim gr As Graphics
+        Dim gr As Graphics = Nothing
         Dim x As Bitmap
         Dim yüks As Integer = GetRowHeight(row_)
         ' The second ;-separated field of the cell value is the block number used to find its tree
@@ -194,10 +194,12 @@ Partial Public Class AnaSayfa
         End Select
         ' For the cell at bl_blok_r/bl_blok_c, the new bitmap is thrown away and the grid cell is
         ' left unchanged.
-        If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
+        gr.Dispose()
+        If bl_blok_r = row_ And bl_blok_c = col_ Then x.Dispose() : Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = x
         Exit Sub
 hata:
+        If gr IsNot Nothing Then gr.Dispose()
     End Sub
     ''' <summary>
     ''' Draws a return cell onto the image already in the DataGridView4 cell. If that cell holds no
@@ -206,7 +208,7 @@ hata:
     Function RET_NT_status(ByVal aktif As Byte)
 
         On Error GoTo hata
-        Dim gr As Graphics
+        Dim gr As Graphics = Nothing
         Dim yüks As Integer = GetRowHeight(row_)
 
         ' Only the left wire is drawn, because nothing follows a return on the rung.
@@ -230,6 +232,7 @@ hata:
 
                 gr.DrawString("RETURN", New Font("Arial", 10), New SolidBrush(Color.LightGray), 43, 6)
                 gr.DrawString("NETWORK", New Font("Arial", 10), New SolidBrush(Color.LightGray), 43, 26)
+                gr.Dispose()
                 Return 0
 
             Case 1
@@ -241,6 +244,7 @@ hata:
 
                 gr.DrawString("RETURN", New Font("Arial", 10), New SolidBrush(Color.Black), 43, 6)
                 gr.DrawString("NETWORK", New Font("Arial", 10), New SolidBrush(Color.Black), 43, 26)
+                gr.Dispose()
                 Return 1
 
             Case 2
@@ -261,10 +265,12 @@ hata:
                         aktif_kayıt(j, k) = Byte.MinValue
                     Next
                 Next
+                gr.Dispose()
                 Return 0
         End Select
 ' This label is also reached when aktif is outside 0 to 2, so those values return 1 as well.
 hata:
+        If gr IsNot Nothing Then gr.Dispose()
         RET_NT_status = 1
     End Function
 End Class
