@@ -12,6 +12,8 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Partial Public Class AnaSayfa
     Inherits System.Windows.Forms.Form
 
+    Private Shared ReadOnly cpuValueFont As New System.Drawing.Font("Arial", 8.5)
+
     ''' <summary>
     ''' Repaints one diagnostic panel from the latest controller bytes. val_arr_name and val_arr_val
     ''' are parallel arrays: the name at an index (such as "IB 12" or "QB 12") labels the byte at
@@ -59,19 +61,19 @@ Partial Public Class AnaSayfa
         ' Each lamp is painted in both states so the previous colour is always covered. Each lamp
         ' is drawn twice, at x 112 and at x 4.
         If PlcStop.Visible = True Then
-            Draw.FillRectangle(New SolidBrush(Color.Red), 112, 277, 8, 8)
-            Draw.FillRectangle(New SolidBrush(Color.Red), 4, 278, 8, 8)
+            Draw.FillRectangle(Brushes.Red, 112, 277, 8, 8)
+            Draw.FillRectangle(Brushes.Red, 4, 278, 8, 8)
         Else
-            Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 112, 277, 8, 8)
-            Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 4, 278, 8, 8)
+            Draw.FillRectangle(Brushes.LemonChiffon, 112, 277, 8, 8)
+            Draw.FillRectangle(Brushes.LemonChiffon, 4, 278, 8, 8)
         End If
 
         If PlcRun.Visible = True Then
-            Draw.FillRectangle(New SolidBrush(Color.Lime), 112, 14, 8, 8)
-            Draw.FillRectangle(New SolidBrush(Color.Lime), 4, 15, 8, 8)
+            Draw.FillRectangle(Brushes.Lime, 112, 14, 8, 8)
+            Draw.FillRectangle(Brushes.Lime, 4, 15, 8, 8)
         Else
-            Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 112, 14, 8, 8)
-            Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 4, 15, 8, 8)
+            Draw.FillRectangle(Brushes.LemonChiffon, 112, 14, 8, 8)
+            Draw.FillRectangle(Brushes.LemonChiffon, 4, 15, 8, 8)
         End If
 
         '--INPUT 
@@ -133,10 +135,10 @@ Partial Public Class AnaSayfa
                 ' The field is blanked before drawing so that a shorter new value leaves no digits
                 ' from the old one. The rectangle starts at x 62 and the text at x 61; rows are 13
                 ' pixels apart, from y 27 to y 118.
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 27, 47, 12)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 27, 47, 12)
                 ' The type code from str_sp(58) decides how GetMotionValue reads the four bytes.
                 ' CInt throws on non-numeric text.
-                Draw.DrawString(GetMotionValue(CInt(str_sp(58)), ret_val_ref), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 27)
+                Draw.DrawString(GetMotionValue(CInt(str_sp(58)), ret_val_ref), cpuValueFont, Brushes.Blue, 61, 27)
             End If
         End If
 
@@ -169,8 +171,8 @@ Partial Public Class AnaSayfa
                     ret_val_man(1) = val_arr_val(i_man3)
                     ret_val_man(0) = val_arr_val(val_man)
 
-                    Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 40, 47, 12)
-                    Draw.DrawString(GetMotionValue(CInt(str_sp(59)), ret_val_man), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 40)
+                    Draw.FillRectangle(Brushes.LemonChiffon, 62, 40, 47, 12)
+                    Draw.DrawString(GetMotionValue(CInt(str_sp(59)), ret_val_man), cpuValueFont, Brushes.Blue, 61, 40)
                 End If
             End If
         End If
@@ -204,8 +206,8 @@ Partial Public Class AnaSayfa
                     ret_val_hhl(1) = val_arr_val(i_hhl3)
                     ret_val_hhl(0) = val_arr_val(val_hhl)
 
-                    Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 53, 47, 12)
-                    Draw.DrawString(GetMotionValue(CInt(str_sp(60)), ret_val_hhl), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 53)
+                    Draw.FillRectangle(Brushes.LemonChiffon, 62, 53, 47, 12)
+                    Draw.DrawString(GetMotionValue(CInt(str_sp(60)), ret_val_hhl), cpuValueFont, Brushes.Blue, 61, 53)
                 End If
             End If
         End If
@@ -240,8 +242,8 @@ Partial Public Class AnaSayfa
                     ret_val_hl(1) = val_arr_val(i_hl3)
                     ret_val_hl(0) = val_arr_val(val_hl)
 
-                    Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 66, 47, 12)
-                    Draw.DrawString(GetMotionValue(CInt(str_sp(61)), ret_val_hl), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 66)
+                    Draw.FillRectangle(Brushes.LemonChiffon, 62, 66, 47, 12)
+                    Draw.DrawString(GetMotionValue(CInt(str_sp(61)), ret_val_hl), cpuValueFont, Brushes.Blue, 61, 66)
                 End If
             End If
         End If
@@ -271,8 +273,8 @@ Partial Public Class AnaSayfa
                 ret_val_reqpr(1) = val_arr_val(i_reqpr3)
                 ret_val_reqpr(0) = val_arr_val(val_reqpr)
 
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 79, 47, 12)
-                Draw.DrawString(GetMotionValue(CInt(str_sp(62)), ret_val_reqpr), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 79)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 79, 47, 12)
+                Draw.DrawString(GetMotionValue(CInt(str_sp(62)), ret_val_reqpr), cpuValueFont, Brushes.Blue, 61, 79)
             End If
         End If
 
@@ -304,8 +306,8 @@ Partial Public Class AnaSayfa
                     ret_val_reqavsp(1) = val_arr_val(i_reqavsp3)
                     ret_val_reqavsp(0) = val_arr_val(val_reqavsp)
 
-                    Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 92, 47, 12)
-                    Draw.DrawString(GetMotionValue(CInt(str_sp(63)), ret_val_reqavsp), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 92)
+                    Draw.FillRectangle(Brushes.LemonChiffon, 62, 92, 47, 12)
+                    Draw.DrawString(GetMotionValue(CInt(str_sp(63)), ret_val_reqavsp), cpuValueFont, Brushes.Blue, 61, 92)
                 End If
             End If
         End If
@@ -337,8 +339,8 @@ Partial Public Class AnaSayfa
                     ret_val_ztpr(1) = val_arr_val(i_ztpr3)
                     ret_val_ztpr(0) = val_arr_val(val_ztpr)
 
-                    Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 105, 47, 12)
-                    Draw.DrawString(GetMotionValue(CInt(str_sp(64)), ret_val_ztpr), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 105)
+                    Draw.FillRectangle(Brushes.LemonChiffon, 62, 105, 47, 12)
+                    Draw.DrawString(GetMotionValue(CInt(str_sp(64)), ret_val_ztpr), cpuValueFont, Brushes.Blue, 61, 105)
                 End If
             End If
         End If
@@ -372,8 +374,8 @@ Partial Public Class AnaSayfa
                     ret_val_cvpr(1) = val_arr_val(i_cvpr3)
                     ret_val_cvpr(0) = val_arr_val(val_cvpr)
 
-                    Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 118, 47, 12)
-                    Draw.DrawString(GetMotionValue(CInt(str_sp(65)), ret_val_cvpr), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 118)
+                    Draw.FillRectangle(Brushes.LemonChiffon, 62, 118, 47, 12)
+                    Draw.DrawString(GetMotionValue(CInt(str_sp(65)), ret_val_cvpr), cpuValueFont, Brushes.Blue, 61, 118)
                 End If
             End If
         End If
@@ -397,10 +399,10 @@ Partial Public Class AnaSayfa
                 ReDim ret_val_zt(3)
                 ret_val_zt(1) = val_arr_val(i_zt1)
                 ret_val_zt(0) = val_arr_val(i_zt2)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 170, 47, 12)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 170, 47, 12)
                 ' The late-bound DrawString call turns the number into text. Output rows are 13
                 ' pixels apart, from y 170 to y 261.
-                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_zt, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 170)
+                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_zt, 0), cpuValueFont, Brushes.Blue, 61, 170)
             End If
 
         ElseIf str_sp(66) = 2 Then
@@ -423,10 +425,10 @@ Partial Public Class AnaSayfa
                 ret_val_zt(2) = val_arr_val(i_zt1)
                 ret_val_zt(1) = val_arr_val(i_zt2)
                 ret_val_zt(0) = val_arr_val(i_zt3)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 170, 47, 12)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 170, 47, 12)
                 ' ToUInt32 never shows a negative number, so a top byte of 0x80 or more displays
                 ' as a value of 2147483648 or higher.
-                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_zt, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 170)
+                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_zt, 0), cpuValueFont, Brushes.Blue, 61, 170)
             End If
         End If
 
@@ -445,8 +447,8 @@ Partial Public Class AnaSayfa
                 ReDim ret_val_cv(3)
                 ret_val_cv(1) = val_arr_val(i_cv1)
                 ret_val_cv(0) = val_arr_val(i_cv2)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 183, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_cv, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 183)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 183, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_cv, 0), cpuValueFont, Brushes.Blue, 61, 183)
             End If
 
 
@@ -468,8 +470,8 @@ Partial Public Class AnaSayfa
                 ret_val_cv(2) = val_arr_val(i_cv1)
                 ret_val_cv(1) = val_arr_val(i_cv2)
                 ret_val_cv(0) = val_arr_val(i_cv3)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 183, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_cv, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 183)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 183, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_cv, 0), cpuValueFont, Brushes.Blue, 61, 183)
             End If
         End If
 
@@ -487,8 +489,8 @@ Partial Public Class AnaSayfa
                 ReDim ret_val_opby(3)
                 ret_val_opby(1) = val_arr_val(i_opby1)
                 ret_val_opby(0) = val_arr_val(i_opby2)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 196, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_opby, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 196)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 196, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_opby, 0), cpuValueFont, Brushes.Blue, 61, 196)
             End If
 
         ElseIf str_sp(68) = 2 Then
@@ -509,8 +511,8 @@ Partial Public Class AnaSayfa
                 ret_val_opby(2) = val_arr_val(i_opby1)
                 ret_val_opby(1) = val_arr_val(i_opby2)
                 ret_val_opby(0) = val_arr_val(i_opby3)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 196, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_opby, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 196)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 196, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_opby, 0), cpuValueFont, Brushes.Blue, 61, 196)
             End If
         End If
 
@@ -529,8 +531,8 @@ Partial Public Class AnaSayfa
                 ReDim ret_val_cl(3)
                 ret_val_cl(1) = val_arr_val(i_cl1)
                 ret_val_cl(0) = val_arr_val(i_cl2)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 209, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_cl, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 209)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 209, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_cl, 0), cpuValueFont, Brushes.Blue, 61, 209)
 
             End If
 
@@ -552,8 +554,8 @@ Partial Public Class AnaSayfa
                 ret_val_cl(2) = val_arr_val(i_cl1)
                 ret_val_cl(1) = val_arr_val(i_cl2)
                 ret_val_cl(0) = val_arr_val(i_cl3)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 209, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_cl, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 209)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 209, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_cl, 0), cpuValueFont, Brushes.Blue, 61, 209)
             End If
 
         End If
@@ -573,8 +575,8 @@ Partial Public Class AnaSayfa
                 ReDim ret_val_upspr(3)
                 ret_val_upspr(1) = val_arr_val(i_upspr1)
                 ret_val_upspr(0) = val_arr_val(i_upspr2)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 222, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_upspr, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 222)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 222, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_upspr, 0), cpuValueFont, Brushes.Blue, 61, 222)
             End If
 
         ElseIf str_sp(70) = 2 Then
@@ -595,8 +597,8 @@ Partial Public Class AnaSayfa
                 ret_val_upspr(2) = val_arr_val(i_upspr1)
                 ret_val_upspr(1) = val_arr_val(i_upspr2)
                 ret_val_upspr(0) = val_arr_val(i_upspr3)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 222, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_upspr, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 222)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 222, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_upspr, 0), cpuValueFont, Brushes.Blue, 61, 222)
             End If
         End If
 
@@ -614,8 +616,8 @@ Partial Public Class AnaSayfa
                 ReDim ret_val_downpr(3)
                 ret_val_downpr(1) = val_arr_val(i_downpr1)
                 ret_val_downpr(0) = val_arr_val(i_downpr2)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 235, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_downpr, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 235)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 235, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_downpr, 0), cpuValueFont, Brushes.Blue, 61, 235)
             End If
 
 
@@ -637,8 +639,8 @@ Partial Public Class AnaSayfa
                 ret_val_downpr(2) = val_arr_val(i_downpr1)
                 ret_val_downpr(1) = val_arr_val(i_downpr2)
                 ret_val_downpr(0) = val_arr_val(i_downpr3)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 235, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_downpr, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 235)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 235, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_downpr, 0), cpuValueFont, Brushes.Blue, 61, 235)
             End If
         End If
 
@@ -656,8 +658,8 @@ Partial Public Class AnaSayfa
                 ReDim ret_val_up(3)
                 ret_val_up(1) = val_arr_val(i_up1)
                 ret_val_up(0) = val_arr_val(i_up2)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 248, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_up, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 248)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 248, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_up, 0), cpuValueFont, Brushes.Blue, 61, 248)
             End If
         ElseIf str_sp(72) = 2 Then
 
@@ -677,8 +679,8 @@ Partial Public Class AnaSayfa
                 ret_val_up(2) = val_arr_val(i_up1)
                 ret_val_up(1) = val_arr_val(i_up2)
                 ret_val_up(0) = val_arr_val(i_up3)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 248, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_up, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 248)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 248, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_up, 0), cpuValueFont, Brushes.Blue, 61, 248)
             End If
         End If
 
@@ -695,8 +697,8 @@ Partial Public Class AnaSayfa
                 ReDim ret_val_down(3)
                 ret_val_down(1) = val_arr_val(i_down1)
                 ret_val_down(0) = val_arr_val(i_down2)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 261, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_down, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 261)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 261, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt16(ret_val_down, 0), cpuValueFont, Brushes.Blue, 61, 261)
             End If
         ElseIf str_sp(73) = 2 Then
 
@@ -716,8 +718,8 @@ Partial Public Class AnaSayfa
                 ret_val_down(2) = val_arr_val(i_down1)
                 ret_val_down(1) = val_arr_val(i_down2)
                 ret_val_down(0) = val_arr_val(i_down3)
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 62, 261, 47, 12)
-                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_down, 0), New System.Drawing.Font("Arial", 8.5), New SolidBrush(Color.Blue), 61, 261)
+                Draw.FillRectangle(Brushes.LemonChiffon, 62, 261, 47, 12)
+                Draw.DrawString(System.BitConverter.ToUInt32(ret_val_down, 0), cpuValueFont, Brushes.Blue, 61, 261)
             End If
         End If
 
@@ -725,12 +727,12 @@ Partial Public Class AnaSayfa
         cnt = Array.IndexOf(val_arr_name, "D0.B18")
         ' This lamp shares the x 4 column with the run lamp (y 15) and the stop lamp (y 278). Any
         ' nonzero byte lights it red, and zero paints it back to the background colour.
-        If cnt > 0 Then
+        If cnt > -1 Then
             tmp = val_arr_val(cnt)
             If tmp <> 0 Then
-                Draw.FillRectangle(New SolidBrush(Color.Red), 4, 28, 8, 8)
+                Draw.FillRectangle(Brushes.Red, 4, 28, 8, 8)
             Else
-                Draw.FillRectangle(New SolidBrush(Color.LemonChiffon), 4, 28, 8, 8)
+                Draw.FillRectangle(Brushes.LemonChiffon, 4, 28, 8, 8)
             End If
         End If
 
