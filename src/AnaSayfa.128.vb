@@ -22,6 +22,7 @@ Partial Public Class AnaSayfa
         On Error GoTo out
 
         Dim c As Byte
+        Dim graph As Graphics = Nothing
         Dim i As Int32
         Dim col As Int32
 
@@ -42,7 +43,7 @@ Partial Public Class AnaSayfa
                 Dim image_stream As Object = HardwareDtGrid.Rows(i).Cells(col).Value
                 ' Graphics.FromImage throws for an image with an indexed pixel format or for a
                 ' cell that holds no image, and that ends the pass through the error handler.
-                Dim graph As Graphics = Graphics.FromImage(image_stream)
+                graph = Graphics.FromImage(image_stream)
                 ' Every field below is read by fixed position and mostly compared with numbers
                 ' through implicit conversion. A record that is too short or a field that is not
                 ' numeric therefore raises an error.
@@ -1896,6 +1897,8 @@ Partial Public Class AnaSayfa
 
                 ' The bitmap was changed in place, so the same object is stored back and the cell
                 ' is invalidated to make the grid repaint it with the new drawing.
+                graph.Dispose()
+                graph = Nothing
                 HardwareDtGrid.Rows(i).Cells(col).Value = image_stream
                 HardwareDtGrid.InvalidateCell(col, i)
 
@@ -1903,9 +1906,10 @@ Partial Public Class AnaSayfa
 
         Next
 
-' Reached both at the normal end and after any error. No code follows the label, so an error
-' leaves the remaining cells untouched and is otherwise dropped.
+' Reached both at the normal end and after any error. Only the open drawing surface is released
+' here, so an error leaves the remaining cells untouched and is otherwise dropped.
 out:
+        If graph IsNot Nothing Then graph.Dispose()
     End Sub
 
 
