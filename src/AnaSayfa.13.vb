@@ -14,6 +14,7 @@ Partial Public Class AnaSayfa
         Dim a As System.Collections.ArrayList
         b = New System.Collections.ArrayList
         a = New System.Collections.ArrayList
+        Dim kaynaklar As New System.Collections.ArrayList
         Try
 
             Dim doc As New Document
@@ -133,6 +134,7 @@ Partial Public Class AnaSayfa
                     Dim graphics As PDFGraphics = page.Graphics
                     Dim font As New Font("Arial", 8.25, FontStyle.Regular)
                     Dim pdfFont As New PDFFont(font, False)
+                    kaynaklar.Add(font)
                     graphics.DrawString(50, 50, doc.Title, PDFColor.Black, pdfFont, 8.25)
                     graphics.DrawString(50, 70, a2, PDFColor.Green, pdfFont, 8.25)
 
@@ -168,10 +170,14 @@ Partial Public Class AnaSayfa
 
                     Dim ms As New MemoryStream()
                     bmp.Save(ms, Imaging.ImageFormat.Bmp)
+                    gr.Dispose()
+                    bmp.Dispose()
 
                     ' GDI+ needs the source stream to stay open while the image is used, so ms is
-                    ' left open.
+                    ' left open until the document has been generated.
                     Dim img As Image = Image.FromStream(ms)
+                    kaynaklar.Add(img)
+                    kaynaklar.Add(ms)
 
                     graphics.DrawImage(img, 50, 85, img.Width, img.Height, SizeMode.Normal, New Border(1, PDFColor.White))
 
@@ -204,6 +210,9 @@ Partial Public Class AnaSayfa
         b.Clear()
         a.TrimToSize()
         b.TrimToSize()
+        For Each o As IDisposable In kaynaklar
+            o.Dispose()
+        Next
     End Sub
 
     Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem1.Click
