@@ -136,7 +136,7 @@ go2:
         rctnl = DataGridView4.GetCellDisplayRectangle(kolon, rwi, True)
         ' This scrolls the cell to the middle of the panel. With Top 40, cell Y 500 and Panel2
         ' height 300, the value grows by 390.
-        LadderPanel.VerticalScroll.Value = LadderPanel.VerticalScroll.Value + (DataGridView4.Top + rctnl.Location.Y - (SplitContainer6.Panel2.Height / 2))
+        LadderPanel.VerticalScroll.Value = Math.Max(LadderPanel.VerticalScroll.Minimum, Math.Min(LadderPanel.VerticalScroll.Maximum, CInt(LadderPanel.VerticalScroll.Value + (DataGridView4.Top + rctnl.Location.Y - (SplitContainer6.Panel2.Height / 2)))))
 
         ' Reselects the double-clicked row in the rebuilt grid. If several rows match, the last
         ' one is kept.
