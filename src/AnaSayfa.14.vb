@@ -217,6 +217,8 @@ Partial Public Class AnaSayfa
         TreeView2.Nodes.Add("Counter")
         TreeView2.Nodes.Add("PID")
         TreeView2.Nodes.Add("PWM")
+        TreeView2.Nodes.Add("RCV")
+        TreeView2.Nodes.Add("SEND")
 
         UsageArr.Clear()
 
