@@ -80,6 +80,10 @@ Partial Public Class AnaSayfa
         Next
 ' Reached both after an error and on normal completion, so the list is always cleared.
 hata:
+        If Err.Number <> 0 Then
+            ReferansDTGrid.Rows.Clear()
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+        End If
 
         buldu.Clear()
         buldu.TrimToSize()
