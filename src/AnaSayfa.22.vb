@@ -16,11 +16,16 @@ Partial Public Class AnaSayfa
 
         If Status_On.Visible Then
             InstructionCombo.Visible = False
-            row = DataGridView4.CurrentCell.RowIndex
-            col = DataGridView4.CurrentCell.ColumnIndex
-            ' Reload is skipped while undoredo_dan is set.
-            If undoredo_dan = False Then
-                reload()
+            If DataGridView4.CurrentCell Is Nothing Then
+                row = -1
+                col = -1
+            Else
+                row = DataGridView4.CurrentCell.RowIndex
+                col = DataGridView4.CurrentCell.ColumnIndex
+                ' Reload is skipped while undoredo_dan is set.
+                If undoredo_dan = False Then
+                    reload()
+                End If
             End If
         Else
             CellStatus_Refresh()
