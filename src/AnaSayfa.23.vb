@@ -465,10 +465,10 @@ Partial Public Class AnaSayfa
         col = DataGridView4.CurrentCell.ColumnIndex
         Exit Sub
 kurtar:
-        ' The fallback is 0, not -1, so on the next call the guard at the top does not stop it and
-        ' cell (0, 0) is redrawn.
-        row = 0
-        col = 0
+        ' The fallback is -1, so on the next call the guard at the top stops it and no cell is
+        ' redrawn.
+        row = -1
+        col = -1
     End Sub
 
 End Class
