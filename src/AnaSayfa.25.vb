@@ -126,6 +126,7 @@ Partial Public Class AnaSayfa
             Case "S"
                 If Mid(t(0), 2, 1) = "B" Then
                     mTmp = Sayı_kontrol("Sbyte", StatusSetTextBox.Text)
+                    If mTmp = "" Then Exit Sub
                     StatusValueGet(t(0), t(1))
                     If StatusValue = mTmp Then
                         Exit Sub
@@ -134,6 +135,7 @@ Partial Public Class AnaSayfa
                     If Yaz_cnt < 256 Then Yaz_cnt = Yaz_cnt + 1
                 ElseIf Mid(t(0), 2, 1) = "W" Then
                     mTmp = Sayı_kontrol("Sword", StatusSetTextBox.Text)
+                    If mTmp = "" Then Exit Sub
                     StatusValueGet(t(0), t(1))
                     If StatusValue = mTmp Then
                         Exit Sub
@@ -142,6 +144,7 @@ Partial Public Class AnaSayfa
                     If Yaz_cnt < 256 Then Yaz_cnt = Yaz_cnt + 1
                 ElseIf Mid(t(0), 2, 1) = "D" Then
                     mTmp = Sayı_kontrol("Sdword", StatusSetTextBox.Text)
+                    If mTmp = "" Then Exit Sub
                     StatusValueGet(t(0), t(1))
                     If StatusValue = mTmp Then
                         Exit Sub
@@ -152,6 +155,7 @@ Partial Public Class AnaSayfa
                     p = Split(t(0), ".")
                     If p(1).StartsWith("B") Then
                         mTmp = Sayı_kontrol("Sbyte", StatusSetTextBox.Text)
+                        If mTmp = "" Then Exit Sub
                         StatusValueGet(t(0), t(1))
                         If StatusValue = mTmp Then
                             Exit Sub
@@ -160,6 +164,7 @@ Partial Public Class AnaSayfa
                         If Yaz_cnt < 256 Then Yaz_cnt = Yaz_cnt + 1
                     ElseIf p(1).StartsWith("W") Then
                         mTmp = Sayı_kontrol("Sword", StatusSetTextBox.Text)
+                        If mTmp = "" Then Exit Sub
                         StatusValueGet(t(0), t(1))
                         If StatusValue = mTmp Then
                             Exit Sub
@@ -168,6 +173,7 @@ Partial Public Class AnaSayfa
                         If Yaz_cnt < 256 Then Yaz_cnt = Yaz_cnt + 1
                     Else
                         mTmp = Sayı_kontrol("Sdword", StatusSetTextBox.Text)
+                        If mTmp = "" Then Exit Sub
                         StatusValueGet(t(0), t(1))
                         If StatusValue = mTmp Then
                             Exit Sub
@@ -178,6 +184,7 @@ Partial Public Class AnaSayfa
                 End If
             Case "F"
                 mTmp = Sayı_kontrol("Float", StatusSetTextBox.Text)
+                If mTmp = "" Then Exit Sub
                 StatusValueGet(t(0), t(1))
                 If StatusValue = mTmp Then
                     Exit Sub
@@ -373,10 +380,12 @@ Partial Public Class AnaSayfa
                 Else
                     If ss.Length = 4 Then
                         Dim ss3(3) As Byte
+                        Err.Clear()
                         ss3(3) = CByte(ss(0))
                         ss3(2) = CByte(ss(1))
                         ss3(1) = CByte(ss(2))
                         ss3(0) = CByte(ss(3))
+                        If Err.Number <> 0 Then Exit Sub
                         ss2 = BitConverter.ToUInt32(ss3, 0)
                     Else
                         ' Only one part or exactly four parts are accepted. Any other count is
