@@ -26,7 +26,7 @@ Partial Public Class AnaSayfa
 
         If StatusSetTypeCombo.Tag <> "" Then
 
-            If StatusSetTypeCombo.SelectedIndex = -1 Then Exit Sub
+            If StatusSetTypeCombo.SelectedIndex = -1 Then GoTo Cik
 
             ' The tag holds "block;row" of the cell being edited, and an empty tag means there is
             ' nothing to write back.
