@@ -212,11 +212,13 @@ fin:
                     Case 11 : VarSetIndex = 5
                     Case 4 : VarSetIndex = 1
                     Case 6 : VarSetIndex = 3
+                    Case 12 : VarSetIndex = 9
                     Case Else : VarSetIndex = VarIndex - 1
                 End Select
             Case "URCV", "TRCV"
                 If VarSetIndex = 3 Then Exit Sub
                 Select Case VarIndex
+                    Case 10 : VarSetIndex = 8
                     Case 8 : VarSetIndex = 9
                     Case 9 : VarSetIndex = 7
                     Case 7 : VarSetIndex = 2
@@ -239,6 +241,7 @@ fin:
             Case "TSERVER"
                 If VarSetIndex = 2 Then Exit Sub
                 Select Case VarIndex
+                    Case 15 : VarSetIndex = 13
                     Case 12 : VarSetIndex = 14
                     Case 14 : VarSetIndex = 11
                     Case 11 : VarSetIndex = 7
@@ -279,6 +282,7 @@ fin:
             Case "SCALE"
                 If VarSetIndex = 1 Then Exit Sub
                 Select Case VarIndex
+                    Case 7 : VarSetIndex = 4
                     Case 4 : VarSetIndex = 6
                     Case 5 : VarSetIndex = 3
                     Case Else : VarSetIndex = VarIndex - 1
@@ -286,6 +290,7 @@ fin:
             Case "PID"
                 If VarSetIndex = 1 Then Exit Sub
                 Select Case VarIndex
+                    Case 12 : VarSetIndex = 6
                     Case 6 : VarSetIndex = 11
                     Case 7 : VarSetIndex = 5
                     Case Else : VarSetIndex = VarIndex - 1
