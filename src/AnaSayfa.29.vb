@@ -7,6 +7,8 @@ Partial Public Class AnaSayfa
     Private Sub SetVariableTextBox_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SetVariableTextBox.KeyUp
         ' Any runtime error ends the handler quietly at hata.
         On Error GoTo hata
+        Dim tmp As String = Nothing
+        Dim komutSaklandi As Boolean = False
         If e.KeyData = Keys.Enter Then
             ' One Enter is swallowed while KeyUpBlok is set, and the flag is cleared for the next
             ' one.
@@ -79,7 +81,8 @@ Partial Public Class AnaSayfa
             If DB_test = True Then
                 ' The loop reads komut and tag_1 after each db_string_çöz call. The caller's komut
                 ' is therefore kept here and put back on both ways out.
-                Dim tmp As String = komut
+                tmp = komut
+                komutSaklandi = True
                 If sender.Tag = "V" Then
                     Dim ara As String()
                     For ind1 As Int32 = 0 To Bloklar.Rows.Count - 1
@@ -252,6 +255,7 @@ listele:
         End If
         Exit Sub
 hata:
+        If komutSaklandi Then komut = tmp
     End Sub
 
     ''' <summary>
