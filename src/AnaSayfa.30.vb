@@ -217,9 +217,9 @@ Partial Public Class AnaSayfa
                                 kutu_count = kutu_count + 1
                                 DataGridView5.Rows(this_row).Cells(this_col).Value = ""
                             End If
-                        ElseIf Mid(this_st, this_st.Length - 1, 1) = "3" And this_row > 0 And this_row < 15 Then 'sağdan geliyor soldaki kutuya ilerliyor sonundaki değer 3 ise
+                        ElseIf Mid(this_st, this_st.Length - 1, 1) = "3" Then 'sağdan geliyor soldaki kutuya ilerliyor sonundaki değer 3 ise
                             'bodynin hiç son satırında değilse aşşağıya bakılır vert varmı diye
-                            If DataGridView5.Rows(this_row - 1).Cells(this_col).Value <> "" Or DataGridView5.Rows(this_row + 1).Cells(this_col).Value <> "" Then
+                            If (this_row > 0 AndAlso DataGridView5.Rows(this_row - 1).Cells(this_col).Value <> "") OrElse (this_row < 15 AndAlso DataGridView5.Rows(this_row + 1).Cells(this_col).Value <> "") Then
                                 'kendisinden sonra vert gelebilir
                             Else
                                 kutu_count = kutu_count + +1
@@ -283,7 +283,7 @@ Partial Public Class AnaSayfa
                 Next
                 ' Stepping back one lets Next land on this same index, so the row just shifted up
                 ' is tested too.
-                If this_row > 0 Then this_row = this_row - 1  'kayma yaptığı için sıkıntı çıkmasın
+                this_row = this_row - 1  'kayma yaptığı için sıkıntı çıkmasın
             End If
         Next
 
