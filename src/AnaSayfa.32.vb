@@ -93,14 +93,14 @@ Partial Public Class AnaSayfa
     End Sub
     Private Sub TreeView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseUp
         Dim blok_str As String
-        ' A right-click on empty space makes GetNodeAt return Nothing. Later lines that read the
-        ' node then fail and are skipped instead of raising.
+        ' A right-click on empty space makes GetNodeAt return Nothing, and no menu is opened then.
         On Error Resume Next
         data_bloklar.ClearSelection()
         If e.Button = MouseButtons.Right Then
             ' A right-click does not change the TreeView selection by itself, so the node under
             ' the pointer is selected explicitly before the menu acts on it.
             TreeView1.SelectedNode = TreeView1.GetNodeAt(e.X, e.Y)
+            If TreeView1.SelectedNode Is Nothing Then Exit Sub
             blok_str = TreeView1.SelectedNode.Text
 
             ' Input and output entries under a function block are capped at 8. Exiting here keeps
