@@ -282,7 +282,7 @@ Partial Public Class AnaSayfa
                         eski_yeni = True
                         updown = 0
                         Continue While
-                    ElseIf DataGridView5.Rows(row).Cells(col).Value <> "" Then
+                    ElseIf row < 15 AndAlso DataGridView5.Rows(row + 1).Cells(col).Value <> "" Then
                         ar = 2
                         row = row + 1
                         eski_yeni = True
