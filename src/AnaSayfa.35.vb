@@ -15,7 +15,8 @@ Partial Public Class AnaSayfa
 
     ''' <summary>
     ''' Redraws the 16×16 ladder grid in DataGridView4 from the instruction texts held in
-    ''' DataGridView5. Unless the redraw comes from undo or redo, it records a history slot for the
+    ''' DataGridView5. Unless the redraw comes from undo or redo, or leaves the texts as last
+    ''' recorded, it records a history slot for the
     ''' current tab and block. It then updates the Undo and Redo buttons.
     ''' </summary>
     Private Sub reload()
@@ -33,9 +34,10 @@ Partial Public Class AnaSayfa
         Else
             ' i is the tab index and the first index of every history array.
             i = TabControl2.SelectedIndex
+            Dim kayit As Boolean = undoredo_dan = False AndAlso (undoredo_cnt_(i, blok_nosu) = 0 OrElse undoredo_degisti(i, blok_nosu))
             ' When undoredo_dan is set, the grid is being redrawn from a history slot. Nothing is
             ' recorded in that case; only the button states are refreshed.
-            If undoredo_dan = False Then
+            If kayit Then
                 undoredo_cnt_(i, blok_nosu) = undoredo_cnt_(i, blok_nosu) + 1
                 ' History for one tab and block holds slots 0 to 100, with slot 0 as the starting
                 ' state. When a new edit would land in slot 101, every slot moves down one, the
@@ -101,7 +103,7 @@ Partial Public Class AnaSayfa
                     ' The grid snapshot for slot count is filled cell by cell during drawing. Its
                     ' indices are tab, row, column, slot and block, and each cell takes the stored
                     ' text from DataGridView5.
-                    If undoredo_dan = False Then
+                    If kayit Then
                         undoredo_(i, row, col, undoredo_cnt_(i, blok_nosu), blok_nosu) = DataGridView5.Rows(row).Cells(col).Value
                         ' Count was raised by one on entry. As long as it never drops below zero,
                         ' count - 1 is always a valid earlier slot to compare against.
@@ -631,8 +633,9 @@ Partial Public Class AnaSayfa
             ' current cell address so that later reads point at the cursor.
             row = DataGridView4.CurrentCellAddress.Y
             col = DataGridView4.CurrentCellAddress.X
-            If undoredo_dan = False Then
-                ' A redraw that changed no cell gives back the slot it just took. The snapshot is
+            If kayit Then
+                ' A redraw that changed no cell is not recorded above; a recorded slot that still
+                ' matches the previous one is given back. The snapshot is
                 ' cleared and count and max both step back, so refreshing the grid without an edit
                 ' adds no undo step. Example: count 5 becomes 6 on entry, nothing differs from
                 ' slot 5, so slot 6 is emptied and count returns to 5. While count is 1, the slot
@@ -657,5 +660,15 @@ Partial Public Class AnaSayfa
         End If
     End Sub
 
+    Private Function undoredo_degisti(ByVal i As Byte, ByVal blok_nosu As Integer) As Boolean
+        For satir As Integer = 0 To 15
+            For sutun As Integer = 0 To 15
+                If undoredo_(i, satir, sutun, undoredo_cnt_(i, blok_nosu), blok_nosu) <> DataGridView5.Rows(satir).Cells(sutun).Value Then
+                    Return True
+                End If
+            Next
+        Next
+        Return False
+    End Function
 
 End Class
