@@ -106,7 +106,7 @@ Partial Public Class AnaSayfa
             For j = 1 To TextBox2.Text.Length
                 If Mid(TextBox2.Text, j, 1) = "'" Then
                     ' Drops the apostrophe and the character before it; e.g. "T1 'x" gives "T1".
-                    symstr = Mid(TextBox2.Text, 1, j - 2)
+                    symstr = Mid(TextBox2.Text, 1, Max(j - 2, 0))
                     Exit For
                 End If
             Next
