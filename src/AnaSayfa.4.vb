@@ -91,7 +91,7 @@ Partial Public Class AnaSayfa
             If SimulatorOn.Tag = 1 Then SimulatorClose()
         End If
 
-        ' From here an error jumps to kapat, which ends the handler without cancelling the close.
+        ' From here an error jumps to kapat, which cancels the close so unsaved work is kept.
         On Error GoTo kapat
         If kaydedilmedi = True Then
             Select Case MsgBox(mesaj(59), MsgBoxStyle.YesNoCancel)
@@ -109,8 +109,10 @@ Partial Public Class AnaSayfa
         ' Settings are written only after LoadComplate is set, so values from a load that did not
         ' finish do not replace the stored ones.
         If LoadComplate Then MySettingsSave()
+        Exit Sub
 
 kapat:
+        e.Cancel = True
     End Sub
 
     Sub MySettingsSave()
