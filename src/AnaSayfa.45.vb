@@ -85,6 +85,7 @@ Partial Public Class AnaSayfa
             g.DrawLine(reload_pen, 149, 38, 149, resim_yükseklik - 1)
         End If
 
+        g.Dispose()
         DtCell.Value = b
 
     End Sub
@@ -159,6 +160,7 @@ Partial Public Class AnaSayfa
             g.DrawLine(reload_pen, 149, 38, 149, resim_yükseklik - 1)
         End If
 
+        g.Dispose()
         DtCell.Value = b
     End Sub
 
@@ -216,6 +218,7 @@ Partial Public Class AnaSayfa
             g.DrawLine(reload_pen, 149, 38, 149, resim_yükseklik - 1)
         End If
 
+        g.Dispose()
         DtCell.Value = b
 
     End Sub
@@ -270,6 +273,7 @@ Partial Public Class AnaSayfa
             g.DrawLine(reload_pen, 149, 38, 149, resim_yükseklik - 1)
         End If
 
+        g.Dispose()
         DtCell.Value = b
 
     End Sub
@@ -334,6 +338,7 @@ Partial Public Class AnaSayfa
             g.DrawLine(reload_pen, 149, 38, 149, resim_yükseklik - 1)
         End If
 
+        g.Dispose()
         DtCell.Value = b
 
     End Sub
