@@ -84,6 +84,7 @@ Partial Public Class AnaSayfa
         End If
 
 
+        gr.Dispose()
         ' This replaces any image the cell held before.
         DtCell.Value = bm
     End Sub
@@ -140,6 +141,7 @@ Partial Public Class AnaSayfa
         End If
 
 
+        gr.Dispose()
         DtCell.Value = bm
     End Sub
     ''' <summary>
@@ -197,6 +199,7 @@ Partial Public Class AnaSayfa
         End If
 
 
+        gr.Dispose()
         DtCell.Value = bm
     End Sub
     ''' <summary>
@@ -258,6 +261,7 @@ Partial Public Class AnaSayfa
         End If
 
 
+        gr.Dispose()
         DtCell.Value = bm
     End Sub
     ''' <summary>
@@ -312,6 +316,7 @@ Partial Public Class AnaSayfa
         End If
 
 
+        gr.Dispose()
         DtCell.Value = bm
     End Sub
     ''' <summary>
@@ -364,6 +369,7 @@ Partial Public Class AnaSayfa
         End If
 
 
+        gr.Dispose()
         DtCell.Value = bm
     End Sub
 
