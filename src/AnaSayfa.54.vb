@@ -74,6 +74,7 @@ Partial Public Class AnaSayfa
             graf_2.DrawLine(reload_pen, 149, 38, 149, boy - 1)
         End If
         DtCell.Value = bm_2
+        graf_2.Dispose()
     End Sub
 
     ''' <summary>
@@ -118,6 +119,7 @@ Partial Public Class AnaSayfa
             graf_2.DrawLine(reload_pen, 149, 38, 149, boy - 1)
         End If
         DtCell.Value = bm_2
+        graf_2.Dispose()
     End Sub
     ''' <summary>
     ''' Same layout and rules as move_byte, differing only in the "MOV_D" title.
@@ -161,6 +163,7 @@ Partial Public Class AnaSayfa
             graf_2.DrawLine(reload_pen, 149, 38, 149, boy - 1)
         End If
         DtCell.Value = bm_2
+        graf_2.Dispose()
     End Sub
 
     ''' <summary>
@@ -214,6 +217,7 @@ Partial Public Class AnaSayfa
             graf_2.DrawLine(reload_pen, 149, 38, 149, boy - 1)
         End If
         DtCell.Value = bm_2
+        graf_2.Dispose()
     End Sub
 
     ''' <summary>
@@ -261,6 +265,7 @@ Partial Public Class AnaSayfa
             graf_2.DrawLine(reload_pen, 149, 38, 149, boy - 1)
         End If
         DtCell.Value = bm_2
+        graf_2.Dispose()
     End Sub
 
     ''' <summary>
@@ -308,6 +313,7 @@ Partial Public Class AnaSayfa
             graf_2.DrawLine(reload_pen, 149, 38, 149, boy - 1)
         End If
         DtCell.Value = bm_2
+        graf_2.Dispose()
     End Sub
 
 End Class
