@@ -80,6 +80,7 @@ Partial Public Class AnaSayfa
         End If
 
         ' The finished bitmap becomes the cell's value, and the grid displays it as the block.
+        Grafik.Dispose()
         DtCell.Value = Resim
 
     End Sub
@@ -246,6 +247,7 @@ Partial Public Class AnaSayfa
             Grafik.DrawLine(reload_pen, 149, 38, 149, Height - 1)
         End If
 
+        Grafik.Dispose()
         DtCell.Value = Resim
 
     End Sub
