@@ -153,7 +153,7 @@ Partial Public Class AnaSayfa
                             idx = 0
                         End If
                         If yarim = True Then
-                            data_bloklar.Rows(i).HeaderCell.Value = myAdress.ToString & " " & ChrW(190)
+                            data_bloklar.Rows(i).HeaderCell.Value = myAdress.ToString & " " & ChrW(189)
                         Else
                             data_bloklar.Rows(i).HeaderCell.Value = myAdress.ToString
                         End If
@@ -201,12 +201,15 @@ Firstcapacity:
                             myBitSize = myBitSize + 1
                         End If
                     ElseIf Bloklar.Rows(i).Cells(q).Value.ToString.StartsWith(mySplitBlock(1) & "B") Then
+                        If mybyteSize > 0 Then myBitSize = myBitSize + 1
                         myBitSize = myBitSize + 1
                         mybyteSize = 0
                     ElseIf Bloklar.Rows(i).Cells(q).Value.ToString.StartsWith(mySplitBlock(1) & "W") Then
+                        If mybyteSize > 0 Then myBitSize = myBitSize + 1
                         myBitSize = myBitSize + 2
                         mybyteSize = 0
                     ElseIf Bloklar.Rows(i).Cells(q).Value.ToString.StartsWith(mySplitBlock(1) & "D") Then
+                        If mybyteSize > 0 Then myBitSize = myBitSize + 1
                         myBitSize = myBitSize + 4
                         mybyteSize = 0
                     End If
