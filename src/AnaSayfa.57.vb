@@ -163,9 +163,8 @@ Partial Public Class AnaSayfa
         Dim satir, sayac As Integer
         Dim bb() As String
         Dim cc() As String
-        ' This holds up to 33 row indices, so the target block must have at most 33 rows in
-        ' Bloklar.
-        Dim dizi(32) As Integer
+        ' This holds one row index for each row of the target block in Bloklar.
+        Dim dizi(Bloklar.RowCount) As Integer
         Dim sel As String
         sel = TreeView1.SelectedNode.Text
         For i = 1 To sel.Length
@@ -276,6 +275,7 @@ Partial Public Class AnaSayfa
                 Dim oApp As New Microsoft.Office.Interop.Excel.Application
 
                 Dim culture As New CultureInfo(oApp.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
+                oApp.Quit()
                 ' Excel automation can fail with a type-library error when the thread culture
                 ' differs from the Excel UI language. The thread culture is matched to Excel here
                 ' and restored after the Try.
@@ -374,7 +374,7 @@ Partial Public Class AnaSayfa
             If e.KeyCode = Keys.V Then
                 ' PerformClick does nothing on a disabled item, and Enabled is otherwise set only
                 ' on a right-click. The item is enabled first for that reason.
-                If Clipboard.GetData("Ladder_Db_Line") <> "" Then
+                If Not Status_Of.Visible AndAlso Not TreeView1.SelectedNode.Text.StartsWith("DB 0") AndAlso Clipboard.GetData("Ladder_Db_Line") <> "" Then
                     Db_Line_Paste.Enabled = True
                     Db_Line_Paste.PerformClick()
                 End If

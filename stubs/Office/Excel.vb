@@ -43,6 +43,11 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ' Excel closes; the stand-in drops its workbooks.
+        Public Sub Quit()
+            Workbooks.Kitaplar.Clear()
+        End Sub
+
     End Class
 
     Public Class Workbooks
