@@ -606,15 +606,16 @@ Partial Public Class AnaSayfa
 
             Out = InstructionDoldur(Out, P)
 
-        ElseIf (ValueArr(0) = "LIM_UI") Or (ValueArr(0) = "LIM_UI") Or (ValueArr(0) = "LIM_F") Then
+        ElseIf (ValueArr(0) = "LIM_UI") Or (ValueArr(0) = "LIM_SI") Or (ValueArr(0) = "LIM_F") Then
             P = 4
             ParameterReplace(ValueArr(1))
             ParameterReplace(ValueArr(2))
             ParameterReplace(ValueArr(3))
             ParameterReplace(ValueArr(4))
-            ' Every LIM form is UINT except LIM_F, which is REAL. Input and output bounds share
+            ' LIM_UI is UINT, LIM_SI is INT and LIM_F is REAL. Input and output bounds share
             ' the same type.
             Vtip = "UINT"
+            If ValueArr(0) = "LIM_SI" Then Vtip = "INT"
             If ValueArr(0) = "LIM_F" Then Vtip = "REAL"
             Out = "LIM" & Kod & ValueArr(21) & Kod & Vtip & Kod & "" & Kod
             Out = Out & ValueArr(1) & Kod
