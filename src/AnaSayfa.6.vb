@@ -46,7 +46,11 @@ Partial Public Class AnaSayfa
             Dim xx As Integer = 0
             For i As Integer = 0 To mes.Count - 1
                 If mes(i).ToString.EndsWith("vbCrLf") Then
-                    Ins_mesaj(xx) = Mid(mes(i), 1, mes(i).ToString.Length - 8) & vbCrLf
+                    If Error_msg_ Then
+                        Ins_mesaj(xx) &= Mid(mes(i), 1, mes(i).ToString.Length - 8) & vbCrLf
+                    Else
+                        Ins_mesaj(xx) = Mid(mes(i), 1, mes(i).ToString.Length - 8) & vbCrLf
+                    End If
                     Error_msg_ = True
                 Else
                     If Error_msg_ Then
@@ -167,10 +171,11 @@ Partial Public Class AnaSayfa
         Next
         On Error GoTo 100
         Dim info As New DirectoryInfo(Application.StartupPath & "\Module\")
+        Dim sw As IO.StreamReader = Nothing
         For Each fir As System.IO.FileInfo In info.GetFiles
             If fir.Name.EndsWith(".txt") Then
                 Dim okunan As String = fir.Name
-                Dim sw As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(fir.FullName, System.Text.Encoding.Default)
+                sw = My.Computer.FileSystem.OpenTextFileReader(fir.FullName, System.Text.Encoding.Default)
                 Do While (sw.Peek() >= 0)
                     Dim oku As String = sw.ReadLine
                     Dim cozum() As String = Split(oku, ";")
@@ -205,7 +210,8 @@ Partial Public Class AnaSayfa
             End If
         Next
         GoTo 101
-100:    MsgBox("Invalid module data file in \Module folder.")
+100:    If sw IsNot Nothing Then sw.Close()
+        MsgBox("Invalid module data file in \Module folder.")
         Me.Close()
 101:    On Error Resume Next
         MyTagCount &= "96"
