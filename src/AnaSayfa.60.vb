@@ -432,6 +432,7 @@ atla_:
 ' Any error before the backup step ends here with mesaj(74). The grids may already be partly
 ' filled.
 hata:
+        If mystreamreader IsNot Nothing Then mystreamreader.Close()
         Me.Cursor = Cursors.Default
         AnaSayfa.LockWindowUpdate(0)
         Me.Refresh()
