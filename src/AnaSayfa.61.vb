@@ -173,7 +173,7 @@ Partial Public Class AnaSayfa
                     For c = 0 To network_datagrid.RowCount - 1
                         For k = 0 To network_datagrid.ColumnCount - 1
                             network_datagrid.Columns(k).Width = 150
-                            network_datagrid.Height = 74
+                            network_datagrid.Rows(c).Height = 74
                         Next
                     Next
                 End If
@@ -193,7 +193,7 @@ Partial Public Class AnaSayfa
                     For c = 0 To network_datagrid.RowCount - 1
                         For k = 0 To network_datagrid.ColumnCount - 1
                             network_datagrid.Columns(k).Width = 151
-                            network_datagrid.Height = 75
+                            network_datagrid.Rows(c).Height = 75
                         Next
                     Next
                 End If
