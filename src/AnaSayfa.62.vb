@@ -62,6 +62,7 @@ Partial Public Class AnaSayfa
             ' instead of being folded into condition.
             Case "NO", "NC", "Q", "S", "R", "P_TRIG", "N_TRIG"
                 If Parameters(1).StartsWith("Temp") Then Return TempValueCheck("X", Parameters(1), fbParameters)
+                Return condition
             Case "==UI", "<>UI", ">=UI", "<=UI", ">UI", "<UI", _
                  "==SI", "<>SI", ">=SI", "<=SI", ">SI", "<SI", "BCD_UI", "UI_BCD"
                 ' Comparisons read only fields 1 and 2, so these rows need at least 3 fields.
