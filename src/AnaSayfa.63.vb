@@ -298,7 +298,7 @@ Partial Public Class AnaSayfa
         Dim totalepr As Integer
         ' A slot with no recorded end address gets &HFF0000 in column 0. Total size adds up every
         ' used slot, including DB 0's 1024.
-        For i As Integer = 0 To 770
+        For i As Integer = 0 To 771
             If Blok_Epr_Adr(i, 1) > 0 Then
                 ts += 1
                 totalepr += Blok_Epr_Adr(i, 1)
