@@ -897,7 +897,7 @@ ret_nt_ofset:
 
         ' Any output still recorded was never reached. row_ and col_ are set to its cell before
         ' returning False, which is how the failing cell is reported.
-        For m = 1 To 255
+        For m = 0 To 255
             If str_(m) > 0 Then
                 col_ = cll(m)
                 row_ = row(m)
