@@ -31,6 +31,7 @@ Partial Public Class AnaSayfa
         If Not canvas.DpiX = 96.0 Then
             MsgBox(mesaj(113))
         End If
+        canvas.Dispose()
         ' Stored before anything is reset; the tab control itself is not changed here.
         tab_1_last_index = TabControl1.SelectedIndex
         undoredo_setup()
@@ -355,7 +356,10 @@ Partial Public Class AnaSayfa
         Dim MyImage As New Bitmap(150, row_h) 'resim uretmek için suruklenicek alan
         Dim MyGraphic As Graphics 'duzeltilicek grafigi olusturup
         MyGraphic = Graphics.FromImage(MyImage)
-        MyGraphic.FillRectangle(New SolidBrush(Color.White), New Rectangle(0, 0, 100, row_h - 1))
+        Dim beyaz As New SolidBrush(Color.White)
+        MyGraphic.FillRectangle(beyaz, New Rectangle(0, 0, 100, row_h - 1))
+        beyaz.Dispose()
+        MyGraphic.Dispose()
 
         ' Needs DataGridView4 to have at least 16 columns; RowCount was set to 16 above.
         For i As Integer = 0 To 15
