@@ -43,7 +43,7 @@ Partial Public Class AnaSayfa
 
     Public Sub Hardware_sil()
         ' Both grids get a fresh row, so row 0 exists before the slot images are set.
-        HardwareDtGrid.Rows.Clear() : HardwareDtGrid.Rows.Add() : DataGridView10.Rows.Add()
+        HardwareDtGrid.Rows.Clear() : HardwareDtGrid.Rows.Add() : DataGridView10.Rows.Clear() : DataGridView10.Rows.Add()
         Dim path = Application.ExecutablePath
         Dim imagepath As String
         Dim image As Bitmap
@@ -54,7 +54,6 @@ Partial Public Class AnaSayfa
             path += checklist(i) & "\"
         Next i
         path += "Images\" : imagepath = "Slot.png"
-        image = New Bitmap(124, 302)
         image = Image.FromFile(path & imagepath)
         ' The same slot image fills all 16 columns of row 0.
         For j = 0 To 15
@@ -137,7 +136,7 @@ Partial Public Class AnaSayfa
             ' next len-1 entries is -1. For example, with 0 to 7 used and len 4, the result is 8.
             If adress(adr_step) = 0 Then
                 For j = adr_step + 1 To adr_step + len - 1
-                    If adress(j) = -1 Then
+                    If j > 1023 OrElse adress(j) = -1 Then
                         GoTo next_adress
                     End If
                 Next
@@ -222,7 +221,7 @@ next_adress:
         Do While adr_step <= 1023
             If adress(adr_step) = 0 Then
                 For j = adr_step + 1 To adr_step + len - 1
-                    If adress(j) = -1 Then
+                    If j > 1023 OrElse adress(j) = -1 Then
                         GoTo next_adress
                     End If
                 Next
