@@ -22,11 +22,11 @@ Partial Public Class AnaSayfa
         apppath = apppath & "Images\"
         Dim img As Bitmap
         Dim imgname As String
-        img = New System.Drawing.Bitmap(124, 302)
         imgname = "Slot.png"
         ' Slot.png is loaded before the record is read, so an empty cell or an unknown module name
         ' ends up with the slot picture.
         img = System.Drawing.Bitmap.FromFile(apppath & imgname)
+        Dim slotImg As Image = img
         ' With Option Strict off, an unset (Nothing) cell value also compares equal to "", so
         ' empty and never-filled cells both get the slot picture.
         If DataGridView10.Rows.Item(hrd_r).Cells(hrd_c).Value = "" Then
@@ -38,11 +38,11 @@ Partial Public Class AnaSayfa
                 Dim drawBrush As New SolidBrush(System.Drawing.Color.Green)
                 graf.DrawString(ObjectNameList(561), drawFont, drawBrush, 15, 131)
                 graf.DrawString(ObjectNameList(562), drawFont, drawBrush, 15, 157)
+                graf.Dispose()
             End If
-            HardwareDtGrid.Rows(hrd_r).Cells(hrd_c).Value = img
-            ' Returning here keeps the record parsing below away from empty cells, where str(0)
+            ' Jumping to the end keeps the record parsing below away from empty cells, where str(0)
             ' would be the only field.
-            Exit Sub
+            GoTo resim_yaz
         End If
         ' Each cell holds one ";"-separated record. str(0) is the module name followed by its
         ' order code in parentheses, and the remaining fields are read by fixed index. The CPU and
@@ -125,6 +125,7 @@ Partial Public Class AnaSayfa
                         graf.DrawString("I " & str(9) + 1 & ".0-7", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 170 - 39)
                     Case Else
                 End Select
+                graf.Dispose()
             ' These models reuse the 8-analog picture, but the two output words move up by 130
             ' pixels to y = 118 and 131. This frees rows 170 to 261 for all eight input words.
             Case "STM 407 (SC-03210-80)", "CPU ZERO (SC-03210-00)"
@@ -145,16 +146,19 @@ Partial Public Class AnaSayfa
                 If str(79) > 0 Then graf.DrawString("IW " & GetCpuInpAdr(str, "AI5"), New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 235)
                 If str(80) > 0 Then graf.DrawString("IW " & GetCpuInpAdr(str, "AI6"), New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 248)
                 If str(81) > 0 Then graf.DrawString("IW " & GetCpuInpAdr(str, "AI7"), New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 261)
+                graf.Dispose()
             ' Everything on this picture, labels included, is drawn by DrawCpuOne.
             Case "CPU ONE (SC-00604-00)"
                 img = System.Drawing.Bitmap.FromFile(apppath & "CpuOne.png")
                 Dim graf As Graphics = Graphics.FromImage(img)
                 DrawCpuOne(graf, str)
+                graf.Dispose()
             ' These models have no analog channels, so only the shared CPU labels are drawn.
             Case "CPU 100 (SC-10808-00)", "CPU 100F (SC-10808-20)", "CPU 100R (SC-10808-40)", "CPU 200 (SC-20808-00)", "CPU 200F (SC-20808-20)", "CPU 200R (SC-20808-40)"
                 img = System.Drawing.Bitmap.FromFile(apppath & "CpuNoAnalog.png")
                 Dim graf As Graphics = Graphics.FromImage(img)
                 DrawCpuCommon(graf, str)
+                graf.Dispose()
             ' This picture has six input word rows from y = 170 and the two output words at 248
             ' and 261.
             Case "CPU 101 (SC-11410-00)", "CPU 101F (SC-11410-20)", "CPU 101R (SC-11410-40)", "CPU 201 (SC-21410-00)", "CPU 201F (SC-21410-20)", "CPU 201R (SC-21410-40)", "CPU 301 (SC-31410-00)"
@@ -169,6 +173,7 @@ Partial Public Class AnaSayfa
                 If str(79) > 0 Then graf.DrawString("IW " & GetCpuInpAdr(str, "AI5"), New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 235)
                 If str(90) = 1 Then graf.DrawString("QW " & GetCpuOutAdr(str, "AQ0"), New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 248)
                 If str(91) = 1 Then graf.DrawString("QW " & GetCpuOutAdr(str, "AQ1"), New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 261)
+                graf.Dispose()
             ' The four input words start at y = 196, and the communication rows sit two rows
             ' higher at 170 and 183 (196 - 26).
             Case "CPU 102 (SC-11210-00)", "CPU 102F (SC-11210-20)", "CPU 102R (SC-11210-40)", "CPU 202 (SC-21210-00)", "CPU 202F (SC-21210-20)", "CPU 202R (SC-21210-40)"
@@ -185,6 +190,7 @@ Partial Public Class AnaSayfa
                 If str(77) > 0 Then graf.DrawString("IW " & GetCpuInpAdr(str, "AI3"), New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 235)
                 If str(90) = 1 Then graf.DrawString("QW " & GetCpuOutAdr(str, "AQ0"), New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 248)
                 If str(91) = 1 Then graf.DrawString("QW " & GetCpuOutAdr(str, "AQ1"), New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 261)
+                graf.Dispose()
             Case "Raspberry Pi (SC-00808-00)"
                 img = System.Drawing.Bitmap.FromFile(apppath & "Raspberry.png")
                 Dim graf As Graphics = Graphics.FromImage(img)
@@ -231,6 +237,7 @@ Partial Public Class AnaSayfa
                 End If
                 graf.DrawString("Power", New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 261)
                 graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 274)
+                graf.Dispose()
             Case Else
                 ' The lookup runs only for names not caught above. Each ExtensionModule entry is
                 ' split on ";", with word(0) giving the kind prefix and word(1) the full module
@@ -340,6 +347,7 @@ Partial Public Class AnaSayfa
                             End If
                             graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 274)
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         ElseIf word(0).StartsWith("DQ") Then
                             ' str(4) is the output byte count. 1 selects the 8-output picture, and
                             ' 2 selects a 16-output picture. Any other value, 0 included, selects
@@ -475,6 +483,7 @@ Partial Public Class AnaSayfa
                             End If
                             graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 274)
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         ElseIf word(0).StartsWith("DI") Then
                             ' Any input byte count up to 2 uses the 16-input picture, which always
                             ' labels two bytes, str(5) and str(5)+1.
@@ -549,6 +558,7 @@ Partial Public Class AnaSayfa
                             End If
                             graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 274)
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         ElseIf word(0).StartsWith("AIAQ") Then
                             img = System.Drawing.Bitmap.FromFile(apppath & "AnalogInputOutput.png")
                             Dim graf As Graphics = Graphics.FromImage(img)
@@ -612,6 +622,7 @@ Partial Public Class AnaSayfa
 
                             graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 274)
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         ElseIf word(0).StartsWith("AI1L") Then
                             ' The single load-cell module reuses the 4-input picture, with one
                             ' double-word channel at str(5).
@@ -625,12 +636,13 @@ Partial Public Class AnaSayfa
                             graf.DrawString("20 Bits", New Font("Arial", 8.5), New SolidBrush(Color.Black), 18 + GetStringLocation(graf, "20 Bits"), 144)
                             graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 274)
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         ElseIf word(0).StartsWith("AI2L") Then
                             img = System.Drawing.Bitmap.FromFile(apppath & "AnalogInput.png")
                             Dim graf As Graphics = Graphics.FromImage(img)
                             Dim strAd() As String = Split(str(0), " (")
                             graf.DrawString("Run", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 14)
-                            graf.DrawString("2 Loadcell", New Font("Arial", 8.5), New SolidBrush(Color.White), 18 + GetStringLocation(graf, " Loadcell"), 0)
+                            graf.DrawString("2 Loadcell", New Font("Arial", 8.5), New SolidBrush(Color.White), 18 + GetStringLocation(graf, "2 Loadcell"), 0)
                             graf.DrawString("CH 0", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 27)
                             graf.DrawString("ID " & str(5), New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 40)
                             graf.DrawString("CH 1", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 170)
@@ -640,6 +652,7 @@ Partial Public Class AnaSayfa
                             graf.DrawString("20 Bits", New Font("Arial", 8.5), New SolidBrush(Color.Black), 18 + GetStringLocation(graf, "20 Bits"), 144)
                             graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 274)
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         ElseIf word(0).StartsWith("AI") Then
                             ' Kinds starting with "AI4" get the 4-input picture, and all other
                             ' "AI" kinds get the 8-input one.
@@ -728,6 +741,7 @@ Partial Public Class AnaSayfa
                             End If
                             graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 274)
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         ElseIf word(0).StartsWith("AQ") Then
                             img = System.Drawing.Bitmap.FromFile(apppath & "AnalogOutput.png")
                             Dim graf As Graphics = Graphics.FromImage(img)
@@ -764,6 +778,7 @@ Partial Public Class AnaSayfa
 
                             graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 274)
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         ElseIf word(0).StartsWith("RemCPU") Then
                             img = System.Drawing.Bitmap.FromFile(apppath & "Remote.png")
                             Dim graf As Graphics = Graphics.FromImage(img)
@@ -777,6 +792,7 @@ Partial Public Class AnaSayfa
                             graf.DrawString("Cpu ID:" & str(7), New Font("Arial", 8.5), New SolidBrush(Color.Black), 18 + GetStringLocation(graf, "Cpu ID:" & str(7)), 144)
 
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         ElseIf word(0).StartsWith("CP100") Or word(0).StartsWith("CP101") Then
                             img = System.Drawing.Bitmap.FromFile(apppath & "CP100.png")
                             Dim graf As Graphics = Graphics.FromImage(img)
@@ -832,6 +848,7 @@ Partial Public Class AnaSayfa
                             graf.DrawString("Frame 2", New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 261)
                             graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 274)
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         ElseIf word(0).StartsWith("MotionControl") Then
                             img = System.Drawing.Bitmap.FromFile(apppath & "MotionControl.png")
                             Dim graf As Graphics = Graphics.FromImage(img)
@@ -971,6 +988,7 @@ Partial Public Class AnaSayfa
                             If str(12) And 12 Then graf.DrawString("Q " & str(6) + 39 & ".5", New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 235)
                             If str(12) And 48 Then graf.DrawString("Q " & str(6) + 39 & ".6", New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 248)
                             If str(12) And 192 Then graf.DrawString("Q " & str(6) + 39 & ".7", New Font("Arial", 8.5), New SolidBrush(Color.Black), 18, 261)
+                            graf.Dispose()
                         Else
                             ' Every kind prefix not matched above is drawn as a special module.
                             ' str(3) and str(4) are read as input and output byte counts.
@@ -994,7 +1012,7 @@ Partial Public Class AnaSayfa
                                 If str(3) > 6 Then graf.DrawString("IB " & str(5) + 6, New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 105)
                                 If str(3) > 7 Then graf.DrawString("IB " & str(5) + 7, New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 118)
                             Else
-                                graf.DrawString("QB" & str(6), New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 27)
+                                If str(4) > 0 Then graf.DrawString("QB " & str(6), New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 27)
                                 If str(4) > 1 Then graf.DrawString("QB " & str(6) + 1, New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 40)
                                 If str(4) > 2 Then graf.DrawString("QB " & str(6) + 2, New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 53)
                                 If str(4) > 3 Then graf.DrawString("QB " & str(6) + 3, New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 66)
@@ -1030,6 +1048,7 @@ Partial Public Class AnaSayfa
                             End If
                             graf.DrawString("Stop", New Font("Arial", 8.5), New SolidBrush(Color.Black), 62, 274)
                             graf.DrawString(Mid(strAd(1), 1, strAd(1).Length - 1), New Font("Arial", 8.5), New SolidBrush(Color.White), 33, 288)
+                            graf.Dispose()
                         End If
                     End If
                 Next
@@ -1037,7 +1056,12 @@ Partial Public Class AnaSayfa
 
         ' img holds the picture of the last branch that drew. If the name matched nothing, it
         ' still holds the slot picture loaded at the start.
+        If img IsNot slotImg Then slotImg.Dispose()
+resim_yaz:
+        Dim oldImg As Image = TryCast(HardwareDtGrid.Rows(hrd_r).Cells(hrd_c).Value, Image)
         HardwareDtGrid.Rows(hrd_r).Cells(hrd_c).Value = img
+        ' A new row's slot picture is shared by all its cells, so one another cell still shows is kept.
+        If oldImg IsNot Nothing AndAlso oldImg IsNot img AndAlso Not HardwareDtGrid.Rows(hrd_r).Cells.Cast(Of DataGridViewCell).Any(Function(h) h.Value Is oldImg) Then oldImg.Dispose()
     End Sub
 
 End Class
