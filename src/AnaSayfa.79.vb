@@ -129,6 +129,7 @@ Partial Public Class AnaSayfa
     End Sub
 
     Private Sub HardwareDtGrid_CellMouseUp(sender As Object, e As DataGridViewCellMouseEventArgs) Handles HardwareDtGrid.CellMouseUp
+        If e.RowIndex < 0 Or e.ColumnIndex < 0 Then Exit Sub
         hrd_r = e.RowIndex
         hrd_c = e.ColumnIndex
         If e.Button = MouseButtons.Right Then
@@ -253,8 +254,9 @@ Partial Public Class AnaSayfa
             End If
             DataGridView10.Rows(hrd_r).Cells(hrd_c).Value = AdresYap(data(i))
             make_picture()
-            ' Moves one column to the right only while another entry still follows.
+            ' Moves one column to the right only while another entry still follows and a column is left.
             If data.Length > i + 2 Then
+                If hrd_c >= DataGridView10.ColumnCount - 1 Then Exit Sub
                 hrd_c = hrd_c + 1
             End If
         Next
