@@ -243,7 +243,7 @@ Partial Public Class AnaSayfa
 
         Slot = "Slot.png"
 
-        Dim Pic As New Bitmap(124, 302)
+        Dim Pic As Bitmap
 
         Pic = System.Drawing.Image.FromFile(FilePath & Slot)
 
@@ -414,6 +414,8 @@ Partial Public Class AnaSayfa
             MsgBox("Excel not installed on this computer!")
 
         Else
+
+            key.Close()
 
             oldCI = System.Threading.Thread.CurrentThread.CurrentCulture
 
