@@ -231,6 +231,7 @@ Muhattap:
         ' carry the row and column where the next packet resumes.
         Dim io_index As Byte
         Dim var_index As Byte
+        Dim fld_index As Integer
 
         slv_index = 1
         rcv_data_len = 1
@@ -247,7 +248,8 @@ Muhattap:
                     Dim data_al() As String
                     data_al = Split(DataGridView5.Rows(i).Cells(j).Value, ";")
 
-                    For k As Integer = 1 To data_al.Length - 1
+                    For k As Integer = fld_index + 1 To data_al.Length - 1
+                        fld_index = 0
                         If Not data_al(k) = "" Then
 
                             ' Field 0, numeric fields and True/False fields are not addresses and
@@ -281,7 +283,11 @@ Muhattap:
                                 If slv_index >= 81 Or rcv_data_len >= 251 Then
                                     ReDim Preserve blok_dizi(blok_dizi.Length)
                                     blok_dizi(blok_dizi.Length - 1) = send_first
-                                    If j = 15 Then
+                                    If k < data_al.Length - 1 Then
+                                        io_index = i
+                                        var_index = j
+                                        fld_index = k
+                                    ElseIf j = 15 Then
                                         If i = 15 Then
                                             Return blok_dizi
                                         Else
