@@ -75,15 +75,16 @@ Partial Public Class AnaSayfa
             ' Получение объекта рисования страницы
             Dim gfx As Graphics.PDFGraphics = page.Graphics
             ' Создание шрифта для надписей
-            Dim pdfFont As New PDFFont(New System.Drawing.Font("Arial", 10, FontStyle.Regular), False)
+            Dim drawFont As New System.Drawing.Font("Arial", 10, FontStyle.Regular)
+            Dim pdfFont As New PDFFont(drawFont, False)
             gfx.DrawString(50, 50, last_obje.Tag.ToString, Graphics.PDFColor.Black, pdfFont, 10)
             gfx.DrawString(450, 50, CStr(Now), Graphics.PDFColor.Black, pdfFont, 10)
             ' Получение объекта изображения графика
             Dim memStream As New System.IO.MemoryStream
             last_obje.SaveAsImage(memStream, Dundas.Charting.WinControl.ChartImageFormat.Png)
             ' Генерация изображения
+            memStream.Position = 0
             Dim chartImg As System.Drawing.Image = System.Drawing.Image.FromStream(memStream)
-            memStream.Close()
             ' Определяет высоту и ширину
             Dim height As Integer = chartImg.Height
             Dim width As Integer = chartImg.Width
@@ -117,6 +118,9 @@ Partial Public Class AnaSayfa
             Finally
                 fs.Flush()
                 fs.Close()
+                chartImg.Dispose()
+                memStream.Close()
+                drawFont.Dispose()
             End Try
             ' Opens the saved PDF with whatever program the shell associates with the file.
             Process.Start(SaveFileDialog2.FileName)
@@ -281,9 +285,9 @@ Partial Public Class AnaSayfa
                             ' "RET NT" and "RET BL" cells use their own state. Other cells use the
                             ' state of the cell to their right.
                             If cellParts(0) = "RET NT" Or cellParts(0) = "RET BL" Then
-                                ' col_ < 15 keeps col_ + 1 within the 0 to 15 range used here.
-                                If col_ < 15 Then updown_status(aktif_kayıt(row_, col_))
+                                updown_status(aktif_kayıt(row_, col_))
                             Else
+                                ' col_ < 15 keeps col_ + 1 within the 0 to 15 range used here.
                                 If col_ < 15 Then updown_status(aktif_kayıt(row_, col_ + 1))
                             End If
                         Else
@@ -294,6 +298,7 @@ Partial Public Class AnaSayfa
                                 cellImage = DataGridView4.Rows(row_).Cells(col_).Value
                                 gr = System.Drawing.Graphics.FromImage(cellImage)
                                 If aktif_kayıt(row_, col_) > 0 Then gr.DrawLine(aktif_olumlu, 1, 0, 1, rowHeight) Else gr.DrawLine(aktif_pasif, 1, 0, 1, rowHeight)
+                                gr.Dispose()
                             End If
                         End If
                     End If
