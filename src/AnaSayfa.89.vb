@@ -98,6 +98,7 @@ Partial Public Class AnaSayfa
                             aktif_kayıt(row_ + 1, col_ + 1) = aktif_kayıt(row_, col_ + 1)
 
                             For i = row_ + 1 To 15
+                                If DataGridView5.Rows(i).Cells(col_).Value = "" Then GoTo kumanda_bitir
                                 Dim yukardaki As String() = Split(DataGridView5.Rows(i).Cells(col_).Value, ";")
 
                                 If yukardaki(21) = 2 Or yukardaki(21) = 3 Then
