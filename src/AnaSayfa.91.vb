@@ -386,17 +386,16 @@ Partial Public Class AnaSayfa
 
         Dim arr() As String = Split(tag, ".")
         If arr.Length = 1 Then
-            ' A byte tag is handed to ByteValYaz. The UInt16 narrows to Byte, so a value above 255
-            ' raises OverflowException.
+            ' A byte tag is handed to ByteValYaz with the word's low byte.
             If Mid(arr(0), 2, 1) = "B" Then
-                Dim ilk As Byte = value And &HFFFF
-                ByteValYaz(tag, value)
+                Dim ilk As Byte = value And &HFF
+                ByteValYaz(tag, ilk)
                 Exit Sub
             End If
         Else
             If Mid(arr(1), 1, 1) = "B" Then
-                Dim ilk As Byte = value And &HFFFF
-                ByteValYaz(tag, value)
+                Dim ilk As Byte = value And &HFF
+                ByteValYaz(tag, ilk)
                 Exit Sub
             End If
 
@@ -468,8 +467,8 @@ Partial Public Class AnaSayfa
             Dim deger As UInt32
             deger = val_arr_val(sira)
             dwords = BitConverter.GetBytes(deger)
-            dwords(0) = words(1)
-            dwords(1) = words(0)
+            dwords(1) = words(1)
+            dwords(0) = words(0)
             Me.val_arr_val(sira) = BitConverter.ToUInt32(dwords, 0)
         End If
 
@@ -478,8 +477,8 @@ Partial Public Class AnaSayfa
             Dim deger As UInt32
             deger = val_arr_val(sira)
             dwords = BitConverter.GetBytes(deger)
-            dwords(1) = words(1)
-            dwords(2) = words(0)
+            dwords(2) = words(1)
+            dwords(1) = words(0)
             Me.val_arr_val(sira) = BitConverter.ToUInt32(dwords, 0)
         End If
         sira = Array.IndexOf(val_arr_name, pr & "D" & son2 & sayi)
@@ -487,8 +486,8 @@ Partial Public Class AnaSayfa
             Dim deger As UInt32
             deger = val_arr_val(sira)
             dwords = BitConverter.GetBytes(deger)
-            dwords(2) = words(1)
-            dwords(3) = words(0)
+            dwords(3) = words(1)
+            dwords(2) = words(0)
             Me.val_arr_val(sira) = BitConverter.ToUInt32(dwords, 0)
         End If
         ' Byte sayi+1 is the highest byte of D sayi+1, so it receives the written word's low byte.
