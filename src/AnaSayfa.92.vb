@@ -34,8 +34,8 @@ Partial Public Class AnaSayfa
                 WordValYaz(tag, udint)
                 Exit Sub
             ElseIf Mid(sinif(0), 2, 1) = "B" Then
-                Dim udint As Byte = (value And &HFFFFL)
-                ByteValYaz(tag, CType(value, Byte))
+                Dim udint As Byte = (value And &HFFL)
+                ByteValYaz(tag, udint)
                 Exit Sub
             End If
         Else
@@ -45,8 +45,8 @@ Partial Public Class AnaSayfa
                 WordValYaz(tag, udint)
                 Exit Sub
             ElseIf Mid(sinif(1), 1, 1) = "B" Then
-                Dim udint As Byte = (value And &HFFFFL)
-                ByteValYaz(tag, CType(value, Byte))
+                Dim udint As Byte = (value And &HFFL)
+                ByteValYaz(tag, udint)
                 Exit Sub
             End If
         End If
@@ -575,7 +575,7 @@ hata:
                 G.DrawRectangle(Pens.LightGray, 59, 27, 1, 19)
                 G.DrawRectangle(Pens.LightGray, 89, 27, 1, 19)
                 G.DrawString("P", New Font("Arial", 18), New SolidBrush(Color.LightGray), 63, 23)
-                deger = 1
+                deger = 0
             Case 1
                 G.DrawLine(aktif_olumsuz1, 0, 37, 60, 37)
                 G.DrawLine(aktif_olumsuz1, 89, 37, 150, 37)
@@ -585,7 +585,7 @@ hata:
                 G.DrawRectangle(Pens.Black, 89, 27, 1, 19)
 
                 G.DrawString("P", New Font("Arial", 18), New SolidBrush(Color.Black), 63, 23)
-                ' The edge memory is cleared only when the incoming state is 1.
+                ' The edge memory is cleared here whenever the incoming state is 1.
                 If fb2value = True Then BitValYaz(tag_2, False)
                 deger = aktif
             Case 2
@@ -605,6 +605,7 @@ hata:
                     G.DrawRectangle(Pens.Black, 59, 27, 1, 19)
                     G.DrawRectangle(Pens.Black, 89, 27, 1, 19)
                     G.DrawString("P", New Font("Arial", 18), New SolidBrush(Color.Black), 63, 23)
+                    If fb1value = False Then BitValYaz(tag_2, False)
                     deger = 1
                 End If
 
