@@ -14,7 +14,9 @@ Partial Public Class AnaSayfa
         yukseklik = GetRowHeight(row_)
         Dim s_blok As New Bitmap(150, yukseklik)
         Dim gr As Graphics = Graphics.FromImage(s_blok)
-        gr.FillRectangle(New SolidBrush(renk_duvar), New Rectangle(0, 0, 150, yukseklik))
+        Dim f8 As New Font("Arial", 8), f10 As New Font("Arial", 10)
+        Dim b_duvar As New SolidBrush(renk_duvar), b_yazi As New SolidBrush(Renk_yazı)
+        gr.FillRectangle(b_duvar, New Rectangle(0, 0, 150, yukseklik))
         ' Only the first column carries the left power rail, drawn lime when the block is not in
         ' state 0.
         If col_ = 0 Then
@@ -33,9 +35,9 @@ Partial Public Class AnaSayfa
         ' this call. A new value only appears on the next redraw.
         Dim sr_bit_d As Boolean = BitValGetir(tag_3)
 
-        gr.DrawString("Set", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 38)
-        gr.DrawString("Reset", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 51)
-        gr.DrawString("Output", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 22)
+        gr.DrawString("Set", f8, Brushes.Gray, 0, 38)
+        gr.DrawString("Reset", f8, Brushes.Gray, 0, 51)
+        gr.DrawString("Output", f8, Brushes.Gray, 111, 22)
         Select Case aktif
 
             Case 0
@@ -43,38 +45,38 @@ Partial Public Class AnaSayfa
                 gr.DrawRectangle(aktif_pasif, 41, 6, 70, 60)
                 gr.DrawLine(aktif_pasif, 112, 37, 150, 37)
 
-                gr.DrawString("SR", New Font("Arial", 10), New SolidBrush(Color.LightGray), 43, 6)
-                gr.DrawString(set_bit_d, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 38)
-                gr.DrawString(reset_bit_d, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 51)
+                gr.DrawString("SR", f10, Brushes.LightGray, 43, 6)
+                gr.DrawString(set_bit_d, f8, b_yazi, 41, 38)
+                gr.DrawString(reset_bit_d, f8, b_yazi, 41, 51)
 
                 Label_en.Text = sr_bit_d
                 ' The label is only used to measure the text width, so the value ends at x=112.
                 ' For example, a width of 30 draws it from x=82.
                 uzunluk = 112 - Label_en.Width
-                gr.DrawString(sr_bit_d, New Font("Arial", 8), New SolidBrush(Renk_yazı), uzunluk, 22)
+                gr.DrawString(sr_bit_d, f8, b_yazi, uzunluk, 22)
 
             Case 1
                 gr.DrawLine(aktif_olumsuz2, 0, 37, 40, 37)
                 gr.DrawRectangle(aktif_olumsuz2, 41, 6, 70, 60)
                 gr.DrawLine(aktif_olumsuz2, 112, 37, 150, 37)
 
-                gr.DrawString("SR", New Font("Arial", 10), New SolidBrush(Color.Black), 43, 6)
+                gr.DrawString("SR", f10, Brushes.Black, 43, 6)
 
-                gr.DrawString(set_bit_d, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 38)
-                gr.DrawString(reset_bit_d, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 51)
+                gr.DrawString(set_bit_d, f8, b_yazi, 41, 38)
+                gr.DrawString(reset_bit_d, f8, b_yazi, 41, 51)
 
                 Label_en.Text = sr_bit_d
                 uzunluk = 112 - Label_en.Width
-                gr.DrawString(sr_bit_d, New Font("Arial", 8), New SolidBrush(Renk_yazı), uzunluk, 22)
+                gr.DrawString(sr_bit_d, f8, b_yazi, uzunluk, 22)
 
             Case 2
                 gr.DrawLine(aktif_olumlu, 0, 37, 40, 37)
                 gr.DrawRectangle(aktif_olumlu, 41, 6, 70, 60)
                 gr.DrawLine(aktif_olumlu, 112, 37, 150, 37)
 
-                gr.DrawString("SR", New Font("Arial", 10), New SolidBrush(Color.Lime), 43, 6)
-                gr.DrawString(set_bit_d, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 38)
-                gr.DrawString(reset_bit_d, New Font("Arial", 8), New SolidBrush(Renk_yazı), 41, 51)
+                gr.DrawString("SR", f10, Brushes.Lime, 43, 6)
+                gr.DrawString(set_bit_d, f8, b_yazi, 41, 38)
+                gr.DrawString(reset_bit_d, f8, b_yazi, 41, 51)
 
                 ' Reset is tested first, so with both inputs true the output is cleared, making
                 ' this the reset-dominant latch. With neither input true the output keeps its
@@ -87,8 +89,9 @@ Partial Public Class AnaSayfa
 
                 Label_en.Text = sr_bit_d
                 uzunluk = 112 - Label_en.Width
-                gr.DrawString(sr_bit_d, New Font("Arial", 8), New SolidBrush(Renk_yazı), uzunluk, 22)
+                gr.DrawString(sr_bit_d, f8, b_yazi, uzunluk, 22)
         End Select
+        gr.Dispose() : f8.Dispose() : f10.Dispose() : b_duvar.Dispose() : b_yazi.Dispose()
         ' The bit update above has already run, so the block at bl_blok_r, bl_blok_c still acts
         ' even though its image is not replaced.
         If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
@@ -165,6 +168,7 @@ Hata:
                 uzunluk = 112 - Label_en.Width
                 gr.DrawString(reset_bit_d, New Font("Arial", 8), New SolidBrush(Renk_yazı), uzunluk, 22)
         End Select
+        gr.Dispose()
 
         If bl_blok_r = row_ And bl_blok_c = col_ Then Exit Sub
         DataGridView4.Rows(row_).Cells(col_).Value = s_blok
