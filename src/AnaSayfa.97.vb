@@ -1,6 +1,8 @@
 Partial Public Class AnaSayfa
     Inherits System.Windows.Forms.Form
 
+    Private Shared ReadOnly compareFont As New Font("Arial", 14)
+
     ''' <summary>
     ''' Draws one signed-integer compare cell into a fresh 150-pixel-wide bitmap and returns its
     ''' state: 0 disabled, 1 off or false, 2 true. With no As clause, the result is a boxed Integer
@@ -20,7 +22,9 @@ Partial Public Class AnaSayfa
             DataGridView4.Rows(row_).Cells(col_).Value = bmp
         End If
         grp = Graphics.FromImage(bmp)
-        grp.FillRectangle(New SolidBrush(renk_duvar), New Rectangle(0, 0, 150, height))
+        Dim zemin As New SolidBrush(renk_duvar)
+        grp.FillRectangle(zemin, New Rectangle(0, 0, 150, height))
+        zemin.Dispose()
         ' Only column 0 gets the two-pixel left rail: lime when the rung is powered (aktif > 0),
         ' light gray otherwise.
         If col_ = 0 Then
@@ -47,12 +51,13 @@ Partial Public Class AnaSayfa
                 grp.DrawRectangle(Pens.LightGray, 98, 27, 1, 19)
                 ' Text rows: tag_1 symbol at y=1, its value at 13, tag_2 value at 47 (2*23+1),
                 ' tag_2 symbol at 59 (2*29+1).
-                grp.DrawString(Instruction, New Font("Arial", 14), New SolidBrush(Color.LightGray), 51, 26)
+                grp.DrawString(Instruction, compareFont, Brushes.LightGray, 51, 26)
                 CenterText(symbol_getir(tag_1), grp, Color.Green, 1)
                 CenterText(tag1_, grp, Renk_yazı, 13)
                 CenterText(symbol_getir(tag_2), grp, Color.Green, 2 * 29 + 1)
                 CenterText(tag2_, grp, Renk_yazı, 2 * 23 + 1)
 
+                grp.Dispose()
                 Return 0
             Case 1
                 grp.DrawLine(aktif_olumsuz1, 0, 37, 50, 37)
@@ -62,11 +67,12 @@ Partial Public Class AnaSayfa
                 grp.DrawLine(aktif_olumsuz2, 98, 37, 150, 37)
                 grp.DrawRectangle(Pens.Black, 49, 27, 1, 19)
                 grp.DrawRectangle(Pens.Black, 98, 27, 1, 19)
-                grp.DrawString(Instruction, New Font("Arial", 14), New SolidBrush(Color.Black), 51, 26)
+                grp.DrawString(Instruction, compareFont, Brushes.Black, 51, 26)
                 CenterText(symbol_getir(tag_1), grp, Color.Green, 1)
                 CenterText(tag1_, grp, Renk_yazı, 13)
                 CenterText(symbol_getir(tag_2), grp, Color.Green, 2 * 29 + 1)
                 CenterText(tag2_, grp, Renk_yazı, 2 * 23 + 1)
+                grp.Dispose()
                 Return 1
             Case 2
                 grp.DrawLine(aktif_olumlu, 0, 37, 50, 37)
@@ -92,28 +98,31 @@ Partial Public Class AnaSayfa
                     grp.DrawLine(aktif_olumlu, 98, 37, 150, 37)
                     grp.DrawRectangle(Pens.Lime, 49, 27, 1, 19)
                     grp.DrawRectangle(Pens.Lime, 98, 27, 1, 19)
-                    grp.DrawString(Instruction, New Font("Arial", 14), New SolidBrush(Color.Lime), 51, 26)
+                    grp.DrawString(Instruction, compareFont, Brushes.Lime, 51, 26)
                     CenterText(symbol_getir(tag_1), grp, Color.Green, 1)
                     CenterText(tag1_, grp, Renk_yazı, 13)
                     CenterText(symbol_getir(tag_2), grp, Color.Green, 2 * 29 + 1)
                     CenterText(tag2_, grp, Renk_yazı, 2 * 23 + 1)
+                    grp.Dispose()
                     Return 2
                 Else 'false ise
                     grp.DrawLine(aktif_olumsuz1, 98, 37, 150, 37)
                     grp.DrawLine(aktif_olumsuz2, 98, 37, 150, 37)
                     grp.DrawRectangle(Pens.Black, 49, 27, 1, 19)
                     grp.DrawRectangle(Pens.Black, 98, 27, 1, 19)
-                    grp.DrawString(Instruction, New Font("Arial", 14), New SolidBrush(Color.Black), 51, 26)
+                    grp.DrawString(Instruction, compareFont, Brushes.Black, 51, 26)
                     CenterText(symbol_getir(tag_1), grp, Color.Green, 1)
                     CenterText(tag1_, grp, Renk_yazı, 13)
                     CenterText(symbol_getir(tag_2), grp, Color.Green, 2 * 29 + 1)
                     CenterText(tag2_, grp, Renk_yazı, 2 * 23 + 1)
+                    grp.Dispose()
                     Return 1
                 End If
         End Select
 ' Reached on any error and on an aktif value other than 0, 1 or 2; the latter leaves only the
 ' background and rail drawn.
 L0:
+        If grp IsNot Nothing Then grp.Dispose()
         Return 1
     End Function
 
@@ -131,7 +140,9 @@ L0:
             DataGridView4.Rows(row_).Cells(col_).Value = bmp
         End If
         grp = Graphics.FromImage(bmp)
-        grp.FillRectangle(New SolidBrush(renk_duvar), New Rectangle(0, 0, 150, height))
+        Dim zemin As New SolidBrush(renk_duvar)
+        grp.FillRectangle(zemin, New Rectangle(0, 0, 150, height))
+        zemin.Dispose()
         If col_ = 0 Then
             If aktif > 0 Then
                 grp.DrawLine(Pens.Lime, 0, 0, 0, height - 1)
@@ -154,11 +165,12 @@ L0:
                 grp.DrawRectangle(Pens.LightGray, 49, 27, 1, 19)
                 grp.DrawRectangle(Pens.LightGray, 98, 27, 1, 19)
                 ' The instruction text starts at x=55 here, against 51 for the integer cell.
-                grp.DrawString(Instruction, New Font("Arial", 14), New SolidBrush(Color.LightGray), 55, 26)
+                grp.DrawString(Instruction, compareFont, Brushes.LightGray, 55, 26)
                 CenterText(symbol_getir(tag_1), grp, Color.Green, 1)
                 CenterText(tag1_, grp, Renk_yazı, 13)
                 CenterText(symbol_getir(tag_2), grp, Color.Green, 2 * 29 + 1)
                 CenterText(tag2_, grp, Renk_yazı, 2 * 23 + 1)
+                grp.Dispose()
                 Return 0
             Case 1
                 grp.DrawLine(aktif_olumsuz1, 0, 37, 50, 37)
@@ -167,11 +179,12 @@ L0:
                 grp.DrawLine(aktif_olumsuz2, 98, 37, 150, 37)
                 grp.DrawRectangle(Pens.Black, 49, 27, 1, 19)
                 grp.DrawRectangle(Pens.Black, 98, 27, 1, 19)
-                grp.DrawString(Instruction, New Font("Arial", 14), New SolidBrush(Color.Black), 55, 26)
+                grp.DrawString(Instruction, compareFont, Brushes.Black, 55, 26)
                 CenterText(symbol_getir(tag_1), grp, Color.Green, 1)
                 CenterText(tag1_, grp, Renk_yazı, 13)
                 CenterText(symbol_getir(tag_2), grp, Color.Green, 2 * 29 + 1)
                 CenterText(tag2_, grp, Renk_yazı, 2 * 23 + 1)
+                grp.Dispose()
                 Return 1
             Case 2
                 grp.DrawLine(aktif_olumlu, 0, 37, 50, 37)
@@ -196,26 +209,29 @@ L0:
                     grp.DrawLine(aktif_olumlu, 98, 37, 150, 37)
                     grp.DrawRectangle(Pens.Lime, 49, 27, 1, 19)
                     grp.DrawRectangle(Pens.Lime, 98, 27, 1, 19)
-                    grp.DrawString(Instruction, New Font("Arial", 14), New SolidBrush(Color.Lime), 55, 26)
+                    grp.DrawString(Instruction, compareFont, Brushes.Lime, 55, 26)
                     CenterText(symbol_getir(tag_1), grp, Color.Green, 1)
                     CenterText(tag1_, grp, Renk_yazı, 13)
                     CenterText(symbol_getir(tag_2), grp, Color.Green, 2 * 29 + 1)
                     CenterText(tag2_, grp, Renk_yazı, 2 * 23 + 1)
+                    grp.Dispose()
                     Return 2
                 Else 'false ise
                     grp.DrawLine(aktif_olumsuz1, 98, 37, 150, 37)
                     grp.DrawLine(aktif_olumsuz2, 98, 37, 150, 37)
                     grp.DrawRectangle(Pens.Black, 49, 27, 1, 19)
                     grp.DrawRectangle(Pens.Black, 98, 27, 1, 19)
-                    grp.DrawString(Instruction, New Font("Arial", 14), New SolidBrush(Color.Black), 55, 26)
+                    grp.DrawString(Instruction, compareFont, Brushes.Black, 55, 26)
                     CenterText(symbol_getir(tag_1), grp, Color.Green, 1)
                     CenterText(tag1_, grp, Renk_yazı, 13)
                     CenterText(symbol_getir(tag_2), grp, Color.Green, 2 * 29 + 1)
                     CenterText(tag2_, grp, Renk_yazı, 2 * 23 + 1)
+                    grp.Dispose()
                     Return 1
                 End If
         End Select
 L0:
+        If grp IsNot Nothing Then grp.Dispose()
         Return 1
     End Function
 End Class
