@@ -211,7 +211,7 @@ Partial Public Class AnaSayfa
                             End Select
                         End If
                     Case "UI_BCD"
-                        If string2 <> string1 + 1 Then
+                        If string2 <> string1 Then
                             If tag_2.StartsWith("D") Then
                                 sayi1 = Split(tag_2, ".")
                                 sayi = Mid(sayi1(1), 1, 1)
@@ -257,10 +257,12 @@ Partial Public Class AnaSayfa
         ' The block's own cell never gets the new bitmap, but any conversion write above has
         ' already happened.
         If bl_blok_r = row_ And bl_blok_c = col_ Then
+            g.Dispose()
             Exit Sub
         End If
         DataGridView4.Rows(row_).Cells(col_).Value = bm
 Son:
+        If g IsNot Nothing Then g.Dispose()
 
     End Sub
 
