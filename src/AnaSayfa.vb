@@ -272,12 +272,12 @@ Partial Public Class AnaSayfa
     Friend WithEvents SaveAsFulmaticSoft As System.Windows.Forms.ToolStripButton
 
     '' version 3.3.2 01.06.2020
-    Public Declare Function GetDesktopWindow Lib "user32" () As Long
+    Public Declare Function GetDesktopWindow Lib "user32" () As IntPtr
     ''' <summary>
     ''' LockWindowUpdate stops painting of one window. Only one window in the system can be locked
     ''' at a time, so a second lock fails until the first is released by calling it again with zero.
     ''' </summary>
-    Public Declare Function LockWindowUpdate Lib "user32" (ByVal hwndLock As Long) As Long
+    Public Declare Function LockWindowUpdate Lib "user32" (ByVal hwndLock As IntPtr) As Integer
 
     Friend SoftLicKey As String
     Friend SoftLicInfo As String
