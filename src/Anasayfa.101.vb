@@ -96,7 +96,7 @@ Partial Public Class AnaSayfa
                 End If
                 ' The tag is written only when the clamped value differs from the current output,
                 ' so a steady state causes no writes.
-                If in_ <> out_ Then
+                If (in_ And If(Tip_bul(tag_4) = "B", &HFFUI, If(Tip_bul(tag_4) = "W", &HFFFFUI, &HFFFFFFFFUI))) <> out_ Then
                     Select Case Tip_bul(tag_4)
                         Case "B"
                             ' A byte tag keeps only the low byte. For example, 300 (0x12C) is
