@@ -111,11 +111,11 @@ Partial Public Class AnaSayfa
         dra.DrawString(reisim, New Font("Arial", 8), New SolidBrush(Renk_yazı), xx, 77)
         dra.DrawString("R.Cnt", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 77)
 
-        If IsNumeric(tag_2) Then
+        If IsNumeric(tag_2) AndAlso CDbl(tag_2) >= 0 AndAlso CDbl(tag_2) <= UInt32.MaxValue Then
             ' The number is read as a 32-bit address, highest byte first. On little-endian
             ' Windows, BitConverter returns the lowest byte first, so zz(3) leads. For example,
-            ' 3232235777 becomes 192.168.1.1. A negative value, or one above 4294967295, throws
-            ' OverflowException here.
+            ' 3232235777 becomes 192.168.1.1. A negative value, or one above 4294967295, is
+            ' left as typed.
             Dim k As UInt32 = tag_2
             Dim zz As Byte() = BitConverter.GetBytes(k)
             ' The dotted text is written back into tag_2. The field stays converted after this
@@ -156,6 +156,7 @@ Partial Public Class AnaSayfa
             dra.DrawLine(reload_pen, 149, 38, 149, heitg - 1)
         End If
 
+        dra.Dispose()
         DtCell.Value = img
     End Sub
     ''' <summary>
@@ -262,7 +263,7 @@ Partial Public Class AnaSayfa
         dra.DrawString("R.Cnt", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 77)
 
         ' Same byte order as in URCV; the dotted text is written back into tag_6.
-        If IsNumeric(tag_6) Then
+        If IsNumeric(tag_6) AndAlso CDbl(tag_6) >= 0 AndAlso CDbl(tag_6) <= UInt32.MaxValue Then
             Dim k As UInt32 = tag_6
             Dim zz As Byte() = BitConverter.GetBytes(k)
             tag_6 = zz(3) & "."
@@ -305,6 +306,7 @@ Partial Public Class AnaSayfa
             dra.DrawLine(reload_pen, 149, 38, 149, heitg - 1)
         End If
 
+        dra.Dispose()
         DtCell.Value = img
     End Sub
 End Class
