@@ -203,10 +203,10 @@ Partial Public Class AnaSayfa
                         aaa = aaa Xor bbb
                     ElseIf Instruction.StartsWith("SHR") Then
                         Dim b_say As UInteger = in2
-                        If b_say > 15 Then b_say = 15
+                        If b_say > 31 Then b_say = 31
                         aaa = aaa >> b_say
                     ElseIf Instruction.StartsWith("SHL") Then
-                        If in2 > 15 Then in2 = 15
+                        If in2 > 31 Then in2 = 31
                         aaa = aaa << in2
                     ElseIf Instruction.StartsWith("ROR") Then
                         bytesd = BitConverter.GetBytes(aaa)
@@ -235,6 +235,7 @@ Partial Public Class AnaSayfa
                 str_x = 112 - Label_en.Width
                 g.DrawString(out, New Font("Arial", 8), New SolidBrush(Renk_yazı), str_x, 22)
         End Select
+        g.Dispose()
 
         ' The cell at bl_blok_r, bl_blok_c keeps its current image. The drawing and any tag write
         ' above still happen.
@@ -242,6 +243,7 @@ Partial Public Class AnaSayfa
         DataGridView4.Rows(row_).Cells(col_).Value = bm
         Exit Sub
 hata:
+        If g IsNot Nothing Then g.Dispose()
 
     End Sub
 
@@ -291,6 +293,7 @@ hata:
                 CenterText(f, g, Renk_yazı, 13)
                 CenterText(symbol_getir(tag_2), g, Color.Green, 59)
                 CenterText(s, g, Renk_yazı, 47)
+                g.Dispose()
                 Return 0
             Case 1
                 g.DrawLine(aktif_olumsuz1, 0, 37, 50, 37)
@@ -305,6 +308,7 @@ hata:
                 CenterText(f, g, Renk_yazı, 13)
                 CenterText(symbol_getir(tag_2), g, Color.Green, 59)
                 CenterText(s, g, Renk_yazı, 47)
+                g.Dispose()
                 Return 1
             Case 2
                 Dim a As Boolean
@@ -336,6 +340,7 @@ hata:
                     CenterText(f, g, Renk_yazı, 13)
                     CenterText(symbol_getir(tag_2), g, Color.Green, 59)
                     CenterText(s, g, Renk_yazı, 47)
+                    g.Dispose()
                     Return 2
                 Else
                     g.DrawLine(aktif_olumsuz1, 98, 37, 150, 37)
@@ -347,10 +352,12 @@ hata:
                     CenterText(f, g, Renk_yazı, 13)
                     CenterText(symbol_getir(tag_2), g, Color.Green, 59)
                     CenterText(s, g, Renk_yazı, 47)
+                    g.Dispose()
                     Return 1
                 End If
         End Select
 hata:
+        If g IsNot Nothing Then g.Dispose()
         Return 1
     End Function
 
