@@ -82,8 +82,8 @@ Public Class BlockName
 
             s1B = NumericUpDown1.Value
 
-            ' Starts at 1, so the first DB child is never compared.
-            For k = 1 To AnaSayfa.TreeView1.Nodes(0).Nodes(6).Nodes.Count - 1
+            ' Starts at 0, so every DB child is compared.
+            For k = 0 To AnaSayfa.TreeView1.Nodes(0).Nodes(6).Nodes.Count - 1
                 ik = AnaSayfa.TreeView1.Nodes(0).Nodes(6).Nodes(k).Text
 
                 For ib = 1 To ik.Length
