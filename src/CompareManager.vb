@@ -354,7 +354,6 @@ HATALI:
         End If
         ReDim by(3)
         If Connect_Step = 0 Then
-            Connect_Step = 1
             If Oku_B.Length < 22 Then
                 Seri_Hata(False)
                 Exit Sub
@@ -386,6 +385,7 @@ password_hatali:
                     Exit Sub
                 End If
 normal_akis:
+                Connect_Step = 1
                 SorguYap()
                 HataSayac = 0
                 progresval += 1
@@ -434,6 +434,7 @@ normal_akis:
             Yaz_Okey = 0
             Dim by(3) As Byte
             If Tcpilk = False Then
+                Close_Tcp()
                 client = New System.Net.Sockets.TcpClient
                 Dim result As System.IAsyncResult = client.BeginConnect(AnaSayfa.IpAdr, CInt(AnaSayfa.TcpPort), Nothing, Nothing)
                 Dim success As Boolean = result.AsyncWaitHandle.WaitOne(AnaSayfa.TimeOut, True)
@@ -461,7 +462,7 @@ normal_akis:
             If bkleme < 5 Then bkleme = 5
             If bkleme > 50 Then bkleme = 50
             Do
-                numberOfBytesRead += stream.Read(myReadBuffer, 0, myReadBuffer.Length)
+                numberOfBytesRead += stream.Read(myReadBuffer, numberOfBytesRead, myReadBuffer.Length - numberOfBytesRead)
                 Threading.Thread.Sleep(bkleme)
             Loop While stream.DataAvailable
 
@@ -469,7 +470,6 @@ normal_akis:
             If myReadBuffer(6) <> Oku_B(6) Then GoTo hatali
             If myReadBuffer(7) <> Oku_B(7) Then GoTo hatali
             If Connect_Step = 0 Then
-                Connect_Step = 1
                 If numberOfBytesRead < 26 Then GoTo hatali
                 If myReadBuffer(13) = 2 Then
                     Try
@@ -493,6 +493,7 @@ password_hatali:
                     End Try
                 End If
 normal_akis:
+                Connect_Step = 1
                 Yaz_Okey = 1
                 HataSayac = 0
                 progresval += 1
@@ -584,6 +585,7 @@ hatali:
         Hardware_upload_data = ""
         If CheckBox1.Checked = True Then satir_sayi = DataGridView1.RowCount - 1 Else satir_sayi = DataGridView2.RowCount - 1
         ReDim compare_row_no(satir_sayi)
+        ReDim upload_blok_no(satir_sayi)
         ReDim AnaSayfa.Up_Blok_Epr_Data(770, 65535)
         If satir_sayi > -1 Then
             ReDim upload_blok_no(satir_sayi)
@@ -793,6 +795,7 @@ Bitti_2_B:
             Yaz_Okey = 0
             Dim by(3) As Byte
             If Tcpilk = False Then
+                Close_Tcp()
                 client = New System.Net.Sockets.TcpClient
                 Dim result As System.IAsyncResult = client.BeginConnect(AnaSayfa.IpAdr, CInt(AnaSayfa.TcpPort), Nothing, Nothing)
                 Dim success As Boolean = result.AsyncWaitHandle.WaitOne(AnaSayfa.TimeOut, True)
@@ -820,7 +823,7 @@ Bitti_2_B:
             If bkleme < 5 Then bkleme = 5
             If bkleme > 50 Then bkleme = 50
             Do
-                numberOfBytesRead += stream.Read(myReadBuffer, 0, myReadBuffer.Length)
+                numberOfBytesRead += stream.Read(myReadBuffer, numberOfBytesRead, myReadBuffer.Length - numberOfBytesRead)
                 Threading.Thread.Sleep(bkleme)
             Loop While stream.DataAvailable
 
