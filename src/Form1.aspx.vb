@@ -29,6 +29,8 @@ Partial Public Class AnaSayfa
         Dim min_out As String
         Dim max_out As String
         Dim auto_manuel As String
+        Dim font_8 As Font
+        Dim gri_firca As SolidBrush
 
         ' row_ and col_ must already point at the target cell, because they set the tile height,
         ' the left bar and which cell gets the image.
@@ -64,22 +66,26 @@ Partial Public Class AnaSayfa
         min_out = Float_val_getir(tag_10)
         max_out = Float_val_getir(tag_11)
 
-        gr.DrawString("Pid.No", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 6)
+        font_8 = New Font("Arial", 8)
+        gri_firca = New SolidBrush(Color.Gray)
+        gr.DrawString("Pid.No", font_8, gri_firca, 111, 6)
         ' Caption row n sits at y = 13*n + 12. For example, Set (n=2) is at 38 and Q.Max (n=10) is
         ' at 142, so a row shorter than 142 px never shows Q.Max.
-        gr.DrawString("Set", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 13 * 2 + 12)
-        gr.DrawString("P.V.", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 13 * 3 + 12)
-        gr.DrawString("P", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 13 * 4 + 12)
+        gr.DrawString("Set", font_8, gri_firca, 0, 13 * 2 + 12)
+        gr.DrawString("P.V.", font_8, gri_firca, 0, 13 * 3 + 12)
+        gr.DrawString("P", font_8, gri_firca, 0, 13 * 4 + 12)
 
-        gr.DrawString("I", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 13 * 5 + 12)
+        gr.DrawString("I", font_8, gri_firca, 0, 13 * 5 + 12)
 
-        gr.DrawString("D", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 13 * 6 + 12)
-        gr.DrawString("Period", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 13 * 7 + 12)
-        gr.DrawString("A/M", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 13 * 8 + 12)
+        gr.DrawString("D", font_8, gri_firca, 0, 13 * 6 + 12)
+        gr.DrawString("Period", font_8, gri_firca, 0, 13 * 7 + 12)
+        gr.DrawString("A/M", font_8, gri_firca, 0, 13 * 8 + 12)
 
-        gr.DrawString("Q.Min", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 13 * 9 + 12)
-        gr.DrawString("Q.Max", New Font("Arial", 8), New SolidBrush(Color.Gray), 0, 13 * 10 + 12)
-        gr.DrawString("Output", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 13 * 1 + 9)
+        gr.DrawString("Q.Min", font_8, gri_firca, 0, 13 * 9 + 12)
+        gr.DrawString("Q.Max", font_8, gri_firca, 0, 13 * 10 + 12)
+        gr.DrawString("Output", font_8, gri_firca, 111, 13 * 1 + 9)
+        gri_firca.Dispose()
+        font_8.Dispose()
 
 
         ' Only the values 0, 1 and 2 draw the frame, title and values. Any other aktif leaves just
@@ -171,10 +177,12 @@ Partial Public Class AnaSayfa
                 gr.DrawString(output, New Font("Arial", 8), New SolidBrush(Renk_yazı), label_x, 13 * 1 + 9)
 
         End Select
+        gr.Dispose()
 
         ' When this cell matches bl_blok_r and bl_blok_c, the tile is drawn but never stored, so
         ' that cell keeps its current picture.
         If bl_blok_r = row_ And bl_blok_c = col_ Then
+            bm.Dispose()
             Exit Sub
         End If
 
@@ -182,6 +190,7 @@ Partial Public Class AnaSayfa
 
         Exit Sub
 hata:
+        If gr IsNot Nothing Then gr.Dispose()
     End Sub
 
 End Class
