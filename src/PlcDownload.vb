@@ -736,6 +736,7 @@ blok_gonder:
             Dim son_db As Byte
             Yaz_Okey = 0
             If Not Tcpilk Then
+                client.Close()
                 client = New Net.Sockets.TcpClient
                 Dim asyncResult As IAsyncResult = client.BeginConnect(AnaSayfa.IpAdr, AnaSayfa.TcpPort, Nothing, Nothing)
                 Dim success As Boolean = asyncResult.AsyncWaitHandle.WaitOne(AnaSayfa.TimeOut, True)
@@ -782,9 +783,9 @@ blok_gonder:
             If okuma_periyot_mlisn < 5 Then okuma_periyot_mlisn = 5
             If okuma_periyot_mlisn > 50 Then okuma_periyot_mlisn = 50
             Do
-                bytes += stream.Read(Data, 0, Data.Length)
+                bytes += stream.Read(Data, bytes, Data.Length - bytes)
                 Thread.Sleep(okuma_periyot_mlisn)
-            Loop While stream.DataAvailable
+            Loop While stream.DataAvailable AndAlso bytes < Data.Length
             If last_epr_adr = 0 Then
                 If Not Data(0) = TransactionIdentifier Then GoTo Tcp_hata
                 If Not Data(6) = btr_array(6) Then GoTo Tcp_hata
@@ -1076,6 +1077,7 @@ mr_adj:
                             End If
                         End If
                     Next
+                    If compress = 7 Then compress = 9 : GoTo yaz_bitti
                     compress = 9
 donme:
                     If compress = 7 Then last_db_no = son_db : compress = 8 : Exit Sub
@@ -1173,15 +1175,16 @@ Tcp_hata:
 
                 If compress = 10 Then '=10 progresbar yeni atyıyor adres comprece blok adreslerini lıstbox1 deki yapıyor
 
-                    ReDim yükle_blok(Download_Manager.DataGridView1.RowCount - 1)
+                    Dim yeni_blok(Download_Manager.DataGridView1.RowCount - 1) As String
                     For dn_i = 0 To Download_Manager.DataGridView1.RowCount - 1
                         Dim degerler() As String = Split(Download_Manager.DataGridView1.Rows.Item(dn_i).Cells(0).Value, " ")
 
                         If degerler.Length > 1 Then
-                            yükle_blok(dn_i) = degerler(0) & " " & degerler(1)
-                        Else : yükle_blok(dn_i) = degerler(0)
+                            yeni_blok(dn_i) = degerler(0) & " " & degerler(1)
+                        Else : yeni_blok(dn_i) = degerler(0)
                         End If
                     Next
+                    yükle_blok = yeni_blok
                     ProgressBar1.Maximum = Download_Manager.DataGridView1.RowCount + 24
                 Else
                     ProgressBar1.Maximum = Download_Manager.DataGridView1.RowCount + 24 + AnaSayfa.TreeView1.Nodes(0).Nodes(6).Nodes.Count * 2
@@ -1591,6 +1594,7 @@ mr_adj:
                                 SendTcpString &= Chr(245)  'max olan 244 byte data yazdırılıyor
                                 seri_beklenen_byt = 253
                                 db_map(1, i) -= 245
+                                db_map(0, i) += 245
                             Else
                                 dizi = BitConverter.GetBytes(db_map(1, i))
                                 SendTcpString &= Chr(dizi(0))
@@ -1606,6 +1610,7 @@ mr_adj:
                     End If
                 End If
             Next
+            If compress = 7 Then compress = 9 : GoTo yaz_bitti
             compress = 9
 donme:
             If compress = 7 Then last_db_no = son_db : compress = 8 : Exit Sub
