@@ -56,12 +56,12 @@ Partial Public Class PlcHardDialog
             ComboBox16.Enabled = False
             ComboBox18.Enabled = False
             ComboBox10.Enabled = False
-            If PiCombo15.Tag <> "Spi" Then
+            If PiCombo15.Tag = "Rs485" Then
                 PiCombo15.Tag = Nothing
                 PiCombo15.Enabled = True
                 PiCombo15.SelectedIndex = 0
             End If
-            If PiCombo16.Tag <> "Spi" Then
+            If PiCombo16.Tag = "Rs485" Then
                 PiCombo16.Tag = Nothing
                 PiCombo16.Enabled = True
                 PiCombo16.SelectedIndex = 0
@@ -494,7 +494,7 @@ Partial Public Class PlcHardDialog
             PiCombo9.Tag = "Spi"
             PiCombo9.SelectedItem = AnaSayfa.PiComboText(8)
 
-            GPIOComboEnb(ComboBox19.SelectedItem, True, "Spi")
+            GPIOComboEnb(ComboBox19.SelectedItem, False, "Spi")
             ' The release-then-claim pass leaves the fixed SPI pins alone and moves only the pin
             ' chosen in ComboBox19.
             If GPIOComboEnb(ComboBox19.SelectedItem, True, "Spi") = False Then
@@ -502,17 +502,17 @@ Partial Public Class PlcHardDialog
             End If
         Else
             ComboBox19.Enabled = False
-            If PiCombo7.Tag <> "Rs485" Then
+            If PiCombo7.Tag = "Spi" Then
                 PiCombo7.Tag = Nothing
                 PiCombo7.Enabled = True
                 PiCombo7.SelectedIndex = 0
             End If
-            If PiCombo8.Tag <> "Rs485" Then
+            If PiCombo8.Tag = "Spi" Then
                 PiCombo8.Tag = Nothing
                 PiCombo8.Enabled = True
                 PiCombo8.SelectedIndex = 0
             End If
-            If PiCombo9.Tag <> "Rs485" Then
+            If PiCombo9.Tag = "Spi" Then
                 PiCombo9.Tag = Nothing
                 PiCombo9.Enabled = True
                 PiCombo9.SelectedIndex = 0
