@@ -607,7 +607,7 @@ Partial Public Class PlcHardDialog
                     databuffer(infoloc + 5) = crcbytes(1)
                     databuffer(infoloc + 6) = crcbytes(2)
                     databuffer(infoloc + 7) = crcbytes(3)
-                    Dim fs As System.IO.FileStream = New System.IO.FileStream(dosyalar(i), System.IO.FileMode.Open)
+                    Dim fs As System.IO.FileStream = New System.IO.FileStream(dosyalar(i), System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                     Dim r As System.IO.BinaryReader = New System.IO.BinaryReader(fs)
                     ' The upper bound is length - 1, so the array holds every byte of the file.
                     Dim page(r.BaseStream.Length - 1) As Byte
