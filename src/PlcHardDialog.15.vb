@@ -16,7 +16,7 @@ Partial Public Class PlcHardDialog
         Dim pas As String = e.Argument(4)
         Dim versiyon As Integer = e.Argument(5)
         Dim sonuclar As New ArrayList, sonuc As Integer = 0
-        Dim tcpClient As TcpClient
+        Dim tcpClient As TcpClient = Nothing
         Try
             tcpClient = New TcpClient()
             Dim result As IAsyncResult = tcpClient.BeginConnect(ip, port, Nothing, Nothing)
@@ -39,7 +39,7 @@ cont_baglanti:
             ReDim Buffer(tcpClient.ReceiveBufferSize - 1)
             Dim bayt As Integer = 0
             Do
-                bayt = stream.Read(Buffer, 0, Buffer.Length)
+                bayt += stream.Read(Buffer, bayt, Buffer.Length - bayt)
                 System.Threading.Thread.Sleep(1)
             Loop While stream.DataAvailable()
 
@@ -136,14 +136,14 @@ baslangic:
                 offset += 244
             Else
                 Dim kalan As Integer = alan.Length - sayac
-                writebuffer(12) = kalan
                 For i = 0 To 2
                     If kalan Mod 4 <> 0 Then
                         ReDim Preserve alan(alan.Length)
                         alan(alan.Length - 1) = &HFF
-                        Exit For
+                        kalan += 1
                     End If
                 Next
+                writebuffer(12) = kalan
                 ReDim Preserve writebuffer(12 + kalan)
 
                 For i = 0 To kalan - 1
@@ -156,7 +156,7 @@ gonder:
             stream.Write(writebuffer, 0, writebuffer.Length)
             bayt = 0
             Do
-                bayt = stream.Read(Buffer, 0, Buffer.Length)
+                bayt += stream.Read(Buffer, bayt, Buffer.Length - bayt)
                 System.Threading.Thread.Sleep(1)
             Loop While stream.DataAvailable()
             If Buffer(0) <> tID Then GoTo cik2
@@ -182,8 +182,9 @@ gonder:
 boru:
             reqData = System.Text.Encoding.Default.GetBytes(ara)
             stream.Write(reqData, 0, reqData.Length)
+            bayt = 0
             Do
-                bayt = stream.Read(Buffer, 0, Buffer.Length)
+                bayt += stream.Read(Buffer, bayt, Buffer.Length - bayt)
                 System.Threading.Thread.Sleep(1)
             Loop While stream.DataAvailable()
             If Buffer(0) <> tID Then GoTo cik2
@@ -197,6 +198,7 @@ boru2:
 cik2:
             sonuc += 1
             If sonuc >= 10 Then
+                tcpClient.Close()
                 sonuclar.Add(False)
                 e.Result = sonuclar
                 Exit Sub
@@ -213,6 +215,7 @@ cik2:
             Sor(hata.Message)
         End Try
 cik:
+        If tcpClient IsNot Nothing Then tcpClient.Close()
         sonuclar.Add(False)
         e.Result = sonuclar
     End Sub
