@@ -14,8 +14,8 @@ Partial Public Class PlcHardDialog
 
         Dim returnvalues As New ArrayList
 
+        Dim tcpclnt As New TcpClient
         Try
-            Dim tcpclnt As New TcpClient
             Dim result = tcpclnt.BeginConnect(IpAdr_tmp, tcp_port_tmp, Nothing, Nothing)
             Dim success As Boolean = result.AsyncWaitHandle.WaitOne(time_out_tmp, True)
 
@@ -45,7 +45,7 @@ login_relogin:
             Dim ilk As Integer = 0
 
             Do
-                ilk = stream.Read(receiveBytes, 0, receiveBytes.Length)
+                ilk += stream.Read(receiveBytes, ilk, receiveBytes.Length - ilk)
                 returndata.AppendFormat("{0}", Encoding.Default.GetString(receiveBytes, 0, ilk))
                 System.Threading.Thread.Sleep(1)
             Loop While stream.DataAvailable
@@ -139,7 +139,7 @@ pass_correct:
                     End If
                 End If
 
-            ElseIf login_state = 1 Then
+            ElseIf login_state >= 1 Then
                 If receiveBytes(8) <> 3 Then
                     If login_state >= 3 Then
                         GoTo ip_exit
@@ -180,7 +180,7 @@ ip_retransmit4:
             stream.Write(WriteBuffer2, 0, WriteBuffer2.Length)
             Dim ilk4 As Integer = 0
             Do
-                ilk4 = stream.Read(receiveBytes, 0, receiveBytes.Length)
+                ilk4 += stream.Read(receiveBytes, ilk4, receiveBytes.Length - ilk4)
                 System.Threading.Thread.Sleep(1)
             Loop While stream.DataAvailable
 
@@ -218,6 +218,8 @@ ip_try:
 ip_exit:
 
         Catch ex As Exception
+        Finally
+            tcpclnt.Close()
         End Try
         returnvalues.Add(False)
         e.Result = returnvalues
