@@ -4,7 +4,7 @@ Partial Public Class PlcHardDialog
     Inherits System.Windows.Forms.Form
 
     Private Sub BackgroundWorker3_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
-        Dim tcpclnt As System.Net.Sockets.TcpClient
+        Dim tcpclnt As System.Net.Sockets.TcpClient = Nothing
 
         Dim stm As System.Net.Sockets.NetworkStream
         Dim sendBytes, receiveByte, tempReceiveByte, requestBytes, fileBytes As Byte()
@@ -76,7 +76,7 @@ is_seq0:
 
             'paket halinde data almaya devam ediyoruz.
             Do
-                numberOfBytesRead = stm.Read(receiveByte, 0, receiveByte.Length)
+                numberOfBytesRead += stm.Read(receiveByte, numberOfBytesRead, receiveByte.Length - numberOfBytesRead)
                 myCompleteMessage.AppendFormat("{0}", System.Text.Encoding.Default.GetString(receiveByte, 0, numberOfBytesRead))
                 Thread.Sleep(1)
             Loop While stm.DataAvailable
@@ -147,9 +147,9 @@ sendonTry:
             stm.Write(requestBytes, 0, requestBytes.Length)
             numberOfBytesRead = 0
             Do
-                numberOfBytesRead = stm.Read(receiveByte, 0, receiveByte.Length)
+                numberOfBytesRead += stm.Read(receiveByte, numberOfBytesRead, receiveByte.Length - numberOfBytesRead)
                 Thread.Sleep(1)
-            Loop While stm.DataAvailable
+            Loop While stm.DataAvailable AndAlso numberOfBytesRead < receiveByte.Length
             If receiveByte(0) <> index Then GoTo tcpok_error
             If receiveByte(6) <> requestBytes(6) Then GoTo tcpok_error
             If receiveByte(7) <> requestBytes(7) Then GoTo tcpok_error
@@ -220,7 +220,7 @@ different:
                     Dim ftpCount As Integer
 
                     Do
-                        If (fileBytes(fileIndex * 32 + 4) = 0 And fileBytes(fileIndex * 32 + 5) = 0 And fileBytes(fileIndex * 32 + 6) = 0 And fileBytes(fileIndex * 32 + 0)) Then Exit Do
+                        If (fileBytes(fileIndex * 32 + 4) = 0 And fileBytes(fileIndex * 32 + 5) = 0 And fileBytes(fileIndex * 32 + 6) = 0 And fileBytes(fileIndex * 32 + 7) = 0) Or (fileBytes(fileIndex * 32 + 0) = 255 And fileBytes(fileIndex * 32 + 1) = 255 And fileBytes(fileIndex * 32 + 2) = 255 And fileBytes(fileIndex * 32 + 3) = 255) Then Exit Do
                         nameBuilder = New Text.StringBuilder
                         nameBuilder.AppendFormat("{0}", System.Text.Encoding.UTF8.GetString(fileBytes, fileIndex * 32 + 12, 20))
                         sonuc_string = nameBuilder.ToString
@@ -279,6 +279,8 @@ tcpok_error:
             GoTo sendonTry
         Catch ex As Exception
 
+        Finally
+            If tcpclnt IsNot Nothing Then tcpclnt.Close()
         End Try
 baglantiYok:
         response.Add(0)
