@@ -7,13 +7,14 @@ Partial Public Class PlcHardDialog
         ' result cannot be read.
         RemoteTryCnt.Text = 0
         ' Any error from here on, such as a buffer shorter than 30 bytes or a byte outside a
-        ' control's range, jumps to hata with no message. Controls set before the error keep their
-        ' new values and later ones stay as they were.
+        ' control's range, jumps to hata, which shows the read-failure message.
         On Error GoTo hata
         ' Result is read as a two-item array: a success flag, then the raw reply bytes.
         If e.Result(0) Then
             ' Offsets 3 to 29 are read here; bytes 0 to 2 are not used.
             Dim byBuf() As Byte = e.Result(1)
+            ' A short reply or a byte the timeout or multicast field cannot hold fails here, before any field changes.
+            If byBuf.Length < 30 OrElse byBuf(3) < RemoteTimeout.Minimum OrElse byBuf(26) < MulticastIp0.Minimum OrElse byBuf(26) > MulticastIp0.Maximum Then GoTo hata
             RemoteTimeout.Value = byBuf(3)
             RemoteIP_0.Value = byBuf(4)
             RemoteIP_1.Value = byBuf(5)
@@ -60,8 +61,6 @@ Partial Public Class PlcHardDialog
             If SIOMac5.Length < 2 Then SIOMac5 = "0" & SIOMac5
             TextBox1.Text = SIOMac0 & SIOMac1 & SIOMac2 & SIOMac3 & SIOMac4 & SIOMac5
 
-            ' These are set after the MAC text, so an error in the MAC step leaves the multicast
-            ' fields unchanged.
             MulticastIp0.Value = byBuf(26)
             MulticastIp1.Value = byBuf(27)
             MulticastIp2.Value = byBuf(28)
@@ -70,6 +69,8 @@ Partial Public Class PlcHardDialog
         Else
             MsgBox(AnaSayfa.mesaj(30))
         End If
+        Exit Sub
 hata:
+        MsgBox(AnaSayfa.mesaj(30))
     End Sub
 End Class
