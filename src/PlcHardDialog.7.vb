@@ -60,13 +60,13 @@ Partial Public Class PlcHardDialog
                 ' Two closed ranges overlap when each one starts no later than the other ends. For
                 ' example, digital inputs 0–7 and analog inputs 6–9 overlap because 7 >= 6 and 0
                 ' <= 9. The same input address must never be both digital and analog.
-                If InpEndNumeric.Value >= AnInpStartNumeric.Value And InpStartNumeric.Value <= AnInpEndNumeric.Value Then
+                If AnInpEndNumeric.Value >= AnInpStartNumeric.Value And InpEndNumeric.Value >= AnInpStartNumeric.Value And InpStartNumeric.Value <= AnInpEndNumeric.Value Then
                     Nl = AnaSayfa.mesaj(125) & 1 & AnaSayfa.mesaj(126) & 1 & AnaSayfa.mesaj(127) & 1 & AnaSayfa.mesaj(126) & 1
                     MessageBox.Show(Nl, AnaSayfa.mesaj(121))
                     Return False
                 End If
 
-                If OutEndNumeric.Value >= AnOutStartNumeric.Value And OutStartNumeric.Value <= AnOutEndNumeric.Value Then
+                If AnOutEndNumeric.Value >= AnOutStartNumeric.Value And OutEndNumeric.Value >= AnOutStartNumeric.Value And OutStartNumeric.Value <= AnOutEndNumeric.Value Then
                     Nl = AnaSayfa.mesaj(125) & 1 & AnaSayfa.mesaj(126) & 1 & AnaSayfa.mesaj(127) & 1 & AnaSayfa.mesaj(126) & 1
                     MessageBox.Show(Nl, AnaSayfa.mesaj(121))
                     Return False
