@@ -124,7 +124,7 @@ Partial Public Class PlcHardDialog
                 A3FilterComboBox.Enabled = True
                 Label47.Enabled = True
                 Label48.Enabled = True
-                Label49.Visible = True
+                Label49.Enabled = True
                 Label50.Enabled = True
                 A4TipComboBox.Enabled = True
                 A5TipComboBox.Enabled = True
