@@ -1190,7 +1190,7 @@ Partial Public Class PlcHardDialog
                     If strmodul(1) = str(0) Then
                         Dim lok As New Point
                         Dim signal As String
-                        For a = 6 To str.Length - 1
+                        For a = 6 To strmodul.Length - 1
                             ' Definition fields that start with "Information" create no control.
                             ' The others have the form "text|kind|min|max", and only the
                             ' NumericUpDown kind is built.
