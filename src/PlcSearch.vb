@@ -24,6 +24,7 @@ Public Class PlcSearch
     Friend TcpPort As Integer
     Friend IpBaglanıldı As Boolean
     Dim TcpRcv2 As TcpRcv
+    Dim TcpNesil As Integer
     Dim stream As System.Net.Sockets.NetworkStream
     Dim client As New System.Net.Sockets.TcpClient
 
@@ -171,7 +172,7 @@ Public Class PlcSearch
         TcpPort = PlcConDialog.NumericUpDown3.Value
 
         TcpRcv2 = New TcpRcv(AddressOf TcpRead)
-        TcpRcv2.BeginInvoke(AddressOf TcpAlBitti, Nothing)
+        TcpRcv2.BeginInvoke(AddressOf TcpAlBitti, TcpNesil)
     End Sub
 
     Private Sub TcpRead()
@@ -243,10 +244,11 @@ Public Class PlcSearch
     ''' Button2 or Close_Tcp, the chain ends.
     ''' </summary>
     Private Sub TcpAlBitti(ByVal Result As IAsyncResult)
+        If CInt(Result.AsyncState) <> TcpNesil Then Exit Sub
         If adres < 254 Then
             adres += 1
             TcpRcv2 = New TcpRcv(AddressOf TcpRead)
-            TcpRcv2.BeginInvoke(AddressOf TcpAlBitti, Nothing)
+            TcpRcv2.BeginInvoke(AddressOf TcpAlBitti, Result.AsyncState)
         Else
             Close_Tcp()
         End If
@@ -254,6 +256,8 @@ Public Class PlcSearch
 
     Public Sub Close_Tcp()
         On Error Resume Next
+        ' A chain still waiting on the stream closed here ends when its request returns.
+        TcpNesil += 1
         stream.Close()
         client.Close()
         ' The value 256 marks the scan as finished. Plc_Kayıt_Tcp then makes its last pass and
@@ -580,10 +584,9 @@ ContPrty:          Select Case Parity_step
                 Dim ReadString As String = SerialPort1.ReadExisting()
                 If ReadString = "" Then
                     HataSayac += 20
-                    ' HataSayac grows by 20 per empty tick but is compared with the timeout
-                    ' divided by 20. With a timeout of 1000 the limit is 50, which is passed on
-                    ' the third tick, about 60 ms at the 20 ms interval.
-                    If HataSayac > PlcConDialog.NumericUpDown1.Value / 20 Then
+                    ' HataSayac grows by 20 per empty tick and is compared with the timeout in
+                    ' milliseconds, so the wait lasts about the timeout at the 20 ms interval.
+                    If HataSayac > PlcConDialog.NumericUpDown1.Value Then
                         If adres < 255 Then
                             adres += 1
                             ara_seri()
@@ -598,7 +601,7 @@ ContPrty:          Select Case Parity_step
                     ' wait counter keeps running on partial data too.
                     If okuB.Length < 9 Then
                         HataSayac += 20
-                        If HataSayac > PlcConDialog.NumericUpDown1.Value / 20 Then
+                        If HataSayac > PlcConDialog.NumericUpDown1.Value Then
                             If adres < 255 Then
                                 adres += 1
                                 ara_seri()
@@ -825,6 +828,8 @@ ContPrty:          Select Case Parity_step
         pProcess.Start()
 
         Dim strOutput As String = pProcess.StandardOutput.ReadToEnd()
+        pProcess.WaitForExit()
+        pProcess.Dispose()
         Dim substrings As String() = strOutput.Split("-")
 
         If substrings.Length >= 8 Then
@@ -842,6 +847,7 @@ ContPrty:          Select Case Parity_step
         End If
 ' Any error, including a failed arp start, returns an empty string.
 Errors:
+        If pProcess IsNot Nothing Then pProcess.Dispose()
         Return ""
     End Function
 
