@@ -257,12 +257,12 @@ Partial Public Class Upload_Manager
         End If
         LongValue = New Byte(3) {}
         If Connect_Step = 0 Then
-            Connect_Step = 1
             ' The header reply needs at least 22 bytes so that indexes 7 to 15 exist.
             If tx_data.Length < 22 Then
-                Seri_Hata(False)
+                Seri_Hata(True)
                 Exit Sub
             End If
+            Connect_Step = 1
             ' Flag 2 at index 7 means bytes 8 to 15 hold up to eight password characters, and zero
             ' bytes are not compared. If the password is shorter, Asc on an empty Mid throws,
             ' which shows the same error.
