@@ -14,6 +14,7 @@ Partial Public Class Upload_Manager
             Yaz_Okey = 0
             ReDim value_byte(3)
             If Tcpilk = False Then
+                Close_Tcp()
                 client = New TcpClient
                 Dim iar As IAsyncResult = client.BeginConnect(AnaSayfa.IpAdr, AnaSayfa.TcpPort, Nothing, Nothing)
                 Dim success As Boolean = iar.AsyncWaitHandle.WaitOne(AnaSayfa.TimeOut, True)
@@ -49,9 +50,9 @@ Partial Public Class Upload_Manager
             If sayi < 5 Then sayi = 5
             If sayi > 50 Then sayi = 50
             Do
-                recByteLen = recByteLen + stream.Read(recByte, 0, recByte.Length)
+                recByteLen = recByteLen + stream.Read(recByte, recByteLen, recByte.Length - recByteLen)
                 Thread.Sleep(sayi)
-            Loop While stream.DataAvailable
+            Loop While stream.DataAvailable AndAlso recByteLen < recByte.Length
 
             If recByte(0) <> TransactionIdentifier Then Exit Try
             If recByte(6) <> SendByte(6) Then Exit Try
@@ -199,8 +200,8 @@ hata:
         Else
             j = DataGridView2.RowCount - 1
         End If
+        ReDim upload_blok_no(j)
         If j > -1 Then
-            ReDim upload_blok_no(j)
             If CheckBox1.Checked = True Then
                 For i = 0 To DataGridView1.RowCount - 1
                     upload_blok_no(i) = blok_no_bul(DataGridView1.Rows(i).Cells(0).Value)
@@ -300,7 +301,7 @@ hata:
         ReDim value_byte(3)
         If Connect_Step = 0 Then
             HataSayac = 0
-            progresval = progresval + 245
+            progresval = progresval + recByte(5)
             If Asc(Mid$(SendString, 3, 1)) = recByte(2) Then
                 If Asc(Mid$(SendString, 4, 1)) = recByte(3) Then
                     If Asc(Mid$(SendString, 5, 1)) = recByte(4) Then
@@ -382,6 +383,7 @@ fin:
             Yaz_Okey = 0
             ReDim value_byte(3)
             If Tcpilk = False Then
+                Close_Tcp()
                 client = New TcpClient
                 Dim iar As IAsyncResult = client.BeginConnect(AnaSayfa.IpAdr, AnaSayfa.TcpPort, Nothing, Nothing)
                 Dim success As Boolean = iar.AsyncWaitHandle.WaitOne(AnaSayfa.TimeOut, True)
@@ -416,9 +418,9 @@ fin:
             sayi = AnaSayfa.TimeOut / 100
             If sayi < 5 Then sayi = 5
             Do
-                recByteLen = recByteLen + stream.Read(recByte, 0, recByte.Length)
+                recByteLen = recByteLen + stream.Read(recByte, recByteLen, recByte.Length - recByteLen)
                 Thread.Sleep(sayi)
-            Loop While stream.DataAvailable
+            Loop While stream.DataAvailable AndAlso recByteLen < recByte.Length
 
             If recByte(0) <> TransactionIdentifier Then Exit Try
             If recByte(6) <> SendByte(6) Then Exit Try
@@ -426,7 +428,7 @@ fin:
 
             If Connect_Step = 0 Then
                 HataSayac = 0
-                progresval = progresval + 245
+                progresval = progresval + recByte(11)
                 If SendByte(8) = recByte(8) Then
                     If SendByte(9) = recByte(9) Then
                         If SendByte(10) = recByte(10) Then
