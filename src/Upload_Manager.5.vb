@@ -22,7 +22,7 @@ Partial Public Class Upload_Manager
                 ' records start with the bare length byte.
                 Module_Data &= ";" & Hard_Data(DataPoint)
             Else
-                If (ModuleMake(Module_Data) = False) Then
+                If (ModuleMake(Module_Data) = -1) Then
                     MsgBox("Invalid module data!")
                     Exit Sub
                 End If
@@ -32,7 +32,7 @@ Partial Public Class Upload_Manager
             End If
             DataPoint += 1
         Next
-        If (ModuleMake(Module_Data) = False) Then
+        If (ModuleMake(Module_Data) = -1) Then
             MsgBox("Invalid module data!")
         End If
     End Sub
@@ -79,6 +79,9 @@ Partial Public Class Upload_Manager
                         Dim ainet As UInt16 = BitConverter.ToUInt16(mtns_bytes, 0) - 1024
                         mtns &= ";0;" & ainet
                         regstart = 6
+                    Else
+                        mtns &= ";0;0"
+                        regstart = 4
                     End If
                 End If
                 For a = regstart To ddt.Length - 2
