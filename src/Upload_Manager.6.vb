@@ -66,6 +66,7 @@ blokbulundu:
                 ' the loop started and never passes the end of the shrunken table.
                 If AnaSayfa.Bloklar.Rows.Item(i - kkk).Cells(0).Value.StartsWith(name) Then
                     If AnaSayfa.Bloklar.Rows.Item(i - kkk).Cells(0).Value.ToString.Length = name.Length Then
+                        If kkk > instcoz.GetUpperBound(0) Then ReDim Preserve instcoz(kkk)
                         instcoz(kkk) = AnaSayfa.Bloklar.Rows.Item(i - kkk).Cells(2).Value
                         AnaSayfa.Bloklar.Rows.Remove(AnaSayfa.Bloklar.Rows.Item(i - kkk))
                         kkk += 1
