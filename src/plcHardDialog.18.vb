@@ -444,7 +444,12 @@ Partial Public Class PlcHardDialog
 
         Dim multicastIP As IPAddress = IPAddress.Parse("230.230.230.230")
         Dim multicastEP As IPEndPoint = New IPEndPoint(multicastIP, 8000)
-        Receiver.JoinMulticastGroup(multicastIP)
+        Try
+            Receiver.JoinMulticastGroup(multicastIP)
+        Catch
+            Receiver.Close()
+            Throw
+        End Try
 
         ' Up to 20 attempts, each sending a fresh request. With the 1 s receive timeout and no
         ' traffic, that is about 20 s at most.
@@ -452,12 +457,15 @@ Partial Public Class PlcHardDialog
             Dim mismatch As Boolean = False
             Try
                 Dim udpSender As UdpClient = New UdpClient
-                udpSender.Client.ReceiveTimeout = 1000
-                udpSender.Client.SendTimeout = 1000
-                udpSender.JoinMulticastGroup(multicastIP)
-                Dim ePoint As IPEndPoint = New IPEndPoint(multicastIP, 8000)
-                udpSender.Send(sendBytes, sendBytes.Length, ePoint)
-                udpSender.Close()
+                Try
+                    udpSender.Client.ReceiveTimeout = 1000
+                    udpSender.Client.SendTimeout = 1000
+                    udpSender.JoinMulticastGroup(multicastIP)
+                    Dim ePoint As IPEndPoint = New IPEndPoint(multicastIP, 8000)
+                    udpSender.Send(sendBytes, sendBytes.Length, ePoint)
+                Finally
+                    udpSender.Close()
+                End Try
 
                 ' IPAddress.Any accepts a reply from any host; Receive overwrites this endpoint
                 ' with the actual sender.
@@ -535,6 +543,11 @@ Partial Public Class PlcHardDialog
     End Sub
 
     Private Sub BackgroundWorker4_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker4.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            RemoteTryCnt.Visible = False
+            RemoteTryCnt.Text = 0
+            Return
+        End If
         Dim result As Object = e.Result
         ' Element 0 is True only when a matching reply arrived; otherwise the MAC fields keep
         ' their values.
@@ -556,9 +569,9 @@ Partial Public Class PlcHardDialog
             RemoteIOMac3.Enabled = True
             RemoteIOMac4.Enabled = True
             RemoteIOMac5.Enabled = True
-            ' Hex does not pad, so 0x0A shows as "A" and 0x10 as "10". The text therefore has no
-            ' fixed width per byte.
-            TextBox1.Text = Hex(RemoteIOMac0.Value) & Hex(RemoteIOMac1.Value) & Hex(RemoteIOMac2.Value) & Hex(RemoteIOMac3.Value) & Hex(RemoteIOMac4.Value) & Hex(RemoteIOMac5.Value)
+            ' Each byte is padded to two hex digits, so 0x0A shows as "0A" and 0x10 as "10". The
+            ' text therefore has a fixed width per byte.
+            TextBox1.Text = Hex(RemoteIOMac0.Value).PadLeft(2, "0"c) & Hex(RemoteIOMac1.Value).PadLeft(2, "0"c) & Hex(RemoteIOMac2.Value).PadLeft(2, "0"c) & Hex(RemoteIOMac3.Value).PadLeft(2, "0"c) & Hex(RemoteIOMac4.Value).PadLeft(2, "0"c) & Hex(RemoteIOMac5.Value).PadLeft(2, "0"c)
         End If
         RemoteTryCnt.Visible = False
         RemoteTryCnt.Text = 0
@@ -566,8 +579,8 @@ Partial Public Class PlcHardDialog
     End Sub
 
     Private Sub RemoteIOMac0_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoteIOMac0.ValueChanged, RemoteIOMac1.ValueChanged, RemoteIOMac2.ValueChanged, RemoteIOMac3.ValueChanged, RemoteIOMac4.ValueChanged, RemoteIOMac5.ValueChanged
-        ' Same unpadded hex join as after a read; it runs for any of the six fields.
-        TextBox1.Text = Hex(RemoteIOMac0.Value) & Hex(RemoteIOMac1.Value) & Hex(RemoteIOMac2.Value) & Hex(RemoteIOMac3.Value) & Hex(RemoteIOMac4.Value) & Hex(RemoteIOMac5.Value)
+        ' Same padded hex join as after a read; it runs for any of the six fields.
+        TextBox1.Text = Hex(RemoteIOMac0.Value).PadLeft(2, "0"c) & Hex(RemoteIOMac1.Value).PadLeft(2, "0"c) & Hex(RemoteIOMac2.Value).PadLeft(2, "0"c) & Hex(RemoteIOMac3.Value).PadLeft(2, "0"c) & Hex(RemoteIOMac4.Value).PadLeft(2, "0"c) & Hex(RemoteIOMac5.Value).PadLeft(2, "0"c)
     End Sub
 
     Private Sub RemoteConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoteConnect.Click
@@ -596,8 +609,8 @@ Partial Public Class PlcHardDialog
         ' Three attempts with a 1 s receive timeout each, so about 3 s when the module never
         ' answers.
         For retrys As Integer = 0 To 2
+            Dim udpSender As UdpClient = New UdpClient
             Try
-                Dim udpSender As UdpClient = New UdpClient
                 udpSender.Client.ReceiveTimeout = 1000
                 udpSender.Client.SendTimeout = 1000
                 ' Broadcast is enabled so the entered IP may also be a broadcast address.
@@ -633,6 +646,8 @@ Partial Public Class PlcHardDialog
                     End If
                 End If
             Catch ex As Exception
+            Finally
+                udpSender.Close()
             End Try
             ' Cancellation is checked only between attempts, never during a blocking Receive.
             If BackgroundWorker5.CancellationPending Then
