@@ -271,6 +271,7 @@ Partial Public Class AnaSayfa
         If regKey Is Nothing Then
             MsgBox("Excel not installed on this computer!")
         Else
+            regKey.Close()
             Try
                 Dim oApp As New Microsoft.Office.Interop.Excel.Application
 
