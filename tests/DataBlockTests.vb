@@ -91,4 +91,22 @@ Public Class DataBlockTests
         Assert.Equal({"False", "0", "72", "105", "0"}, Column(main, 3))
     End Sub
 
+    <Fact>
+    Public Sub TheNextBlocksRegistersStartAfterTheBitsOfTheBlockBefore()
+        ' DB 1: a Bool (byte 0) and a word (bytes 1 and 2), three bytes or two registers.
+        Dim main = NewDb("Bool", "UInteger Word")
+        Ui(Sub()
+               main.TreeView1.SelectedNode = FindNode(main.TreeView1.Nodes, "Data Block")
+               main.WewqeToolStripMenuItem.PerformClick()
+           End Sub)
+        ' DB 2: a byte, then a double word from byte 1, the second half of the first register.
+        EditCell(main.data_bloklar, 0, 2, "UInteger Byte")
+        EditCell(main.data_bloklar, 1, 2, "UInteger DWord")
+        Ui(Sub() main.TreeView1.SelectedNode = FindNode(main.TreeView1.Nodes, "DB 1 ''"))
+        Dim db1 = Ui(Function() CInt(main.data_bloklar.Rows(0).HeaderCell.Value))
+        Ui(Sub() main.TreeView1.SelectedNode = FindNode(main.TreeView1.Nodes, "DB 2 ''"))
+        Assert.Equal({CStr(db1 + 2), db1 + 2 & " " & ChrW(189)},
+                     Ui(Function() {CStr(main.data_bloklar.Rows(0).HeaderCell.Value), CStr(main.data_bloklar.Rows(1).HeaderCell.Value)}))
+    End Sub
+
 End Class
