@@ -316,7 +316,8 @@ Hata_Alndi_:
                     Signed_deger1 = Signed_deger3
                 End If
 
-                If Signed_deger1 <> Signed_deger4 Then
+                ' A byte or word output keeps only the low bits, so the limited value is compared as the tag stores it.
+                If If(Tip_bul(tag_4) = "B", ((Signed_deger1 And &HFF) Xor &H80) - &H80, If(Tip_bul(tag_4) = "W", ((Signed_deger1 And &HFFFF) Xor &H8000) - &H8000, Signed_deger1)) <> Signed_deger4 Then
 
                     Dim tip_ As String = Tip_bul(tag_4)
                     Select Case tip_
