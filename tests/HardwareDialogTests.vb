@@ -132,6 +132,29 @@ Public Class HardwareDialogTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RemoteIoSendEndsQuietlyWhenItsPortIsTaken()
+        Dim main = Program()
+        NewProject("CPU 201 (SC-21410-00)")
+        Ui(Sub() main.DataGridView10.Rows(0).Cells(1).Value = main.GetModuleString("Remote IO CPU (SM-90000-00)"))
+        ' Another program holds UDP port 8000, on which the configuration is sent and answered.
+        Using taken As New Net.Sockets.Socket(Net.Sockets.AddressFamily.InterNetwork, Net.Sockets.SocketType.Dgram, Net.Sockets.ProtocolType.Udp)
+            taken.ExclusiveAddressUse = True
+            taken.Bind(New Net.IPEndPoint(Net.IPAddress.Any, 8000))
+            Dim done = OpenProperties(main, 0, 1)
+            Dim dialog = WaitFor(Of ZenneLio.PlcHardDialog)()
+            Try
+                Ui(Sub() dialog.RemoteButton.PerformClick(), dialog)
+                ' The send fails at once; the try counter goes and the dialog stays open.
+                PlcJobTests.WaitUntil(Function() Not dialog.RemoteTryCnt.Visible, dialog, 10)
+                Assert.True(Ui(Function() dialog.Visible, dialog))
+            Finally
+                Ui(Sub() dialog.Cancel_Button.PerformClick(), dialog)
+                Finish(done)
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Double-clicks the rack slot, which opens PlcHardDialog for its module.</summary>
     Private Function OpenProperties(main As ZenneLio.AnaSayfa, row As Integer, col As Integer) As IAsyncResult
         Dim doubleClick = GetType(DataGridView).GetMethod("OnCellContentDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
