@@ -101,10 +101,10 @@ Partial Public Class AnaSayfa
         GD1_Graph_1.DrawString("R.Cnt", New Font("Arial", 8), New SolidBrush(Color.Gray), 111, 77)
 
         'Tag6
-        If IsNumeric(tag_6) Then
+        If IsNumeric(tag_6) AndAlso CDbl(tag_6) >= 0 AndAlso CDbl(tag_6) <= UInt32.MaxValue Then
             ' A numeric tag_6 is read as a UInt32 and printed as a dotted IPv4 address, most
             ' significant byte first. For example, 3232235777 (0xC0A80101) prints as 192.168.1.1.
-            ' Values outside 0..4294967295 make CType throw.
+            ' Values outside 0..4294967295 are left as typed.
             Dim bytes As UInt32 = CType(tag_6, UInt32)
             Dizi = BitConverter.GetBytes(bytes)
             ' This overwrites the field itself. On a later call the dotted string is not numeric,
