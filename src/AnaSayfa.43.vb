@@ -73,9 +73,9 @@ Partial Public Class AnaSayfa
         Dim ip_byte() As Byte
         Dim ip_uint As UInteger
 
-        ' Numeric text outside 0..4294967295 makes CUInt throw, and a fractional value is rounded
+        ' Numeric text outside 0..4294967295 is left as typed, and a fractional value is rounded
         ' first.
-        If IsNumeric(tag_2) Then
+        If IsNumeric(tag_2) AndAlso CDbl(tag_2) >= 0 AndAlso CDbl(tag_2) <= UInt32.MaxValue Then
             ip_uint = CUInt(tag_2)
             ip_byte = BitConverter.GetBytes(ip_uint)     ' sayıyı ip değerine çevir
             tag_2 = ip_byte(3) & "."
@@ -243,7 +243,7 @@ Partial Public Class AnaSayfa
 
         ' The same conversion as in TCLIENT, with the same byte order and the same CUInt range
         ' rule.
-        If IsNumeric(tag_1) Then
+        If IsNumeric(tag_1) AndAlso CDbl(tag_1) >= 0 AndAlso CDbl(tag_1) <= UInt32.MaxValue Then
             ip_uint = CUInt(tag_1)
             ip_byte = BitConverter.GetBytes(ip_uint)     ' sayıyı ip değerine çevir
             tag_1 = ip_byte(3) & "."
