@@ -102,4 +102,25 @@ Public Class LadderOnlineTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ADoubleWordShiftOnlineTakesACountAbove15()
+        Dim main = PlcJobTests.NewProgram()
+        ' SHR_D of FD 4 by 20 into FD 8: online the ladder works the shift out and shows it as FD 8's value.
+        Put(main, 2, 0, "SHR_D", "FD 4", "20", "FD 8")
+        Using plc As New PlcStandIn()
+            plc.Connect()
+            PlcJobTests.Download(True, True, answers:={DialogResult.Yes})
+            ' FD 4 (0x8804) holds bit 20.
+            plc.Ask(0, &H38, 0, &H88, 4, 0, &H10, 0, 0)
+            Ui(Sub() main.Status_On.PerformClick())
+            Try
+                ' FD 8 becomes 1, not 32 (a count cut to 15).
+                PlcJobTests.WaitUntil(Function() Array.IndexOf(main.val_arr_name, "FD 8") >= 0 AndAlso
+                                          CLng(main.val_arr_val(Array.IndexOf(main.val_arr_name, "FD 8"))) = 1, main, 10)
+            Finally
+                Ui(Sub() main.Status_Of.PerformClick())
+            End Try
+        End Using
+    End Sub
 End Class
