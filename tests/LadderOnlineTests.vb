@@ -123,4 +123,26 @@ Public Class LadderOnlineTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub UiToBcdOnlineWritesAnInputOneBelowTheOutput()
+        Dim main = PlcJobTests.NewProgram()
+        ' UI_BCD of FW 4 into FW 6: online the ladder works the BCD out and shows it as FW 6's value.
+        Put(main, 2, 0, "UI_BCD", "FW 4", "FW 6")
+        Using plc As New PlcStandIn()
+            plc.Connect()
+            PlcJobTests.Download(True, True, answers:={DialogResult.Yes})
+            ' FW 4 (0x4804) holds 25, FW 6 (0x4806) still the BCD of 26.
+            plc.Ask(0, &H38, 0, &H48, 4, 0, 25)
+            plc.Ask(0, &H38, 0, &H48, 6, 0, &H26)
+            Ui(Sub() main.Status_On.PerformClick())
+            Try
+                ' FW 6 becomes &H25.
+                PlcJobTests.WaitUntil(Function() Array.IndexOf(main.val_arr_name, "FW 6") >= 0 AndAlso
+                                          CLng(main.val_arr_val(Array.IndexOf(main.val_arr_name, "FW 6"))) = &H25, main, 10)
+            Finally
+                Ui(Sub() main.Status_Of.PerformClick())
+            End Try
+        End Using
+    End Sub
 End Class
