@@ -33,7 +33,7 @@ Partial Public Class AnaSayfa
                 g.DrawRectangle(Pens.LightGray, 99, 27, 1, 19)
                 g.FillRectangle(New SolidBrush(renk_duvar), 52, 26, 45, 21)
                 g.DrawString("P_TRIG", New Font("Arial", 9), New SolidBrush(Color.LightGray), 53, 29)
-                Return 1
+                Return 0
             Case 1
                 ' The two false-state pens are drawn one over the other on the same segments.
                 g.DrawLine(aktif_olumsuz1, 0, 37, 50, 37)
@@ -47,7 +47,7 @@ Partial Public Class AnaSayfa
                 g.FillRectangle(New SolidBrush(renk_duvar), 52, 26, 45, 21)
                 g.DrawString("P_TRIG", New Font("Arial", 9), New SolidBrush(Color.Black), 53, 29)
                 ' tag_1 holds the edge memory. Clearing it here lets the next input 2 count as a
-                ' new edge. Input 0 neither clears it nor passes 0 on; it returns 1.
+                ' new edge. Input 0 does not clear it and passes 0 on.
                 If bit_deger Then BitValYaz(tag_1, False)
                 Return aktif
             Case 2
@@ -116,7 +116,7 @@ Hata_:
                 g.DrawString("N", New Font("Arial", 18), New SolidBrush(Color.LightGray), 63, 23)
                 ' The result is assigned rather than returned, so execution still reaches the cell
                 ' update after the Select.
-                N_status = 1
+                N_status = 0
             Case 1
                 g.DrawLine(aktif_olumsuz1, 0, 37, 60, 37)
                 g.DrawLine(aktif_olumsuz1, 89, 37, 150, 37)
@@ -146,6 +146,7 @@ Hata_:
                     g.DrawRectangle(Pens.Black, 59, 27, 1, 19)
                     g.DrawRectangle(Pens.Black, 89, 27, 1, 19)
                     g.DrawString("N", New Font("Arial", 18), New SolidBrush(Color.Black), 63, 23)
+                    If bit_deger_1 Then BitValYaz(tag_2, False)
                     N_status = 1
                 End If
         End Select
@@ -164,7 +165,7 @@ Hata_:
 
     ''' <summary>
     ''' Same bit handling as P_TRIG. Input 2 passes 2 once and sets tag_1, input 1 clears tag_1 and
-    ''' returns 1, and input 0 returns 1.
+    ''' returns 1, and input 0 returns 0.
     ''' </summary>
     Public Function N_TRIG_status(ByVal aktif As Byte)
         On Error GoTo Hata_
@@ -189,7 +190,7 @@ Hata_:
                 g.DrawRectangle(Pens.LightGray, 99, 27, 1, 19)
                 g.FillRectangle(New SolidBrush(renk_duvar), 52, 26, 45, 21)
                 g.DrawString("N_TRIG", New Font("Arial", 9), New SolidBrush(Color.LightGray), 53, 29)
-                Return 1
+                Return 0
             Case 1
                 g.DrawLine(aktif_olumsuz1, 0, 37, 50, 37)
                 g.DrawLine(aktif_olumsuz2, 0, 37, 50, 37)
