@@ -221,7 +221,7 @@ Public Class PlcSearch
             Dim myReadBuffer(client.ReceiveBufferSize - 1) As Byte
             Dim ByteRead As Integer = 0
             Do
-                ByteRead += stream.Read(myReadBuffer, 0, myReadBuffer.Length)
+                ByteRead += stream.Read(myReadBuffer, ByteRead, myReadBuffer.Length - ByteRead)
                 Thread.Sleep(Timeout / 20)
             Loop Until stream.DataAvailable = False
 
