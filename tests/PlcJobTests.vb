@@ -1,3 +1,5 @@
+Imports System.Net
+Imports System.Net.Sockets
 Imports System.Threading
 
 ''' <summary>
@@ -200,6 +202,99 @@ Public Class PlcJobTests
             Assert.Equal("|Lime", Compare())
             Put(main, 0, 1, "Q", "Q 0.1")
             Assert.Equal("Main Block|Lime", Compare())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A link between the program and the stand-in that hands on each reply in two parts a few
+    ''' milliseconds apart, as a slower network may deliver it.
+    ''' </summary>
+    Private NotInheritable Class SplitLink
+        Implements IDisposable
+        Public ReadOnly Port As Integer
+        Private ReadOnly listener As New TcpListener(IPAddress.Loopback, 0)
+        Private ReadOnly links As New List(Of TcpClient)
+
+        Public Sub New(plcPort As Integer)
+            listener.Start()
+            Port = CType(listener.LocalEndpoint, IPEndPoint).Port
+            Dim accept As New Thread(Sub()
+                                         Try
+                                             Do
+                                                 Dim pc = listener.AcceptTcpClient()
+                                                 Dim plc As New TcpClient()
+                                                 plc.Connect(IPAddress.Loopback, plcPort)
+                                                 pc.NoDelay = True
+                                                 SyncLock links
+                                                     links.Add(pc)
+                                                     links.Add(plc)
+                                                 End SyncLock
+                                                 Pump(pc.GetStream(), plc.GetStream(), False)
+                                                 Pump(plc.GetStream(), pc.GetStream(), True)
+                                             Loop
+                                         Catch ex As Exception
+                                         End Try
+                                     End Sub) With {.IsBackground = True}
+            accept.Start()
+        End Sub
+
+        Private Shared Sub Pump(source As NetworkStream, target As NetworkStream, split As Boolean)
+            Dim t As New Thread(Sub()
+                                    Dim buffer(65535) As Byte
+                                    Try
+                                        Do
+                                            Dim n = source.Read(buffer, 0, buffer.Length)
+                                            If n <= 0 Then Exit Do
+                                            If split AndAlso n > 8 Then
+                                                target.Write(buffer, 0, 8)
+                                                Thread.Sleep(3)
+                                                target.Write(buffer, 8, n - 8)
+                                            Else
+                                                target.Write(buffer, 0, n)
+                                            End If
+                                        Loop
+                                    Catch ex As Exception
+                                    End Try
+                                End Sub) With {.IsBackground = True}
+            t.Start()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            listener.Stop()
+            SyncLock links
+                For Each c In links
+                    c.Close()
+                Next
+            End SyncLock
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub LoadCompareAndUploadReadRepliesThatArriveInTwoParts()
+        Dim main = NewProgram()
+        Using plc As New PlcStandIn(), link As New SplitLink(plc.Port)
+            plc.Connect()
+            ZenneLio.AnaSayfa.TcpPort = CUShort(link.Port)
+            Assert.Equal("The program was loaded. Switch the PLC to RUN?|Load ended.", Download(True, True, answers:={DialogResult.Yes}))
+            Dim original = MainBlock(main)
+            Assert.Equal("|Lime", Compare())
+            NewProject("CPU 201 (SC-21410-00)")
+            plc.Connect()
+            ZenneLio.AnaSayfa.TcpPort = CUShort(link.Port)
+            Dim upload = Begin(Sub() main.ToolStripButton11.PerformClick())
+            Dim manager = WaitFor(Of ZenneLio.Upload_Manager)()
+            WaitUntil(Function() manager.CheckBox1.Enabled, manager)
+            Ui(Sub()
+                   manager.CheckBox1.Checked = True
+                   manager.CheckBox2.Checked = True
+                   manager.Button1.PerformClick()
+               End Sub, manager)
+            WaitUntil(Function() manager.Button3.Enabled, manager)
+            Assert.Equal("Upload finished.", Ui(Function() manager.TextBox1.Text, manager))
+            Ui(Sub() manager.Button3.PerformClick(), manager)
+            Finish(upload)
+            WaitUntil(Function() main.DataGridView4.Focused, main, 10)
+            Assert.Equal(original, MainBlock(main))
         End Using
     End Sub
 
