@@ -425,6 +425,7 @@ Partial Public Class AnaSayfa
                 ' old culture is restored after the Try block, which is reached whether or not the
                 ' export fails.
                 newCI = New System.Globalization.CultureInfo(blah.Application.LanguageSettings.LanguageID(Microsoft.Office.Core.MsoAppLanguageID.msoLanguageIDUI))
+                blah.Quit()
                 System.Threading.Thread.CurrentThread.CurrentCulture = newCI
                 excel = New Microsoft.Office.Interop.Excel.Application
 
