@@ -213,13 +213,12 @@ sec:
             BlokGetSelectedIns = False
             reload()
             DataGridView4.Focus()
-            ' Only the scrolling below runs with errors ignored, so a scroll value past the end is
-            ' skipped.
+            ' Only the scrolling below runs with errors ignored.
             On Error Resume Next
             aralik = DataGridView4.GetCellDisplayRectangle(j, k, True)
             ' Scrolls so the cell sits about half the panel height from the top.
             ' Mono's Focus leaves the panel scrolled (Windows shows the grid's top first): a cell near the top scrolls to 0.
-            LadderPanel.VerticalScroll.Value = Max(0, LadderPanel.VerticalScroll.Value + DataGridView4.Top + aralik.Location.Y - SplitContainer6.Panel2.Height / 2)
+            LadderPanel.VerticalScroll.Value = Min(LadderPanel.VerticalScroll.Maximum, Max(0, LadderPanel.VerticalScroll.Value + DataGridView4.Top + aralik.Location.Y - SplitContainer6.Panel2.Height / 2))
         End With
 
 
