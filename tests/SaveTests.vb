@@ -138,6 +138,7 @@ Public Class SaveTests
                main.Bloklar.Rows(main.Bloklar.RowCount - 1).Cells(3).Value = Cell("NO", "I 0.0")
                main.Bloklar.Rows(main.Bloklar.RowCount - 1).Cells(4).Value = Cell("==SI", "FW 1", "5")
                main.Bloklar.Rows(main.Bloklar.RowCount - 1).Cells(5).Value = Cell("Q", "Q 0.0")
+               main.Bloklar.Rows(main.Bloklar.RowCount - 1).Cells(7).Value = Cell("LIM_SI", "FW 1", "-5", "5", "FW 2")
                main.Bloklar.Rows.Add("DB 3", 0, "")
                main.Bloklar.Rows(main.Bloklar.RowCount - 1).Cells(3).Value = "D3.W0ÆSetÆUInteger WordÆ1500ÆÆ"
                ' FW 10 stands before FW 1: typing FW 1 must not take the line of FW 10.
@@ -170,6 +171,8 @@ Public Class SaveTests
         Assert.EndsWith(Sp & "Start" & Sp & New String(Sp, 24), lines(pb + 2), StringComparison.Ordinal)
         Assert.StartsWith("==" & Sp & "0" & Sp & "INT" & Sp & Sp & "MW 1" & Sp & "5" & Sp, lines(pb + 3), StringComparison.Ordinal)
         Assert.Equal(Sp, lines(pb + 5))
+        ' The signed limit is written as LIM on INT.
+        Assert.StartsWith("LIM" & Sp & "0" & Sp & "INT" & Sp & Sp & "MW 1" & Sp & "-5" & Sp & "5" & Sp & "MW 2" & Sp, lines(pb + 6), StringComparison.Ordinal)
         Assert.Equal("Status" & Sp & "Default" & Sp & "MW 1" & Sp & "Speed" & Sp & "INT" & Sp, lines.Last())
     End Sub
 End Class
