@@ -145,4 +145,31 @@ Public Class LadderOnlineTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AStringMovedOnlineKeepsItsCharacters()
+        Dim main = PlcJobTests.NewProgram()
+        Using plc As New PlcStandIn()
+            plc.Connect()
+            PlcJobTests.Download(True, True, answers:={DialogResult.Yes})
+            Ui(Sub() main.Status_On.PerformClick())
+            Try
+                PlcJobTests.WaitUntil(Function() Array.IndexOf(main.val_arr_name, "QW 2") >= 0, main, 10)
+                ' MOV_W's type set to String on its type label (height 23).
+                Dim cell = Ui(Function()
+                                  main.DataGridView4.CurrentCell = main.DataGridView4(0, 1)
+                                  Return main.DataGridView4.GetCellDisplayRectangle(0, 1, False).Location
+                              End Function)
+                Raise(main.DataGridView4, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, cell.X + 60, cell.Y + 29, 0))
+                Ui(Sub() main.StatusSetTypeCombo.SelectedIndex = 3)
+                Raise(main.StatusSetTypeCombo, "OnDropDownClosed", EventArgs.Empty)
+                Assert.Equal("3", Ui(Function() Split(CStr(main.DataGridView5(0, 1).Value), ";")(3)))
+                ' IW 2 = "CD" in the PLC: MOV_W moves it to QW 2 as the same two characters, 43 44, which read back as "CD".
+                plc.Ask(0, &H38, 0, &H40, 2, &H43, &H44)
+                PlcJobTests.WaitUntil(Function() CInt(main.val_arr_val(Array.IndexOf(main.val_arr_name, "QW 2"))) = &H4344, main, 10)
+            Finally
+                Ui(Sub() main.Status_Of.PerformClick())
+            End Try
+        End Using
+    End Sub
 End Class
