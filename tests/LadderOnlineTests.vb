@@ -172,4 +172,25 @@ Public Class LadderOnlineTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ASignedDivisionByZeroOnlineGivesZero()
+        Dim main = PlcJobTests.NewProgram()
+        ' DIV_SI of FW 4 by FW 6 into FW 8: a divisor of 0 gives 0, also for a negative dividend.
+        Put(main, 2, 0, "DIV_SI", "FW 4", "FW 6", "FW 8")
+        Using plc As New PlcStandIn()
+            plc.Connect()
+            PlcJobTests.Download(True, True, answers:={DialogResult.Yes})
+            ' FW 4 (0x4804) holds -7, FW 6 (0x4806) 0, FW 8 (0x4808) still 5.
+            plc.Ask(0, &H38, 0, &H48, 4, &HFF, &HF9)
+            plc.Ask(0, &H38, 0, &H48, 8, 0, 5)
+            Ui(Sub() main.Status_On.PerformClick())
+            Try
+                PlcJobTests.WaitUntil(Function() Array.IndexOf(main.val_arr_name, "FW 8") >= 0 AndAlso
+                                          CLng(main.val_arr_val(Array.IndexOf(main.val_arr_name, "FW 8"))) = 0, main, 10)
+            Finally
+                Ui(Sub() main.Status_Of.PerformClick())
+            End Try
+        End Using
+    End Sub
 End Class
