@@ -278,6 +278,12 @@ Public Class LadderTests
         Farklı(bobin, Resim(main.DataGridView4, 0, 1), "The undone coil is still drawn.")
         Ui(Sub() main.ToolStripButtonRedo.PerformClick())
         Assert.StartsWith("Q;", Hücre(main, 0, 1))
+        ' A click on another cell after Undo redraws the grid but edits nothing: Redo still brings the coil back.
+        Ui(Sub() main.ToolStripButtonUndo.PerformClick())
+        Hücrede(main, 0, 0, Sub() Assert.Equal(New Point(0, 0), main.DataGridView4.CurrentCellAddress))
+        Assert.True(Ui(Function() main.ToolStripButtonRedo.Enabled))
+        Ui(Sub() main.ToolStripButtonRedo.PerformClick())
+        Assert.StartsWith("Q;", Hücre(main, 0, 1))
     End Sub
 
     <Fact>
