@@ -152,6 +152,31 @@ Public Class BlockTests
     End Sub
 
     <Fact>
+    Public Sub ABlockOfEighteenNetworksIsPastedOverAndDeleted()
+        NewProject("CPU 201 (SC-21410-00)")
+        Dim main = Program()
+        NewBlock(main, "Program Block")
+        NewBlock(main, "Program Block")
+        ' PB 0 with 18 networks is copied onto PB 1 twice, the second time over 18 rows of its own, then PB 1 is deleted.
+        Open(main, "PB 0 ''")
+        For n = 1 To 17
+            Ui(Sub() main.AddToolStripMenuItem.PerformClick())
+        Next
+        RightClick(main, "PB 0 ''")
+        Ui(Sub() main.CopyToolStripMenuItem.PerformClick())
+        For Each n In {1, 2}
+            RightClick(main, "PB 1 ''")
+            Ui(Sub() main.PasteToolStripMenuItem_.PerformClick())
+            Assert.Equal(18, FirstCells(main, "PB 1").Length)
+        Next
+        RightClick(main, "PB 1 ''")
+        Assert.Equal("PB 1 '' will be deleted. Are you sure?", Confirmed(main, main.DeleteToolStripMenuItem1))
+        Assert.Equal({"PB 0 ''"}, Nodes(main, 4))
+        Assert.Empty(FirstCells(main, "PB 1"))
+        Assert.Equal(18, FirstCells(main, "PB 0").Length)
+    End Sub
+
+    <Fact>
     Public Sub BlockSymbolNamesTheOpenBlock()
         NewProject("CPU 201 (SC-21410-00)")
         Dim main = Program()
