@@ -152,6 +152,7 @@ Partial Public Class AnaSayfa
         Clipboard.SetData("Ladder_DB_Block", satir)
     End Sub
     Private Sub PasteToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasteToolStripMenuItem3.Click
+        If Clipboard.GetData("Ladder_Db_Block") = "" Then Exit Sub
         kaydedilmedi = True
         If data_bloklar.Visible Then
             db_gotur()
@@ -185,8 +186,6 @@ Partial Public Class AnaSayfa
             ' moves the later rows up by one. Rows 4, 5 and 9 are therefore removed at 4, 4 and 7.
             Bloklar.Rows.Remove(Bloklar.Rows(dizi(sayac) - sayac))
         Next
-        ' The old rows are already gone at this point. A clipboard with no block data adds nothing
-        ' and leaves the target block empty.
         bb = Split(Clipboard.GetData("Ladder_Db_Block"), "¶")
         ' Each row ends with "¶", so the last split element is empty and is skipped.
         For satir = 0 To bb.Length - 2
