@@ -5,8 +5,8 @@ Partial Public Class AnaSayfa
 
     ''' <summary>
     ''' Writes one operand of the instruction being compiled into Blok_Epr_Data(block_cnt, epr_adr...)
-    ''' and moves epr_adr past it, in the layout the upload decoders read back (Upload_Manager.9.vb,
-    ''' Upload_Manager.8.vb):
+    ''' and moves epr_adr past it, in the layout the upload decoders read back (Upload_Manager.AddressFormat.vb,
+    ''' Upload_Manager.InstructionDecode.vb):
     ''' - kod 0, bit address: A, H, L and the bit number (4 bytes, Adr_Yap_Bit).
     ''' - kod 0, byte/word/double word address: A, H, L (3 bytes, Adr_Yap_Analog).
     ''' - kod set (the instruction code, for an operand that may also be a number): 5 bytes

@@ -4,7 +4,7 @@ Partial Public Class AnaSayfa
     ''' <summary>
     ''' Puts a Raspberry Pi CPU with its default settings into the hardware cell at hrd_r, hrd_c, as
     ''' AddArmCpu does for the ARM CPUs. The fields are those PlcHardDialog writes for the Pi
-    ''' (PlcHardDialog.6.vb) and HardStrYap encodes: device id, heartbeat, the two protection flags
+    ''' (PlcHardDialog.OkButton.vb) and HardStrYap encodes: device id, heartbeat, the two protection flags
     ''' and password, the start mode (last mode), the SPI flag and slave select pin, the input and
     ''' output ranges (3 bytes each), Ethernet on with its five ports at 502, the serial port (on, no
     ''' flow control, receive pin "Nothing (Rs232)", 115200 baud, no parity, 1 stop bit, 8 bits), the

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Asks the type of a new FB parameter. The callers (AnaSayfa.11.vb) read the choice straight
+''' Asks the type of a new FB parameter. The callers (AnaSayfa.NewBlockParameters.vb) read the choice straight
 ''' from the buttons: RadioButton4 X, RadioButton1 B, RadioButton2 W, and anything else D.
 ''' </summary>
 Public Class FBAddParameter

@@ -6,20 +6,20 @@ Imports ZedGraph
 
 Namespace Dundas.Charting.WinControl
 
-    ' Numeric values the program compares with Integers: AnaSayfa.88.vb tests XValueType against
-    ' 8, 9 and 10 where AnaSayfa.80.vb names DateTime, Date and Time.
+    ' Numeric values the program compares with Integers: AnaSayfa.ChartsPrintRefresh.vb tests XValueType against
+    ' 8, 9 and 10 where AnaSayfa.HardwareModuleMenus.vb names DateTime, Date and Time.
     Public Enum ChartValueTypes
         DateTime = 8
         [Date] = 9
         Time = 10
     End Enum
 
-    ' AnaSayfa.88.vb sets CursorX.IntervalType = 9 where the other callers name Milliseconds.
+    ' AnaSayfa.ChartsPrintRefresh.vb sets CursorX.IntervalType = 9 where the other callers name Milliseconds.
     Public Enum DateTimeIntervalType
         Milliseconds = 9
     End Enum
 
-    ' AnaSayfa.88.vb sets Type = 2 in the very step that AnaSayfa.60.vb writes with FastLine.
+    ' AnaSayfa.ChartsPrintRefresh.vb sets Type = 2 in the very step that AnaSayfa.ProjectLoad.vb writes with FastLine.
     Public Enum SeriesChartType
         FastLine = 2
         Line = 3

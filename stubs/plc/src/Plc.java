@@ -96,7 +96,7 @@ final class Plc {
                     Main.log("memory erased, STOP");
                     return Arrays.copyOf(q, 3);
                 case 0x3B: {
-                    // The program sends its own time plus 2 s (AnaSayfa.83.vb), taken here as the time 2 s after the frame.
+                    // The program sends its own time plus 2 s (AnaSayfa.TcpPolling.vb), taken here as the time 2 s after the frame.
                     LocalDateTime t = LocalDateTime.of(u16(q, 2), q[4], q[5], q[6], q[7], q[8], u16(q, 10) * 1000000);
                     clockOffset = ChronoUnit.MILLIS.between(LocalDateTime.now().plusSeconds(2), t);
                     Main.log("clock set to " + t);

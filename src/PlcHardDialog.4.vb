@@ -1,4 +1,0 @@
-Partial Public Class PlcHardDialog
-    Inherits System.Windows.Forms.Form
-
-End Class
