@@ -11,24 +11,24 @@ Partial Public Class Upload_Manager
     Public Sub FbPrmAddInTreeview(ByVal BlokName As String, ByVal EprBlkIndex As Integer)
         Dim FbTempCount As Byte
         Dim Prm() As String
-        Dim llrblk() As String
+        Dim prm_parca() As String
 
 
-        For llrtrwnd As Integer = 0 To AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes.Count - 1
-            If AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Text.StartsWith(BlokName & " ") Then
+        For fb_sira As Integer = 0 To AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes.Count - 1
+            If AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Text.StartsWith(BlokName & " ") Then
                 ReDim Prm(7)
 
                 ' Names are saved before the child nodes are cleared, because the rebuild would
                 ' otherwise lose them. A name is the text between the first two apostrophes of a
                 ' node. Nodes without a quoted name leave their slot empty.
-                For o = 0 To AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Count - 1
-                    llrblk = Split(AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes(o).Text, "'")
+                For o = 0 To AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Count - 1
+                    prm_parca = Split(AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes(o).Text, "'")
 
-                    If llrblk.Length > 2 Then
-                        Prm(o) = llrblk(1)
+                    If prm_parca.Length > 2 Then
+                        Prm(o) = prm_parca(1)
                     End If
                 Next
-                AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Clear()
+                AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Clear()
 
                 ' Byte 0 is the number of temporaries. Only the first eight are listed, and a
                 ' count of zero leaves the block node empty.
@@ -37,20 +37,20 @@ Partial Public Class Upload_Manager
                 If FbTempCount > 0 Then
                     Select Case AnaSayfa.Up_Blok_Epr_Data(EprBlkIndex, 1) And 3
                         Case 0
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp0.X")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp0.X")
                         Case 1
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp0.B")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp0.B")
                         Case 2
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp0.W")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp0.W")
                         Case 3
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp0.D")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp0.D")
                     End Select
                     ' Names are reapplied by position, so a temporary keeps its name even if its
                     ' size changed on the device. Nodes(0) exists here because it was added just
                     ' above. The same holds for each later index, since a count above n means
                     ' every earlier temporary was added.
                     If Not Prm(0) = "" Then
-                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes(0)
+                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes(0)
                             .Text &= " '" & Prm(0) & "'"
                         End With
                     End If
@@ -61,16 +61,16 @@ Partial Public Class Upload_Manager
                     ' 2 does the same for Temp4 to Temp7.
                     Select Case (AnaSayfa.Up_Blok_Epr_Data(EprBlkIndex, 1) >> 2) And 3
                         Case 0
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp1.X")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp1.X")
                         Case 1
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp1.B")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp1.B")
                         Case 2
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp1.W")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp1.W")
                         Case 3
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp1.D")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp1.D")
                     End Select
                     If Not Prm(1) = "" Then
-                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes(1)
+                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes(1)
                             .Text &= " '" & Prm(1) & "'"
                         End With
                     End If
@@ -78,16 +78,16 @@ Partial Public Class Upload_Manager
                 If FbTempCount > 2 Then
                     Select Case (AnaSayfa.Up_Blok_Epr_Data(EprBlkIndex, 1) >> 4) And 3
                         Case 0
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp2.X")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp2.X")
                         Case 1
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp2.B")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp2.B")
                         Case 2
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp2.W")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp2.W")
                         Case 3
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp2.D")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp2.D")
                     End Select
                     If Not Prm(2) = "" Then
-                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes(2)
+                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes(2)
                             .Text &= " '" & Prm(2) & "'"
                         End With
                     End If
@@ -95,16 +95,16 @@ Partial Public Class Upload_Manager
                 If FbTempCount > 3 Then
                     Select Case (AnaSayfa.Up_Blok_Epr_Data(EprBlkIndex, 1) >> 6) And 3
                         Case 0
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp3.X")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp3.X")
                         Case 1
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp3.B")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp3.B")
                         Case 2
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp3.W")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp3.W")
                         Case 3
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp3.D")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp3.D")
                     End Select
                     If Not Prm(3) = "" Then
-                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes(3)
+                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes(3)
                             .Text &= " '" & Prm(3) & "'"
                         End With
                     End If
@@ -113,16 +113,16 @@ Partial Public Class Upload_Manager
                 If FbTempCount > 4 Then
                     Select Case AnaSayfa.Up_Blok_Epr_Data(EprBlkIndex, 2) And 3
                         Case 0
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp4.X")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp4.X")
                         Case 1
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp4.B")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp4.B")
                         Case 2
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp4.W")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp4.W")
                         Case 3
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp4.D")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp4.D")
                     End Select
                     If Not Prm(4) = "" Then
-                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes(4)
+                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes(4)
                             .Text &= " '" & Prm(4) & "'"
                         End With
                     End If
@@ -130,16 +130,16 @@ Partial Public Class Upload_Manager
                 If FbTempCount > 5 Then
                     Select Case (AnaSayfa.Up_Blok_Epr_Data(EprBlkIndex, 2) >> 2) And 3
                         Case 0
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp5.X")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp5.X")
                         Case 1
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp5.B")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp5.B")
                         Case 2
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp5.W")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp5.W")
                         Case 3
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp5.D")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp5.D")
                     End Select
                     If Not Prm(5) = "" Then
-                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes(5)
+                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes(5)
                             .Text &= " '" & Prm(5) & "'"
                         End With
                     End If
@@ -147,16 +147,16 @@ Partial Public Class Upload_Manager
                 If FbTempCount > 6 Then
                     Select Case (AnaSayfa.Up_Blok_Epr_Data(EprBlkIndex, 2) >> 4) And 3
                         Case 0
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp6.X")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp6.X")
                         Case 1
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp6.B")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp6.B")
                         Case 2
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp6.W")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp6.W")
                         Case 3
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp6.D")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp6.D")
                     End Select
                     If Not Prm(6) = "" Then
-                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes(6)
+                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes(6)
                             .Text &= " '" & Prm(6) & "'"
                         End With
                     End If
@@ -164,16 +164,16 @@ Partial Public Class Upload_Manager
                 If FbTempCount > 7 Then
                     Select Case (AnaSayfa.Up_Blok_Epr_Data(EprBlkIndex, 2) >> 6) And 3
                         Case 0
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp7.X")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp7.X")
                         Case 1
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp7.B")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp7.B")
                         Case 2
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp7.W")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp7.W")
                         Case 3
-                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Add("Temp7.D")
+                            AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Add("Temp7.D")
                     End Select
                     If Not Prm(7) = "" Then
-                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes(7)
+                        With AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes(7)
                             .Text &= " '" & Prm(7) & "'"
                         End With
                     End If
@@ -185,9 +185,9 @@ Partial Public Class Upload_Manager
                         ' entries. It ends up as each node text followed by ";", for example
                         ' "Temp0.X 'run';Temp1.B;".
                         AnaSayfa.Bloklar.Rows(func_index).Cells(0).Tag = ""
-                        For prm_index = 0 To AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes.Count - 1
+                        For prm_index = 0 To AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes.Count - 1
                             With AnaSayfa.Bloklar.Rows(func_index).Cells(0)
-                                .Tag &= AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(llrtrwnd).Nodes(prm_index).Text & ";"
+                                .Tag &= AnaSayfa.TreeView1.Nodes(0).Nodes(5).Nodes(fb_sira).Nodes(prm_index).Text & ";"
                             End With
                         Next
                         Exit For

@@ -252,24 +252,24 @@ buksadd:
                                 ' and deepest row among cells whose negative address equals this
                                 ' start. A column of 15 doubles as "not found".
                                 If AnaSayfa.In_Out(Isplit(0)) = False Then
-                                    For xxsh1 = 0 To dny
-                                        For xxsh2 = 0 To dnx
-                                            Down_ornek_basmak = xxsh1 * 16 + xxsh2
+                                    For ara_satir = 0 To dny
+                                        For ara_sutun = 0 To dnx
+                                            Down_ornek_basmak = ara_satir * 16 + ara_sutun
                                             If instdataz(Down_ornek_bitis) = instadrz(Down_ornek_basmak) Then
-                                                If nyy > xxsh2 Then nyy = xxsh2
-                                                If exx < xxsh1 Then exx = xxsh1
+                                                If nyy > ara_sutun Then nyy = ara_sutun
+                                                If exx < ara_satir Then exx = ara_satir
                                             End If
                                         Next
                                     Next
                                     If nyy = 15 Then
-                                        For xxsh1 = 0 To dny
-                                            For xxsh2 = 0 To 15
-                                                Down_ornek_basmak = xxsh1 * 16 + xxsh2
+                                        For ara_satir = 0 To dny
+                                            For ara_sutun = 0 To 15
+                                                Down_ornek_basmak = ara_satir * 16 + ara_sutun
                                                 If instdataz(Down_ornek_bitis) = instadr(Down_ornek_basmak) Then
-                                                    instcoz22 = Split(array2(xxsh1, xxsh2), ";")
+                                                    instcoz22 = Split(array2(ara_satir, ara_sutun), ";")
                                                     If AnaSayfa.In_Out(instcoz22(0)) = True Then
-                                                        nyy = xxsh2
-                                                        exx = xxsh1
+                                                        nyy = ara_sutun
+                                                        exx = ara_satir
                                                         GoTo linesrc
                                                     End If
                                                 End If
@@ -278,32 +278,32 @@ buksadd:
 
                                         ' As a fallback, the origin is the nearest occupied cell
                                         ' to the left in the same row, taken one row up.
-                                        For xxsh2 = 1 To dnx
-                                            If array2(dny, dnx - xxsh2) <> "" Then
-                                                nyy = dnx - xxsh2 + 1
+                                        For ara_sutun = 1 To dnx
+                                            If array2(dny, dnx - ara_sutun) <> "" Then
+                                                nyy = dnx - ara_sutun + 1
                                                 exx = dny - 1
                                                 GoTo linesrc
                                             End If
                                         Next
                                     End If
                                 Else
-                                    For xxsh1 = 0 To dny
-                                        For xxsh2 = 0 To 15
+                                    For ara_satir = 0 To dny
+                                        For ara_sutun = 0 To 15
 
-                                            Down_ornek_basmak = xxsh1 * 16 + xxsh2
+                                            Down_ornek_basmak = ara_satir * 16 + ara_sutun
                                             If instdataz(Down_ornek_bitis) = instadrz(Down_ornek_basmak) Then
-                                                nyy = xxsh2
-                                                exx = xxsh1
+                                                nyy = ara_sutun
+                                                exx = ara_satir
                                                 GoTo linesrc
                                             End If
                                         Next
                                     Next
-                                    For xxsh1 = 0 To dny
-                                        For xxsh2 = 0 To 15
-                                            Down_ornek_basmak = xxsh1 * 16 + xxsh2
+                                    For ara_satir = 0 To dny
+                                        For ara_sutun = 0 To 15
+                                            Down_ornek_basmak = ara_satir * 16 + ara_sutun
                                             If instdataz(Down_ornek_bitis) = instadr(Down_ornek_basmak) Then
-                                                nyy = xxsh2
-                                                exx = xxsh1
+                                                nyy = ara_sutun
+                                                exx = ara_satir
                                                 GoTo linesrc
                                             End If
                                         Next
