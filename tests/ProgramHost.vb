@@ -173,7 +173,11 @@ Public Module ProgramHost
         ' Mono's dialog makes thumbnails of the pictures in the folder it lists on a thread of its own, which holds a
         ' lock while the program's thread draws each one; the Open/Save button waits for that lock to stop the thread,
         ' so a click while a thumbnail is drawn never ends. The thumbnails are stopped from here, before the click.
+        ' It opens in the folder used last; when that is gone, in the Desktop, which a new home may lack,
+        ' and Open then stops on a box that says the folder does not exist: the dialog is sent to an existing one first.
         Dim view = part("mwfFileView")
+        Dim folder = view.GetType().GetProperty("CurrentRealFolder")
+        Dim changeFolder = view.GetType().GetMethod("ChangeDirectory", {GetType(Object), GetType(String)})
         Dim thumbnails = view.GetType().GetField("thumbCreator", flags)
         Do While form.Visible
             If Now > limit Then Throw New TimeoutException("The file dialog did not take " & fileName & ".")
@@ -182,6 +186,7 @@ Public Module ProgramHost
             Thread.Sleep(200)
             Ui(Sub()
                    If Not form.Visible Then Return
+                   If Not Directory.Exists(CStr(folder.GetValue(view))) Then changeFolder.Invoke(view, {Nothing, Path.GetTempPath()})
                    CType(view, ListView).SelectedItems.Clear()
                    CType(part("fileNameComboBox"), ComboBox).Text = fileName
                    CType(part("openSaveButton"), Button).PerformClick()
