@@ -17,6 +17,23 @@ Friend Class SayıKutusuTuşları
     Private formSayısı As Integer
     Private formKapandı As Boolean
 
+    ' A dialog whose steps all run inside the loop's wait for the next message (a BeginInvoke does) opens and closes
+    ' between two messages, and the count never shows it: Mono's Application tells of each form it adds (FormAdded, not
+    ' in Windows' Application), and that form's FormClosed then says that one has closed.
+    Public Sub New()
+        Dim eklendi = GetType(Application).GetEvent("FormAdded", BindingFlags.NonPublic Or BindingFlags.Static)
+        If eklendi IsNot Nothing Then eklendi.GetAddMethod(True).Invoke(Nothing, {New EventHandler(AddressOf FormEklendi)})
+    End Sub
+
+    Private Sub FormEklendi(sender As Object, e As EventArgs)
+        RemoveHandler CType(sender, Form).FormClosed, AddressOf FormKapanınca
+        AddHandler CType(sender, Form).FormClosed, AddressOf FormKapanınca
+    End Sub
+
+    Private Sub FormKapanınca(sender As Object, e As FormClosedEventArgs)
+        formKapandı = True
+    End Sub
+
     Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
         ' WM_KEYDOWN, which comes before the key's character; the box or the text box inside it has the focus.
         If m.Msg = &H100 Then
