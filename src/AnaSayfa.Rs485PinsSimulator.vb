@@ -370,7 +370,8 @@ Partial Public Class AnaSayfa
         array.Add(PlcPassword)
         array.Add(PlcAdres)
         Dim tmp
-        ' Only these plc_tip values have a firmware image. Any other value leaves tmp Nothing.
+        ' Only these plc_tip values have a firmware image. Any other value leaves tmp Nothing, and
+        ' there is nothing to send.
         Select Case (plc_tip)
             Case 2 : tmp = My.Resources._2
             Case 3 : tmp = My.Resources._3
@@ -401,6 +402,7 @@ Partial Public Class AnaSayfa
             Case 54 : tmp = My.Resources._54
             Case 55 : tmp = My.Resources._55
         End Select
+        If tmp Is Nothing Then Exit Sub
         Dim Hex(tmp.Length - 1) As Byte 'tmp.length burada elemanları verir
         ' Copied element by element into a Byte array because tmp and txt are untyped.
         For i = 0 To tmp.Length - 1

@@ -413,6 +413,11 @@ Public Class PlcJobTests
             Assert.Equal("The PLC type does not match the CPU in the project.", Answer(DialogResult.OK, 60))
             Finish(job)
         End Using
+        ' A Raspberry Pi has no ARM firmware image: Yes ends the job without an error.
+        NewProject("Raspberry Pi (SC-00808-00)")
+        Dim none = Begin(Sub() main.ArmFirmwareDownload.PerformClick())
+        Answer(DialogResult.Yes)
+        Finish(none)
     End Sub
 
     <Fact>
