@@ -164,8 +164,8 @@ Hata_:
     End Function
 
     ''' <summary>
-    ''' Same bit handling as P_TRIG. Input 2 passes 2 once and sets tag_1, input 1 clears tag_1 and
-    ''' returns 1, and input 0 returns 0.
+    ''' The falling edge of P_TRIG's bit handling: input 2 sets tag_1 and returns 1, input 1 passes 2
+    ''' once when tag_1 is set and clears it, else returns 1, and input 0 returns 0.
     ''' </summary>
     Public Function N_TRIG_status(ByVal aktif As Byte)
         On Error GoTo Hata_
@@ -194,29 +194,15 @@ Hata_:
             Case 1
                 g.DrawLine(aktif_olumsuz1, 0, 37, 50, 37)
                 g.DrawLine(aktif_olumsuz2, 0, 37, 50, 37)
-                g.DrawLine(aktif_olumsuz1, 99, 37, 150, 37)
-                g.DrawLine(aktif_olumsuz2, 99, 37, 150, 37)
-                g.DrawRectangle(Pens.Black, 50, 27, 1, 19)
-                g.DrawRectangle(Pens.Black, 99, 27, 1, 19)
-                g.FillRectangle(New SolidBrush(renk_duvar), 52, 26, 45, 21)
-                g.DrawString("N_TRIG", New Font("Arial", 9), New SolidBrush(Color.Black), 53, 29)
-                If bit_deger Then BitValYaz(tag_1, False)
-                Return 1
-            Case 2
-                ' In both branches below, the lime line is drawn over this false-state wire.
-                g.DrawLine(aktif_olumsuz1, 0, 37, 50, 37)
-                g.DrawLine(aktif_olumsuz2, 0, 37, 50, 37)
-                If Not bit_deger Then
-                    g.DrawLine(aktif_olumlu, 0, 37, 50, 37)
+                If bit_deger Then
                     g.DrawLine(aktif_olumlu, 99, 37, 150, 37)
                     g.DrawRectangle(Pens.Lime, 50, 27, 1, 19)
                     g.DrawRectangle(Pens.Lime, 99, 27, 1, 19)
                     g.FillRectangle(New SolidBrush(renk_duvar), 52, 26, 45, 21)
                     g.DrawString("N_TRIG", New Font("Arial", 9), New SolidBrush(Color.Lime), 53, 29)
-                    BitValYaz(tag_1, True)
+                    BitValYaz(tag_1, False)
                     Return 2
                 Else
-                    g.DrawLine(aktif_olumlu, 0, 37, 50, 37)
                     g.DrawLine(aktif_olumsuz1, 99, 37, 150, 37)
                     g.DrawLine(aktif_olumsuz2, 99, 37, 150, 37)
                     g.DrawRectangle(Pens.Black, 50, 27, 1, 19)
@@ -225,6 +211,19 @@ Hata_:
                     g.DrawString("N_TRIG", New Font("Arial", 9), New SolidBrush(Color.Black), 53, 29)
                     Return 1
                 End If
+            Case 2
+                ' The lime line is drawn over this false-state wire.
+                g.DrawLine(aktif_olumsuz1, 0, 37, 50, 37)
+                g.DrawLine(aktif_olumsuz2, 0, 37, 50, 37)
+                g.DrawLine(aktif_olumlu, 0, 37, 50, 37)
+                g.DrawLine(aktif_olumsuz1, 99, 37, 150, 37)
+                g.DrawLine(aktif_olumsuz2, 99, 37, 150, 37)
+                g.DrawRectangle(Pens.Black, 50, 27, 1, 19)
+                g.DrawRectangle(Pens.Black, 99, 27, 1, 19)
+                g.FillRectangle(New SolidBrush(renk_duvar), 52, 26, 45, 21)
+                g.DrawString("N_TRIG", New Font("Arial", 9), New SolidBrush(Color.Black), 53, 29)
+                If Not bit_deger Then BitValYaz(tag_1, True)
+                Return 1
         End Select
 Hata_:
         Return 1

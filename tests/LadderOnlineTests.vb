@@ -193,4 +193,31 @@ Public Class LadderOnlineTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ANegativeEdgeOnlinePassesWhenItsInputFalls()
+        Dim main = PlcJobTests.NewProgram()
+        ' NO I 0.1, then N_TRIG with its edge memory F 0.0: the current passes once the input has gone off.
+        Put(main, 2, 0, "NO", "I 0.1")
+        Put(main, 2, 1, "N_TRIG", "F 0.0")
+        Put(main, 2, 2, "Q", "Q 0.1")
+        ' The wire right of the N_TRIG.
+        Dim wire = Function(c As Color) Pixel(main.DataGridView4, 1, 2, 120, 37) = c.ToArgb()
+        Using plc As New PlcStandIn()
+            plc.Connect()
+            PlcJobTests.Download(True, True, answers:={DialogResult.Yes})
+            ' I 0.1 on, F 0.0 off: a rising input passes nothing on.
+            plc.Ask(0, &H38, 0, &H20, 0, 2)
+            Ui(Sub() main.Status_On.PerformClick())
+            Try
+                PlcJobTests.WaitUntil(Function() wire(Color.Blue), main, 10)
+                ' I 0.1 off while F 0.0 still holds that it was on: the falling input passes the current on.
+                plc.Ask(0, &H38, 0, &H20, 0, 0)
+                plc.Ask(0, &H38, 0, &H28, 0, 1)
+                PlcJobTests.WaitUntil(Function() wire(Color.Lime), main, 10)
+            Finally
+                Ui(Sub() main.Status_Of.PerformClick())
+            End Try
+        End Using
+    End Sub
 End Class
