@@ -84,7 +84,7 @@ Public Class FirmwareUpdate
     Dim SftpClient As New SftpClient(TextBox4.Text, CInt(NumericUpDown3.Value), TextBox1.Text, TextBox2.Text)
     Dim fiPath As String = System.IO.Path.GetTempPath & "ZenneLio.jar"
     Dim ia() As Byte = My.Resources.Raspberry
-    My.Computer.FileSystem.WriteAllBytes(fiPath, ia, True)
+    My.Computer.FileSystem.WriteAllBytes(fiPath, ia, False)
     Dim fi As New FileInfo(fiPath)
     Dim dst = fi.FullName
     Dim Str_File_Stream As New FileStream(dst, FileMode.Open)

@@ -44,6 +44,8 @@ Public Class RaspberryPiTests
             form.BeginInvoke(Sub() form.OK_Button.PerformClick())
             Assert.Contains("Permission denied", Answer(seconds:=60))
             Ui(Sub() form.TextBox2.Text = "pi", form)
+            ' An update that failed earlier left its copy of the runtime in the temp folder.
+            File.WriteAllText(Path.Combine(Path.GetTempPath(), "ZenneLio.jar"), "old")
             form.BeginInvoke(Sub() form.OK_Button.PerformClick())
             Assert.Equal(ZenneLio.AnaSayfa.mesaj(178), Answer(seconds:=60))
             ' Get Log File writes the Pi's log over an older, longer copy: the file holds the fetched log alone.
