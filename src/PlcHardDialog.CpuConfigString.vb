@@ -34,25 +34,25 @@ Partial Public Class PlcHardDialog
         Dim Mask As UShort
         'IF PASSWORD IS ENABLED MAX SIZE 8 CHAR
         If WPCheckBox.Checked = True Or RWCheckBox.Checked = True Then
-            If TextBox12.Text.Length > 8 Then
+            If PassTextBox.Text.Length > 8 Then
                 MsgBox(AnaSayfa.mesaj(186))
                 Return strCpu
             End If
         End If
         For i = 1 To EthHostTextBox.Text.Length
-            If Asc(Mid(EthHostTextBox.Text, i, 1)) > 255 Then
+            If AscW(Mid(EthHostTextBox.Text, i, 1)) > 255 Then
                 MsgBox(AnaSayfa.mesaj(216))
                 Return strCpu
             End If
         Next
         For x = 1 To WebUserNameTextBox.Text.Length
-            If Asc(Mid(WebUserNameTextBox.Text, x, 1)) > 255 Then
+            If AscW(Mid(WebUserNameTextBox.Text, x, 1)) > 255 Then
                 MsgBox(AnaSayfa.mesaj(217))
                 Return strCpu
             End If
         Next
         For t = 1 To WebPasswordTextBox.Text.Length
-            If Asc(Mid(WebPasswordTextBox.Text, t, 1)) > 255 Then
+            If AscW(Mid(WebPasswordTextBox.Text, t, 1)) > 255 Then
                 MsgBox(AnaSayfa.mesaj(218))
                 Return strCpu
             End If

@@ -125,7 +125,16 @@ Public Class PlcJobTests
                End Sub)
             Dim properties = Begin(Sub() main.PropertiesToolStripMenuItem.PerformClick())
             Dim dialog = WaitFor(Of ZenneLio.PlcHardDialog)()
+            ' A host name outside Latin-1 is refused, and the dialog stays.
+            Dim host = Ui(Function()
+                              Dim old = dialog.EthHostTextBox.Text
+                              dialog.EthHostTextBox.Text = "PLC-" & ChrW(&H3A9)
+                              Return old
+                          End Function, dialog)
+            dialog.BeginInvoke(Sub() dialog.OK_Button.PerformClick())
+            Assert.Equal(main.mesaj(216), Answer())
             Ui(Sub()
+                   dialog.EthHostTextBox.Text = host
                    dialog.WPCheckBox.Checked = True
                    dialog.PassTextBox.Text = "abc"
                    dialog.OK_Button.PerformClick()
