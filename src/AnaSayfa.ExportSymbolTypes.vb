@@ -71,16 +71,16 @@ Partial Public Class AnaSayfa
                 Dim Symbolx() As String = Symbol.Split(Sp)
 
                 ' Symbol entries are "symbol, type, comment" joined by Chr(0); an empty symbol
-                ' gets a generated "Tag (n)" name.
+                ' gets a generated "Tag (n)" name, kept in the table and in the matching FileLine
+                ' entry.
                 If Symbolx(0) = "" Then
                     Symbolx(0) = "Tag (" & SymbolCount & ")"
                     SymbolCount += 1
                     ' "*TypeHere*" is a placeholder type, replaced by the caller's Type both in
                     ' the table and in the matching FileLine entry.
-                    If Symbolx(1) = "*TypeHere*" Then
-                        _VariableSymbol(Index) = Symbolx(0) & Sp & Type & Sp & Symbolx(2)
-                        ReWriteSymbol(SymbolEndIndex, Address, FileLine, Type)
-                    End If
+                    If Symbolx(1) = "*TypeHere*" Then Symbolx(1) = Type
+                    _VariableSymbol(Index) = Symbolx(0) & Sp & Symbolx(1) & Sp & Symbolx(2)
+                    ReWriteSymbol(SymbolEndIndex, Address, FileLine, Symbolx(1), Symbolx(0))
                 Else
                     If Symbolx(1) = "*TypeHere*" Then
                         _VariableSymbol(Index) = Symbolx(0) & Sp & Type & Sp & Symbolx(2)
@@ -184,7 +184,7 @@ Partial Public Class AnaSayfa
                     If uzunluk Mod 8 = 0 Then
                         Adres += (uzunluk / 8)
                     Else
-                        Adres += (uzunluk / 8) + 1
+                        Adres += (uzunluk \ 8) + 1
                     End If
                     BlokAdi &= Sp & Adres & Sp
                 End If
@@ -226,13 +226,14 @@ Partial Public Class AnaSayfa
         End Select
     End Function
 
-    Public Sub ReWriteSymbol(ByVal SymbolEndIndex As Integer, ByVal Address As String, ByVal FileLine As ArrayList, ByVal Type As String)
+    Public Sub ReWriteSymbol(ByVal SymbolEndIndex As Integer, ByVal Address As String, ByVal FileLine As ArrayList, ByVal Type As String, Optional ByVal Symbol As String = Nothing)
         Dim Sp As String = Chr(0)
         ' Scans indexes 0 to SymbolEndIndex inclusive and rewrites only the first matching line.
-        ' The symbol and the comment are kept and only the type is replaced.
+        ' The comment is kept, the type is replaced, and the symbol too when one is given.
         For i As Integer = 0 To SymbolEndIndex
             If Split(FileLine.Item(i), Sp)(0) = Address Then
                 Dim Data() As String = FileLine.Item(i).ToString.Split(Sp)
+                If Symbol IsNot Nothing Then Data(1) = Symbol
                 FileLine.Item(i) = Address & Sp & Data(1) & Sp & Type & Sp & Data(3)
                 Exit For
             End If

@@ -141,11 +141,14 @@ Public Class SaveTests
                main.Bloklar.Rows(main.Bloklar.RowCount - 1).Cells(7).Value = Cell("LIM_SI", "FW 1", "-5", "5", "FW 2")
                main.Bloklar.Rows.Add("DB 3", 0, "")
                main.Bloklar.Rows(main.Bloklar.RowCount - 1).Cells(3).Value = "D3.W0ÆSetÆUInteger WordÆ1500ÆÆ"
+               main.Bloklar.Rows.Add("DB 4", 0, "")
+               main.Bloklar.Rows(main.Bloklar.RowCount - 1).Cells(3).Value = "D4.B0ÆLevelÆUInteger ByteÆ7ÆÆ"
                ' FW 10 stands before FW 1: typing FW 1 must not take the line of FW 10.
                main.DataGridView3.Rows.Add("FW 10", "Limit", "")
                main.DataGridView3.Rows.Add("FW 1", "Speed", "")
                main.DataGridView3.Rows.Add("I 0.0", "Start", "button")
                main.DataGridView3.Rows.Add("PB 1 (Block)", "Motor", "")
+               main.DataGridView3.Rows.Add("FW 2", "", "limited")
                main.DataGridView9.Rows.Add("Default", "FW 1", "Speed", "SInteger", "", "")
            End Sub)
         Dim file = Path.Combine(Folder, "export.txt")
@@ -160,10 +163,12 @@ Public Class SaveTests
         Finish(done)
 
         Dim lines = IO.File.ReadAllLines(file)
-        ' The symbol table, F written as M, the type learned from the use or from the width; then the address in use
-        ' that had no symbol.
-        Assert.Equal({"MW 10" & Sp & "Limit" & Sp & "UINT" & Sp, "MW 1" & Sp & "Speed" & Sp & "INT" & Sp, "I 0.0" & Sp & "Start" & Sp & "BOOL" & Sp & "button", "Q 0.0" & Sp & "Tag (0)" & Sp & "BOOL" & Sp}, lines.Take(4))
+        ' The symbol table, F written as M, the type learned from the use or from the width, a row without a symbol
+        ' under the name its use is given; then the address in use that had no symbol.
+        Assert.Equal({"MW 10" & Sp & "Limit" & Sp & "UINT" & Sp, "MW 1" & Sp & "Speed" & Sp & "INT" & Sp, "I 0.0" & Sp & "Start" & Sp & "BOOL" & Sp & "button", "MW 2" & Sp & "Tag (1)" & Sp & "INT" & Sp & "limited", "Q 0.0" & Sp & "Tag (0)" & Sp & "BOOL" & Sp}, lines.Take(5))
         Assert.Contains(lines, Function(l) l.StartsWith("DB 3" & Sp & "DB 3 (DB)" & Sp & Sp, StringComparison.Ordinal) And l.Contains("D3.W0" & Sp & "Set" & Sp & "UINT" & Sp & "2" & Sp & "1500" & Sp))
+        ' Its size: the data bytes and five bits a byte, rounded up to whole bytes (one byte: 2 + 1 + 1).
+        Assert.Contains(lines, Function(l) l.StartsWith("DB 4" & Sp & "DB 4 (DB)" & Sp & Sp & "4" & Sp & "D4.B0" & Sp, StringComparison.Ordinal))
         Dim pb = Array.IndexOf(lines, "PB 1" & Sp & "Motor" & Sp)
         Assert.True(pb > 0)
         Assert.Equal("Network" & Sp & "0" & Sp & "Net" & Sp, lines(pb + 1))
