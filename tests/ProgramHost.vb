@@ -118,7 +118,9 @@ Public Module ProgramHost
         Dim loaded = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Do
             Dim f = Forms().OfType(Of T)().FirstOrDefault()
-            If f IsNot Nothing AndAlso f.IsHandleCreated AndAlso f.Visible AndAlso CBool(loaded.GetValue(f)) Then Return f
+            ' A form shown once more keeps is_loaded from before, and its Load runs again, on the program's thread,
+            ' after it counts as visible: a step through that thread comes after the Load.
+            If f IsNot Nothing AndAlso f.IsHandleCreated AndAlso f.Visible AndAlso CBool(loaded.GetValue(f)) AndAlso Ui(Function() f.Visible, f) Then Return f
             If Now > limit Then Throw New TimeoutException(GetType(T).Name & " did not open.")
             Thread.Sleep(50)
         Loop
